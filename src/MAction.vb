@@ -145,9 +145,6 @@ Module MAction
 
         MParams.LoadParams()
 
-        MClientSide.ServerIP = "203.0.113.10"
-        MClientSide.ServerPort = "2410"
-
         With My.Computer.FileSystem
             ' Or, not OrElse, so all three folders are attempted even when an earlier one fails.
             If Not MFileFunction.CreateDirectory_My(WorkDir) Or

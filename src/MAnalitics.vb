@@ -546,7 +546,7 @@ Module MAnalitics
                     Try
                         ' For each region, 223 directories come before 44. A missing region folder
                         ' only skips that branch.
-                        For Each dir In My.Computer.FileSystem.GetDirectories(DownLoadDir & "223\" & Regions(k),
+                        For Each dir As String In My.Computer.FileSystem.GetDirectories(DownLoadDir & "223\" & Regions(k),
                                                                               FileIO.SearchOption.SearchTopLevelOnly)
                             Dim cnt = UBound(result) + 1
                             ReDim Preserve result(cnt)
@@ -558,7 +558,7 @@ Module MAnalitics
                 End If
                 If FZ44 Then
                     Try
-                        For Each dir In My.Computer.FileSystem.GetDirectories(DownLoadDir & "44\" & Regions(k),
+                        For Each dir As String In My.Computer.FileSystem.GetDirectories(DownLoadDir & "44\" & Regions(k),
                                                                               FileIO.SearchOption.SearchTopLevelOnly)
                             Dim cnt = UBound(result) + 1
                             ReDim Preserve result(cnt)

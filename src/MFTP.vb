@@ -3,6 +3,17 @@ Imports System.Net
 Module MFTP
     Public LoadNotificationsFromDownloadDir_ISBUSY As Boolean = False
     Public DownLoadNotificationsFromFTP_ISBUSY As Boolean = False
+
+    ''' <summary>
+    ''' One file of an FTP listing to download: FtpPath has no trailing "/", LocalPath is
+    ''' DownLoadDir &amp; "44\" or "223\" &amp; region.
+    ''' </summary>
+    Public Structure FileDLDRec
+        Dim FtpPath As String
+        Dim FtpFileName As String
+        Dim LocalPath As String
+        Dim LocalFileName As String
+    End Structure
     Public Function DownloadDirectoryData(ByVal theme_ID As Integer) As String()
         Dim ftpPath As String = "ftp://tenders.example/konkurs/"
         Dim ReestrFileName As String = Konkurses(theme_ID).name & ".dat"
