@@ -40,7 +40,7 @@ Public Class FLoadPrices
                     Width = PictureBox1.Image.Width
                     tMax = 100
                 Else
-                    Close()
+                    Close() : Exit Sub
                 End If
                 showTime = MaxShowTime_
             End If
@@ -57,8 +57,9 @@ Public Class FLoadPrices
     Private Sub FLoadPrices_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' With the main window hidden, nothing is set up and M_TIP stays enabled.
         If Not FMain.Visible Then Exit Sub
-        SetFormElements()
+        ' Disabled before the set-up, whose Close re-enables it.
         FMain.M_TIP.Enabled = False
+        SetFormElements()
     End Sub
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         RunBrowser(Url, AppWinStyle.NormalFocus)

@@ -525,7 +525,7 @@ Public Partial Class FMain
         End If
     End Sub
     Private Sub СоздатьВыборкуИзЗагруженныхToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles СоздатьВыборкуИзЗагруженныхToolStripMenuItem.Click
-        If curRow > DGVKonkursi.Rows.Count Then Exit Sub
+        If curRow < 0 Then Exit Sub
         Dim ID As Integer = DGVKonkursi.Rows(curRow).Cells(0).Value
         set_additionalFilter(1, Analitics_Arrays(AnaliticsArrayIndexToShow).Konkursi(ID).customer)
         GreedNeedToUpdate = True
@@ -551,6 +551,7 @@ Public Partial Class FMain
         Dim kWinner As OrgRec = GetWinnerOrg(kC, Res, strangeStatus)
         ' Отбираем по выбранному участнику
         set_additionalFilter(2, kWinner)
+        GreedNeedToUpdate = True
     End Sub
 
     Private Sub CB_FZ44_CheckedChanged(sender As Object, e As EventArgs) Handles CB_FZ44.CheckedChanged
@@ -586,6 +587,9 @@ Public Partial Class FMain
         FEditUser.TBPass.Text = ""
         FEditUser.TBPass1.Text = ""
         FEditUser.TBFam.Text = curUser.Fam
+        FEditUser.TBNam.Text = curUser.Nam
+        FEditUser.TBDoljnost.Text = curUser.Post
+        FEditUser.CB_SOPD.Checked = curUser.SOPD
         FEditUser.TBOrg.Text = curUser.ORGName
         FEditUser.TBEMail.Text = curUser.EMail
         FEditUser.TBPhone.Text = curUser.Phone

@@ -155,8 +155,8 @@ Public Class FParams
         GridForeColors(0) = Color.LightGray
         GridForeColors(1) = Color.DeepSkyBlue
         GridForeColors(2) = Color.Black
-        GridForeColors(3) = Color.Red
-        GridForeColors(4) = Color.Pink
+        GridForeColors(3) = Color.Pink
+        GridForeColors(4) = Color.Red
         GridForeColors(5) = Color.Yellow
         GridBackColors(0) = Color.Gray
         GridBackColors(1) = Color.LightGreen

@@ -16,15 +16,14 @@ Public Class FThemes
     ''' </summary>
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Dim i As Integer
+        ' Pending edits of the open theme must reach Konkurses before its RegIds are computed and
+        ' SaveThemes runs, or they are lost.
+        If Edited Then SaveCurrentData()
         ' RegIds is refreshed for every theme, not only the edited one, before SaveThemes writes
         ' them out.
         For i = 0 To UBound(Konkurses)
             Konkurses(i).RegIds = getRegionIds(i)
         Next
-
-        ' Pending edits of the open theme must reach Konkurses before SaveThemes, or they are
-        ' lost.
-        If Edited Then SaveCurrentData()
         SaveThemes()
         If LTID <> CurrenThemeID Then
             ' A theme disabled here cannot stay active, so the menu falls back to theme 0.
@@ -49,7 +48,7 @@ Public Class FThemes
         LBThemes.Items.Clear()
         Dim i As Integer
         For i = 0 To UBound(Konkurses)
-            LBThemes.Items.Add(Konkurses(i).name)
+            If Konkurses(i).enable Then LBThemes.Items.Add(Konkurses(i).name)
         Next
 
         CLBRegions.Items.Clear()
@@ -60,7 +59,6 @@ Public Class FThemes
 
         If LBThemes.Items.Count > 0 Then
             LBThemes.SetSelected(0, True)
-            BDelThemes.Enabled = True
         Else
             BDelThemes.Enabled = False
         End If
@@ -78,9 +76,13 @@ Public Class FThemes
                 Dim Answer As Integer = MsgBox("Вы уверены, что хотите удалить тему?", MsgBoxStyle.YesNoCancel, "TenderManClient")
 
                 If Answer = vbYes Then
+                    ' The theme stays in Konkurses and is only flagged disabled; the list holds the
+                    ' enabled themes only. The open theme is dropped first, so that the selection
+                    ' change below saves nothing into it.
+                    Konkurses(ThemeIndex(selectetIndex)).enable = False
+                    CurThemeIndex = -1
+                    Edited = False
                     LBThemes.Items.RemoveAt(selectetIndex)
-                    ' The theme stays in Konkurses and is only flagged disabled.
-                    Konkurses(selectetIndex).enable = False
                     MsgBox("Тема удалена! Для применения изменений, нужно перезапустить программу!", MsgBoxStyle.Information, "TenderManClient")
                     SaveThemes()
                 End If
@@ -121,7 +123,7 @@ Public Class FThemes
         ' FormToData writes into CurThemeIndex, so the old theme must be saved before the index
         ' changes.
         If Edited Then SaveCurrentData()
-        CurThemeIndex = LBThemes.SelectedIndex
+        CurThemeIndex = ThemeIndex(LBThemes.SelectedIndex)
 
         ' Theme 0 cannot be deleted and its keywords are read-only; its regions stay editable.
         BDelThemes.Enabled = (CurThemeIndex <> 0)
@@ -132,6 +134,18 @@ Public Class FThemes
 
         DataToForm(CurThemeIndex)
     End Sub
+
+    ''' <summary>
+    ''' The Konkurses index of the n-th theme in the list, which holds the enabled themes only.
+    ''' </summary>
+    Private Function ThemeIndex(ByVal n As Integer) As Integer
+        If n < 0 Then Return -1
+        For i = 0 To UBound(Konkurses)
+            If Konkurses(i).enable Then n -= 1
+            If n < 0 Then Return i
+        Next
+        Return -1
+    End Function
 
     Private Sub CBRegion_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         e.KeyChar = ChrW(0)

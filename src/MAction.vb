@@ -141,6 +141,8 @@ Module MAction
         ' Per-user folder, for example StartupPath C:\App gives "C:\App\Users\<login>\".
         WorkDir = Application.StartupPath & "\"
         WorkDir &= "Users\" & curUser.Login & "\"
+        ' Notices downloaded from the procurement FTP, by law, region and month.
+        DownLoadDir = WorkDir & "DownLoad\"
 
 
         MParams.LoadParams()
@@ -149,9 +151,14 @@ Module MAction
             ' Or, not OrElse, so all three folders are attempted even when an earlier one fails.
             If Not MFileFunction.CreateDirectory_My(WorkDir) Or
                         Not MFileFunction.CreateDirectory_My(WorkDir & "Banners") Or
-                        Not MFileFunction.CreateDirectory_My(WorkDir & "Request") Then
+                        Not MFileFunction.CreateDirectory_My(WorkDir & "Request") Or
+                        Not MFileFunction.CreateDirectory_My(DownLoadDir) Then
                 MsgBox_("Не удалось подготовить данные пользователя, продолжение невозможно!!", MsgBoxStyle.OkOnly, Nothing)
                 MAction.action_logout()
+            End If
+            ' The tips ship beside the program; each user reads a copy in the work folder.
+            If .FileExists(Application.StartupPath & "\tips.rtf") And Not .FileExists(WorkDir & "tips.rtf") Then
+                .CopyFile(Application.StartupPath & "\tips.rtf", WorkDir & "tips.rtf")
             End If
         End With
 
@@ -207,7 +214,7 @@ Module MAction
 
         ' Falls back to one region so later code always has at least one entry.
         If UBound(Regions_Common) = 0 Then
-            Regions_Common = {"Moskva"}
+            Regions_Common = {"", "Moskva"}
         End If
 
         ' NIDs are read from DownLoadDir, not from WorkDir.

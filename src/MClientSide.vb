@@ -187,8 +187,8 @@ Module MClientSide
 
         DataStructure.Cond_Logic0 = FMain.CBLogic0.Checked
         DataStructure.Cond_Logic1 = FMain.CBLogic1.Checked
-        DataStructure.Cond_Logic2 = FMain.CBLogic0.Checked
-        DataStructure.Cond_Logic3 = FMain.CBLogic0.Checked
+        DataStructure.Cond_Logic2 = FMain.CBLogic2.Checked
+        DataStructure.Cond_Logic3 = FMain.CBLogic3.Checked
         DataStructure.Cond_Logic_m1 = FMain.CBLogic_m1.Checked
         DataStructure.Cond_Logic_fz44 = FMain.CB_FZ44.Checked
         DataStructure.Cond_Logic_fz223 = FMain.CB_FZ223.Checked

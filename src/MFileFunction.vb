@@ -389,7 +389,7 @@ Module MFileFunction
         Dim fls = My.Computer.FileSystem.GetFiles(p, FileIO.SearchOption.SearchTopLevelOnly, "*.*")
         ' A 1-based position among the files. With an empty folder the loop never runs and the
         ' picture is left as it is.
-        Dim fn As Integer = CInt(fls.Count * Rnd() + 1)
+        Dim fn As Integer = Int(fls.Count * Rnd()) + 1
         Dim ln As Integer = 1
         For Each file In fls
             If ln = fn Then

@@ -319,7 +319,6 @@ Module MOtherFunct
         FMain.GB4.Text = If(filterType = 2, "УЧАСТНИК", "ЗАКАЗЧИК")
         FMain.L_addInfoNaim.Text = If(filterType = 0, "", GetShortORGOPF(org.ShortName))
         FMain.Button1.Enabled = filterType <> 0
-        GreedNeedToUpdate = True
     End Sub
 
     Sub AddIntToIntssArray(ByRef arr() As Long, value As String, flag As Boolean)
