@@ -181,7 +181,7 @@ Public Class FDetails
     Private Sub BsendMessage_Click(sender As Object, e As EventArgs) Handles BsendMessage.Click
         Dim subj As String = "Запрос к торговой процедуре Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum
         Dim text As String = "Уважаемый(ая) " + Analitics_Arrays(LID).Konkursi(KID).Contact.FirstName + " " + Analitics_Arrays(LID).Konkursi(KID).Contact.MiddleName + ", "
-        SendMailByDefClient(Analitics_Arrays(LID).Konkursi(KID).Contact.Email, subj, text, "")
+        SendMailByDefClient(TBContactMAIL.Text, subj, text, "")
     End Sub
     ''' <summary>
     ''' Each file is copied into the tender folder, overwriting any file of the same name. A failed
@@ -276,7 +276,7 @@ Public Class FDetails
         Dim Subj As String = "Котировочная заявка к запросу Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum
         Dim Text As String = "Уважаемый(ая) " + Analitics_Arrays(LID).Konkursi(KID).Contact.FirstName + " " + Analitics_Arrays(LID).Konkursi(KID).Contact.MiddleName + ", " +
         " направляем Вам на рассмотрение котровочную заявку по конкурсу с Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum & ", удостоверенную с помощью ЭЦП" + "'"
-        SendMailByDefClient(Analitics_Arrays(LID).Konkursi(KID).Contact.Email, Subj, Text, "")
+        SendMailByDefClient(TBContactMAIL.Text, Subj, Text, "")
     End Sub
     Private Sub BSave_Click(sender As Object, e As EventArgs)
         If Trim(TBNaim.Text) = "" Or Trim(TBZakazchik.Text) = "" Or Trim(TBSposobRazm.Text) = "" Or Trim(TBMestoPostavki.Text) = "" Then
@@ -293,7 +293,10 @@ Public Class FDetails
         Dim tmpKon As KonkursRec = Analitics_Arrays(LID).Konkursi(KID)
         Dim tmpResult As ResultRec = GetResult(Analitics_Arrays(LID), Analitics_Arrays(LID).Konkursi(KID))
         ' The first opening moves a tender from status 0 to 1, viewed.
-        If tmpKon.ManualStatus = 0 Then SetManualStatus(KID, LID, 1)
+        If tmpKon.ManualStatus = 0 Then
+            SetManualStatus(KID, LID, 1)
+            tmpKon.ManualStatus = 1
+        End If
         ' The raw notice and protocol file links are shown only for the demo_admin login.
         LLProtFile.Visible = (curUser.Login = "demo_admin")
         LLNotyfiFile.Visible = (curUser.Login = "demo_admin")

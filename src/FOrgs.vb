@@ -96,6 +96,9 @@ Public Class FOrgs
         TBZayavkaForm.Text = tmpres.Zayavki(comp_ind).applicationType
     End Sub
     Private Sub DGV_Orgs_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Orgs.CellContentClick
+        ' The clicked row decides the bidder: CellClick, which also sets comp_ind, may come later.
+        If e.RowIndex < 0 Then Exit Sub
+        comp_ind = CType(DGV_Orgs.Rows(e.RowIndex).Cells(0).Value, Integer)
         MPublicVars.TMP_ORG_INFO = MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(lid), MAnalitics.Analitics_Arrays(lid).Konkursi(kid)).Zayavki(comp_ind).org
         FOrgInfo.ShowDialog()
         If MDrawInGrid.AdditionalFilterType <> 0 Then Me.Hide()

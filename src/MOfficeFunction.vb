@@ -62,7 +62,13 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
     End Function
 
     Sub StartExcel()
+        Try
+            CurApp = New Microsoft.Office.Interop.Excel.Application
+            CurApp.Workbooks.Add()
+            CurApp.Visible = True
+        Catch ex As Exception
 
+        End Try
     End Sub
 
     Function StartWORD(kr As MPublicVars.KonkursRec) As Boolean
