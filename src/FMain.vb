@@ -284,6 +284,7 @@ Public Partial Class FMain
                 ' region is checked.
                 If UBound(ss) = 0 Then Exit Sub
                 LoadAllNewNoticeFromZakupkiGovRu(Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, ss, minDate, Now.Date, Fregion.CBRefreshFiles.Checked)
+                Thread_LoadNotificationsFromDownloadDir(ss, Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, minDate)
                 ' This spins on the UI thread until loading finishes. Timer1 and the grid do not
                 ' update in the meantime.
                 While LoadNotificationsFromDownloadDir_ISBUSY

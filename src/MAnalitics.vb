@@ -86,7 +86,9 @@ Module MAnalitics
                 Dim ii As IndexInfoRec() = LoadIndexFile(dirs(m), True, True)
                 Dim Ub = UBound(ii2)
                 ReDim Preserve ii2(Ub + UBound(ii))
-                ii.CopyTo(ii2, Ub)
+                ' Slot 0 of each folder's index is empty: its records 1..UBound follow the last one
+                ' gathered so far.
+                Array.Copy(ii, 1, ii2, Ub + 1, UBound(ii))
                 ii = Nothing
                 cnt += 1
                 ' Progress counts directories, not entries. With dcnt_ 10, startProgress 0 and
@@ -225,7 +227,11 @@ Module MAnalitics
             If mode = 3 Then
 
             Else
-
+                ' The finished set joins the data sets; Timer1 sees the new entry and rebuilds
+                ' the "Набор данных" menu.
+                Dim cnt As Integer = UBound(Analitics_Arrays) + 1
+                ReDim Preserve Analitics_Arrays(cnt)
+                Analitics_Arrays(cnt) = ar_konk
             End If
             ' Reached only when the run finishes; every terminate check leaves through Exit
             ' Function straight into Finally.
@@ -389,7 +395,7 @@ Module MAnalitics
                             ' Notices match on exact INN equality, unlike the substring match used
                             ' for protocols.
                             If II(m).INN = INNs(k) Then
-                                a_add_new_konkurs(ar, II(m).FileName, 2, -1)
+                                a_add_new_konkurs(ar, II(m).FileName, 0, -1)
                                 Exit For
                             End If
                         Next
@@ -402,7 +408,7 @@ Module MAnalitics
                             ' contains the index RN.
                             If InStr(ar.Protocols(i1).ReestrNum, II(m).RN) <> 0 Then
 
-                                Dim ikonk = a_add_new_konkurs(ar, II(m).FileName, 2, -1)
+                                Dim ikonk = a_add_new_konkurs(ar, II(m).FileName, 0, -1)
 
                                 Exit For
                             End If
@@ -723,10 +729,14 @@ Module MAnalitics
     ''' </summary>
     Public Sub InitAnaliticsArraysKonkursi(ByRef ar As Analitics_Data)
         ar.konkursCounter = 0
+        ReDim ar.Konkursi(0)
+        ReDim ar.RNs_k(0)
     End Sub
 
     Public Sub InitAnaliticsArraysProtocol(ByRef ar As Analitics_Data)
         ar.protocolsCounter = 0
+        ReDim ar.Protocols(0)
+        ReDim ar.RNs_p(0)
     End Sub
 
     Public Function GetMiddleDown(ByRef AR As Analitics_Data,

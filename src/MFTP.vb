@@ -98,6 +98,11 @@ Module MFTP
         Dim AllRegionList As String() = GetRegionForAllTheme()
         Try
             WF_Progress = 40
+            ' The notices of the current month for every theme region are fetched, then loaded into
+            ' the main list.
+            Dim fromDate As Date = New Date(Now.Year, Now.Month, 1)
+            LoadAllNewNoticeFromZakupkiGovRu(True, True, AllRegionList, fromDate, Now.Date, forceDownLoad)
+            Thread_LoadNotificationsFromDownloadDir(AllRegionList, True, True, fromDate)
             DLD_NotificationToAllThemeRegions_ = True
         Catch ex As Exception
 
@@ -340,9 +345,9 @@ Module MFTP
                 FTPHOST = "ftp://ftp.zakupki.gov.ru/fcs_regions/"
                 ftpLogin = "free"
                 ftpPass = "free"
-                FileDLDList = New FileDLDRec(0) {}
                 ' Regions is indexed from 1; element 0 is not read.
                 For j = 1 To UBound(Regions)
+                    FileDLDList = New FileDLDRec(0) {}
 
                     ' Four folders per region, in slots 1 to 4; slot 0 stays unused, like the
                     ' other lists here.

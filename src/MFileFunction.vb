@@ -227,9 +227,9 @@ Module MFileFunction
             Dim sst As String = Str.ReadToEnd
             Str.Close()
             sst = Trim(sst)
-            ' Blank lines are dropped before grouping, so they do not shift the triplets. Only
-            ' CRLF separates lines.
-            Dim eSST() As String = sst.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+            ' Blank lines are dropped before grouping, so they do not shift the triplets. CRLF or
+            ' LF (what SaveIndexFile's WriteLine gives off Windows) separates lines.
+            Dim eSST() As String = sst.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
             ' Each record is three non-empty lines, FN=, RN= and INN= in that order, as
             ' SaveIndexFile writes them. Six lines give UBound 5 and Int(5/3) = 1, so r gets slots
             ' 0..2, the two records land in r(1) and r(2), and r(0) stays empty.

@@ -1116,16 +1116,26 @@ Module MGetInfoFromFile
     End Function
 
     ''' <summary>
-    ''' The last entry of ResultData is taken as the current result. With no linked results, an
-    ''' empty record with only slot 0 is returned.
+    ''' The last entry of ResultData (sent by the server) is taken as the current result; records
+    ''' built from downloaded protocols have none and link them through ResultIndexes into
+    ''' ar.Protocols, where the last linked one is current. With no linked results, an empty record
+    ''' with only slot 0 is returned.
     ''' </summary>
     Public Function GetResult(ByRef ar As MAnalitics.Analitics_Data, ByRef krec As MPublicVars.KonkursRec) As MPublicVars.ResultRec
         GetResult = Nothing
         ReDim GetResult.Zayavki(0)
         If IsNothing(krec.ResultIndexes) Then Exit Function
-        Dim j As Integer = UBound(krec.ResultData)
-        If j < 1 Then Exit Function
-        GetResult = krec.ResultData(j)
+        If Not IsNothing(krec.ResultData) AndAlso UBound(krec.ResultData) > 0 Then
+            GetResult = krec.ResultData(UBound(krec.ResultData))
+        Else
+            Dim j As Integer = 0
+            For i = 0 To UBound(krec.ResultIndexes)
+                If krec.ResultIndexes(i) > 0 AndAlso Not IsNothing(ar.Protocols) AndAlso krec.ResultIndexes(i) <= UBound(ar.Protocols) Then j = krec.ResultIndexes(i)
+            Next
+            If j = 0 Then Exit Function
+            GetResult = ar.Protocols(j)
+        End If
+        If IsNothing(GetResult.Zayavki) Then ReDim GetResult.Zayavki(0)
 
         If UBound(GetResult.Zayavki) > 0 Then
             Dim f As Boolean = False

@@ -288,7 +288,10 @@ LABSTART:
             LoadNotificationsFromDownloadDir_ISBUSY = True
             InitAnaliticsArraysKonkursi(Analitics_Arrays(0))
             InitAnaliticsArraysProtocol(Analitics_Arrays(0))
+            LoadDataFromDownloadDir(0, THREAD_NP_LOAD_REGIONS, True, True, False, THREAD_NP_LOAD_FZ44, THREAD_NP_LOAD_FZ223, THREAD_NP_LOAD_FROMDATE)
             FixAnaliticsArraysKonkursi(Analitics_Arrays(0))
+            FixAnaliticsArraysProtocol(Analitics_Arrays(0))
+            CreateLinksNotifyWithProts(Analitics_Arrays(0))
             GreedNeedToUpdate = True
             LoadAllAnaliticsArray()
         Catch ex As Exception
