@@ -49,10 +49,11 @@ Module Server
     Sub LoadData(fileName As String)
         Dim root = JObject.Parse(File.ReadAllText(fileName, Encoding.UTF8))
         Dim shift As Integer = CInt((Date.Today - root.Value(Of Date)("BaseDate").Date).TotalDays)
-        For Each v In root("Tenders").Descendants().OfType(Of JValue)()
+        Dim tenders = CType(root("Tenders"), JArray)
+        For Each v In tenders.Descendants().OfType(Of JValue)()
             If v.Type = JTokenType.Date Then v.Value = CDate(v.Value).AddDays(shift)
         Next
-        For Each e As JObject In root("Tenders")
+        For Each e As JObject In tenders
             Entries.Add(e)
         Next
     End Sub
