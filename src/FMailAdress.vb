@@ -15,8 +15,8 @@ Public Class FMailAdress
 
         If MOtherFunct.isgoodEmail(strEmail) Then
             Beep()
-            saveClbToFile()
             CLBAdress.Items.Add(strEmail, True)
+            saveClbToFile()
             Button2.Enabled = CLBAdress.Items.Count > 0
             System.Threading.Thread.Sleep(200)
             TBNewEmail.Text = ""

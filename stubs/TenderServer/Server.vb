@@ -50,7 +50,7 @@ Module Server
         Dim root = JObject.Parse(File.ReadAllText(fileName, Encoding.UTF8))
         Dim shift As Integer = CInt((Date.Today - root.Value(Of Date)("BaseDate").Date).TotalDays)
         Dim tenders = CType(root("Tenders"), JArray)
-        For Each v In tenders.Descendants().OfType(Of JValue)()
+        For Each v In tenders.Descendants().OfType(Of JValue)().ToList()
             If v.Type = JTokenType.Date Then v.Value = CDate(v.Value).AddDays(shift)
         Next
         For Each e As JObject In tenders
