@@ -19,33 +19,56 @@ Module Helpers
         Directory.CreateDirectory(UserDir)
         If cfg IsNot Nothing Then File.WriteAllText(UserDir & "TenderMan.cfg", cfg)
         MPublicVars.WorkDir = UserDir
+        ' A main window left from an earlier test must not redraw (and reset flags) meanwhile.
+        TenderManClient.My.MyProject.Forms.FMain.Timer1.Enabled = False
     End Sub
 
     ''' <summary>
     ''' While body runs, every modal form that opens is handed to answer (which fills and closes
-    ''' it); returns the titles of those forms.
+    ''' it); returns the titles of those forms. A new watcher starts before each answer, so the
+    ''' dialogs that an answer opens are answered too.
     ''' </summary>
     Public Function WithDialogs(body As Action, answer As Action(Of Form)) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form).ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f.Text & "#" & f.GetHashCode) Then
-                                       seen.Add(f.Text & "#" & f.GetHashCode)
-                                       answer(f)
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+        Dim seen As New List(Of Form)
+        Dim titles As New List(Of String)
+        Dim timers As New List(Of System.Windows.Forms.Timer)
+        Dim watch As Action = Nothing
+        Dim failure As Exception = Nothing
+        watch = Sub()
+                    Dim t As New System.Windows.Forms.Timer With {.Interval = 150}
+                    timers.Add(t)
+                    AddHandler t.Tick, Sub()
+                                           Dim f = System.Windows.Forms.Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not seen.Contains(x))
+                                           If f Is Nothing Then Return
+                                           seen.Add(f)
+                                           titles.Add(f.Text)
+                                           t.Stop()
+                                           watch()
+                                           Try
+                                               answer(f)
+                                           Catch ex As Exception
+                                               If failure Is Nothing Then failure = ex
+                                               f.Close()
+                                           End Try
+                                       End Sub
+                    t.Start()
+                End Sub
+        watch()
         Try
             body()
         Finally
-            t.Stop()
+            timers.ForEach(Sub(t) t.Stop())
         End Try
-        Return seen.Select(Function(s) s.Split("#"c)(0)).ToList()
+        If failure IsNot Nothing Then Throw New Exception("A dialog's answer failed", failure)
+        Return titles
     End Function
 
     ''' <summary>A server on localhost that answers each connection with the next text.</summary>
+    Public Sub Press(f As Form, buttonText As String)
+        Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = buttonText)
+        If b Is Nothing Then f.Close() Else b.PerformClick()
+    End Sub
+
     Public Function AnswerServer(ParamArray answers() As String) As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()

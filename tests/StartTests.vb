@@ -6,6 +6,7 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartWritesDefaultThemeAndAsksForUserData()
         Dim port = AnswerServer("OK", "7")
+        TenderManClient.My.MyProject.Forms.FEditUser = Nothing
         FreshUser("[Common]" & vbCr & "ServerIP=localhost" & vbCr & "ServerPort=" & port & vbCr)
         Dim titles = WithDialogs(AddressOf MAction.action_start,
             Sub(f)

@@ -139,7 +139,12 @@ Module Server
         End SyncLock
     End Function
 
-    ' The tenders the query asks for, after an empty placeholder at index 0.
+    ' The tenders the query asks for, in file order, after an empty placeholder at index 0:
+    ' ZakazType 1 only with Cond_Logic_fz44 and 2 only with Cond_Logic_fz223; a Region among the
+    ' theme's ticked Regions (none ticked: any region); DatePublication within Cond_DateFrom ..
+    ' Cond_DateTo, whole days, unless Cond_Logic_AllTime; some ticked key phrase with all its words
+    ' in the text (none ticked: any); FindStr in the text; the customer's INN in WhiteList with
+    ' Cond_OnlyWhite and not in BlackList with Cond_IgnoreBlack; at most MaxCount when above 0.
     Function Matching(req As JObject) As JArray
         Dim res As New JArray(New JObject)
         Dim theme = TryCast(Field(req, "CurrentTheme"), JObject)

@@ -28,6 +28,12 @@ for folder, subfolders, files in os.walk(TREE):
                     z.writestr(fill(f), fill(src.read()))
     else:
         os.makedirs(os.path.join(ROOT, fill(rel)), exist_ok=True)
+# Every region gets all the folders the client lists, empty where the templates have no archive.
+for law, folders in (("fcs_regions", ("notifications/currMonth", "protocols/currMonth")),
+                     ("out/published", ("purchaseNotice/daily", "purchaseProtocol/daily"))):
+    for region in os.listdir(os.path.join(ROOT, law)):
+        for f in folders:
+            os.makedirs(os.path.join(ROOT, law, region, f), exist_ok=True)
 
 
 class Handler(FTPHandler):
