@@ -20,7 +20,9 @@ Public Partial Class FMain
         enableClose = False
         curRow = -1
         Set_menu_enabled_Item()
-        MAction.action_start()
+        ' Started once Shown has returned: action_start hides and shows this window, which inside its
+        ' own Shown leaves the main menu unpainted and dead under Mono.
+        BeginInvoke(New MethodInvoker(AddressOf MAction.action_start))
     End Sub
 
     Private Sub DGVKonkursi_CellDoubleClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DGVKonkursi.CellDoubleClick
