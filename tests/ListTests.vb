@@ -1,7 +1,10 @@
+Imports System.Reflection
 Imports TenderManClient.My
 
 ''' <summary>
-''' The main window's tender list from the tender server stand-in (started by test.sh on port 2410).
+''' The main window's tender list from the tender server stand-in (started by test.sh on port 2410):
+''' the filters sent to the server, the local status filters, themes, statuses, customer lists and
+''' the tray.
 ''' </summary>
 <Collection("UI")>
 Public Class ListTests
@@ -11,27 +14,142 @@ Public Class ListTests
                   "[UserData]" & vbCr & "Fam=Иванов" & vbCr & "Nam=Иван" & vbCr & "UserEMail=ivanov@example.org" & vbCr & "UserID=u1" & vbCr)
         File.WriteAllLines(UserDir & "Regions.info", {"Moskva", "Moskovskaja_obl", "Sankt-Peterburg", "Tatarstan_Resp", "Sverdlovskaja_obl"})
         MPublicVars.Konkurses = Nothing
-        MAction.firstRun = True
+        MPublicVars.AnaliticsArrayIndexToShow = 0
+        MDrawInGrid.AdditionalFilterType = 0
         Dim fm = MyProject.Forms.FMain
+        ' The first showing starts the program from Shown; a window left by an earlier test starts
+        ' it again directly.
+        Dim started = fm.IsHandleCreated
         fm.Show()
+        If started Then MAction.action_start()
         WaitForList(fm)
         Return fm
     End Function
 
-    Friend Shared Sub WaitForList(fm As FMain)
+    ''' <summary>Runs a change (none: the start) and waits until the grid shows its result.</summary>
+    Friend Shared Sub WaitForList(fm As FMain, Optional change As Action = Nothing)
+        If change IsNot Nothing Then change()
         Dim until = Now.AddSeconds(15)
         Do
             System.Windows.Forms.Application.DoEvents()
             Threading.Thread.Sleep(20)
-        Loop Until (MClientSide.RequestBuffer.Loaded AndAlso Not MDrawInGrid.GreedNeedToUpdate AndAlso Not fm.PictureBox1.Visible) OrElse Now > until
+        Loop Until (MClientSide.RequestBuffer.Loaded AndAlso Not MDrawInGrid.GreedNeedToUpdate AndAlso Not MDrawInGrid.RenewGreedStatus AndAlso Not fm.PictureBox1.Visible) OrElse Now > until
+    End Sub
+
+    Friend Shared Function Shown(fm As FMain) As List(Of KonkursRec)
+        Return fm.DGVKonkursi.Rows.Cast(Of DataGridViewRow).Select(Function(r) MAnalitics.Analitics_Arrays(0).Konkursi(CInt(r.Cells(0).Value))).ToList()
+    End Function
+
+    Friend Shared Function RowOf(fm As FMain, rn As String) As Integer
+        Dim i = Shown(fm).FindIndex(Function(k) k.ReestrNum = rn)
+        fm.curRow = i
+        fm.DGVKonkursi.ClearSelection()
+        fm.DGVKonkursi.Rows(i).Selected = True
+        fm.Set_menu_enabled_Item()
+        Return i
+    End Function
+
+    Private Shared Sub Handler(fm As FMain, name As String, e As EventArgs)
+        GetType(FMain).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fm, {fm, e})
     End Sub
 
     <Fact>
     Public Sub AfterStartTheThemesTendersFillTheGrid()
         Dim fm = StartWithServer()
-        Console.WriteLine(String.Join("|", fm.MenuStrip1.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text & ":" & i.Visible & ":" & i.Available & ":" & i.Bounds.ToString)))
-        Console.WriteLine(fm.MenuStrip1.Visible & " " & fm.MenuStrip1.Bounds.ToString & " " & fm.Bounds.ToString)
         Assert.Equal(7, fm.DGVKonkursi.Rows.Count)
-        Assert.Contains("[Тема: По умолчанию]", fm.Text)
+        ' The title follows on the next tick of the one-second timer.
+        Dim until = Now.AddSeconds(1.5)
+        Do : System.Windows.Forms.Application.DoEvents() : Loop Until Now > until
+        Assert.EndsWith("[Тема: По умолчанию]  отобрано:  7", fm.Text)
+        Dim rows = fm.DGVKonkursi.Rows.Cast(Of DataGridViewRow).ToList()
+        Dim colour = Function(rn As String) rows(Shown(fm).FindIndex(Function(k) k.ReestrNum = rn)).DefaultCellStyle.BackColor
+        Assert.Equal(MPublicVars.GridBackColors(1), colour("0373100000126000012"))
+        Assert.Equal(MPublicVars.GridBackColors(2), colour("32612345678"))
+        Assert.Equal(MPublicVars.GridBackColors(0), colour("0373100000126000013"))
+        Assert.Equal("Поставка компьютеров и оргтехники (2 лота)", rows(0).Cells(3).Value)
+    End Sub
+
+    <Fact>
+    Public Sub ServerFiltersChangeTheRows()
+        Dim fm = StartWithServer()
+        WaitForList(fm, Sub() fm.CB_FZ223.Checked = False)
+        Assert.Equal(4, fm.DGVKonkursi.Rows.Count)
+        Assert.All(Shown(fm), Sub(k) Assert.Equal(1, k.ZakazType))
+        WaitForList(fm, Sub() fm.CB_FZ223.Checked = True)
+        WaitForList(fm, Sub() fm.CBAllTime.Checked = True)
+        Assert.Equal(9, fm.DGVKonkursi.Rows.Count)
+        WaitForList(fm, Sub() fm.CBAllTime.Checked = False)
+        WaitForList(fm, Sub() fm.DTPFilterFrom.Value = Now.Date.AddDays(-10))
+        Assert.Equal(8, fm.DGVKonkursi.Rows.Count)
+        fm.TBFindText.Text = "кровли"
+        WaitForList(fm, Sub() Handler(fm, "TBFindText_KeyPress", New KeyPressEventArgs(ChrW(13))))
+        Assert.Equal(1, fm.DGVKonkursi.Rows.Count)
+        Assert.Contains("кровли", Shown(fm)(0).purchaseObjectInfo)
+        fm.TBFindText.Text = ""
+        MPublicVars.WAB = {New AtomRec, New AtomRec With {.Name = "7701990016", .Code = "True"}, New AtomRec With {.Name = "7712990025", .Code = "False"}}
+        WaitForList(fm, Sub() fm.CB_Only_White.Checked = True)
+        Assert.All(Shown(fm), Sub(k) Assert.Equal("7701990016", k.customer.inn))
+        WaitForList(fm, Sub() fm.CB_Only_White.Checked = False)
+        WaitForList(fm, Sub() fm.CB_Ignore_Black.Checked = True)
+        Assert.DoesNotContain(Shown(fm), Function(k) k.customer.inn = "7712990025")
+    End Sub
+
+    <Fact>
+    Public Sub StatusesAreSavedShownFilteredAndKeptAcrossAReload()
+        Dim fm = StartWithServer()
+        RowOf(fm, "0373100000126000012")
+        WaitForList(fm, Sub() fm.ИзбранноеToolStripMenuItem.PerformClick())
+        RowOf(fm, "32612345678")
+        WaitForList(fm, Sub() Handler(fm, "DGVKonkursi_KeyDown", New KeyEventArgs(Keys.Delete)))
+        Assert.Contains("ManualStatus=2", File.ReadAllText(UserDir & "0373100000126000012/konkurs.info"))
+        Assert.Equal(MPublicVars.GridForeColors(0), fm.DGVKonkursi.Rows(RowOf(fm, "32612345678")).DefaultCellStyle.ForeColor)
+        WaitForList(fm, Sub() fm.CBLogic0.Checked = False)
+        Assert.Equal({2, -1}, Shown(fm).Select(Function(k) k.ManualStatus).OrderByDescending(Function(s) s))
+        WaitForList(fm, Sub() fm.M_Refresh.PerformClick())
+        Assert.Equal(2, fm.DGVKonkursi.Rows.Count)
+        Assert.Equal(MPublicVars.GridForeColors(3), fm.DGVKonkursi.Rows(RowOf(fm, "0373100000126000012")).DefaultCellStyle.ForeColor)
+    End Sub
+
+    <Fact>
+    Public Sub CustomerListsAndTheCustomerAndWinnerFilters()
+        Dim fm = StartWithServer("[FilterData]" & vbCr & "Logic_0_Checked=True" & vbCr)
+        RowOf(fm, "0373100000126000012")
+        fm.M_WAB_ToWhite.PerformClick()
+        fm.M_Wrong.PerformClick()
+        Assert.Equal("7701990016" & vbTab & "True", File.ReadAllText(UserDir & "WB.info").Trim())
+        Assert.Equal("7701990016" & vbTab & "False", File.ReadAllText(UserDir & "RW.info").Trim())
+        RowOf(fm, "0373100000126000012")
+        Assert.True(fm.M_WAB_ToWhite.Checked)
+        fm.M_WAB_ToWhite.PerformClick()
+        Assert.Equal("", File.ReadAllText(UserDir & "WB.info").Trim())
+        WaitForList(fm, Sub() fm.СоздатьВыборкуИзЗагруженныхToolStripMenuItem.PerformClick())
+        Assert.True(fm.GB4.Visible)
+        Assert.Equal("ЗАКАЗЧИК", fm.GB4.Text)
+        Assert.All(Shown(fm), Sub(k) Assert.Equal("7701990016", k.customer.inn))
+        Assert.True(fm.DGVKonkursi.Rows(0).DefaultCellStyle.Font.Strikeout)
+        WaitForList(fm, Sub() fm.Button1.PerformClick())
+        Assert.Equal(7, fm.DGVKonkursi.Rows.Count)
+        RowOf(fm, "0373100000126000013")
+        WaitForList(fm, Sub() fm.M_SuppliersForAll_Loaded.PerformClick())
+        Assert.Equal("УЧАСТНИК", fm.GB4.Text)
+        Assert.Equal({"0373100000126000013"}, Shown(fm).Select(Function(k) k.ReestrNum))
+    End Sub
+
+    <Fact>
+    Public Sub ThemeMenuSwitchesTheThemeAndTheTrayHidesAndShowsTheWindow()
+        Dim fm = StartWithServer()
+        ReDim Preserve MPublicVars.Konkurses(1)
+        MPublicVars.Konkurses(1) = New ThemesRec With {.name = "Кровля", .enable = True,
+            .keys = {New AtomRec, New AtomRec With {.Name = "ремонт кровли", .Code = "True"}},
+            .Regions = MPublicVars.Regions_Common.Select(Function(r) New AtomRec With {.Name = r, .Code = "True"}).ToArray()}
+        MOtherFunct.CreateThemeMenu(0)
+        WaitForList(fm, Sub() fm.MThemes.DropDownItems(1).PerformClick())
+        Assert.Equal(1, MPublicVars.CurrenThemeID)
+        Assert.All(Shown(fm), Sub(k) Assert.Contains("кровл", k.purchaseObjectInfo.ToLower))
+        Assert.Contains("[Тема: Кровля]", fm.Text)
+        fm.Close()
+        Assert.False(fm.Visible)
+        fm.ПоказатьОкноToolStripMenuItem.PerformClick()
+        Assert.True(fm.Visible)
     End Sub
 End Class
