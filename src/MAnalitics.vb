@@ -267,7 +267,7 @@ Module MAnalitics
             For m = 1 To UBound(II)
                 If ChechForNeededEntry(II(m).FileName, False, True) Then
                     If AddMode = 1 Then
-                        Dim RN As Long = Val(II(m).RN)
+                        Dim RN As Long = ValLong(II(m).RN)
 
                         Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
                         If prot_id > 0 Then
@@ -302,7 +302,7 @@ Module MAnalitics
                                                                      False)
                             ' In this mode the RN comes from the string GetProtocolInfo returns,
                             ' not from the index entry as in AddMode 1.
-                            Dim RN As Long = Val(s)
+                            Dim RN As Long = ValLong(s)
                             MFTP.AddNewProtocol(ar, PREC, RN)
                         End If
                     End If
@@ -330,7 +330,7 @@ Module MAnalitics
         'addmode=1 - Customer
         'addmode=2 - Supplier
         If addmode = 1 Then
-            Dim RN As Long = Val(II.RN)
+            Dim RN As Long = ValLong(II.RN)
             Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
             If prot_id > 0 Then
                 Dim PREC As New ResultRec
@@ -444,7 +444,7 @@ Module MAnalitics
                     ' An empty ResultIndexes keeps later loops over it from meeting Nothing.
                     ReDim krec.ResultIndexes(0)
                 End If
-                Dim rn As Long = Val(krec.ReestrNum)
+                Dim rn As Long = ValLong(krec.ReestrNum)
                 For ikonkurs = 1 To UBound(ar.Konkursi)
                     ' A repeated registry number replaces the stored record only when the stored
                     ' notice file name compares less than or equal, as a string, to the new one.

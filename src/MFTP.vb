@@ -88,7 +88,7 @@ Module MFTP
         Finally
             ' Runs in Finally, so "Moskva" is also returned when no theme has a region or when the
             ' loop throws.
-            If UBound(GetRegionForAllTheme_) = 0 Then GetRegionForAllTheme_ = New String() {"Moskva"}
+            If UBound(GetRegionForAllTheme_) = 0 Then GetRegionForAllTheme_ = New String() {"", "Moskva"}
         End Try
         Return GetRegionForAllTheme_
     End Function
@@ -618,8 +618,8 @@ Module MFTP
 
                 If ChechForNeededEntry(foundFile, False, True) Then
                     Dim resultrec_ As ResultRec = New ResultRec()
-                    ' Val gives 0 for a non-numeric result, so such protocols are not added.
-                    Dim rn As Long = Val(GetProtocolInfo(resultrec_, zt, foundFile, "", False))
+                    ' ValLong gives 0 for a non-numeric result, so such protocols are not added.
+                    Dim rn As Long = ValLong(GetProtocolInfo(resultrec_, zt, foundFile, "", False))
 
                     If rn > 0 Then AddNewProtocol(AR, resultrec_, rn)
                     System.Threading.Thread.Sleep(0)

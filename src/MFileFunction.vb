@@ -333,7 +333,7 @@ Module MFileFunction
                 dd = Mid(dd, 1, Len(dd) - 1)
             End If
             For i = Len(dd) - 1 To 1 Step -1
-                If Mid(dd, i, 1) = "\" Then
+                If Mid(dd, i, 1) = "\" Or Mid(dd, i, 1) = "/" Then
                     GetRigthPathPart = Mid(dd, i + 1)
                     Exit Function
                 End If
@@ -364,7 +364,7 @@ Module MFileFunction
             Dim i As Integer
             For i = dir.Length To 1 Step -1
                 c = Mid(dir, i, 1)
-                If c = "\" Then Exit For
+                If c = "\" Or c = "/" Then Exit For
                 cc = c & cc
             Next
             ' Only a last segment of exactly seven characters shaped like yyyy-MM counts. A

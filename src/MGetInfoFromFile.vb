@@ -750,7 +750,9 @@ Module MGetInfoFromFile
 
             If zakaztype < 1 Then zakaztype = getzakaztype(s)
             If zakaztype = 1 Then
-
+                rr.TmpProtFileFullName = ProtocolFileName
+                rr.ReestrNum = GetProtocolInfo44(rr, "", s)
+                GetProtocolInfo = rr.ReestrNum
             Else
                 rr.TmpProtFileFullName = ProtocolFileName
                 rr.ReestrNum = MOtherFunct.getFrazaInStr(s, New String() {"ns2:registrationNumber"})
@@ -834,7 +836,7 @@ Module MGetInfoFromFile
         ReDim rr.Zayavki(UBound(sss))
         For j = 1 To UBound(sss)
             Try
-                rr.Zayavki(j).Price = MOtherFunct.getFrazaInStr(sss(j), New String() {"price"})
+                rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(sss(j), New String() {"price"}))
             Catch ex As Exception
 
             End Try
@@ -1227,7 +1229,7 @@ Module MGetInfoFromFile
             End If
             ' The lookup key is the numeric value of the leading digits of the registration
             ' number.
-            Dim RNs_k As Long = Val(KR.ReestrNum)
+            Dim RNs_k As Long = ValLong(KR.ReestrNum)
 
 
             If UpdateRec Then

@@ -236,6 +236,16 @@ Module MOtherFunct
         Return value.ToString("N", nfi)
     End Function
 
+    ''' <summary>
+    ''' The leading number of a registry number, as Val reads it but exact: Val goes through a
+    ''' Double, which merges 19-digit numbers such as 0173200001425000011 and …012. 0 when none.
+    ''' </summary>
+    Function ValLong(s As String) As Long
+        Dim n As Long
+        Long.TryParse(Regex.Match(If(s, "").Replace(" ", ""), "^\d+").Value, n)
+        Return n
+    End Function
+
     Function ReplaceSimb(s As String, oldChar As Char, newChar As Char) As String
         If s Is Nothing Then Return ""
         Return s.Replace(oldChar, newChar)
