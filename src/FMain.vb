@@ -19,6 +19,7 @@ Public Partial Class FMain
         ' must set enableClose after this.
         enableClose = False
         curRow = -1
+        AddHandler Application.Idle, AddressOf EnableFormsLeftByDialogs
         Set_menu_enabled_Item()
         ' Started once Shown has returned: action_start hides and shows this window, which inside its
         ' own Shown leaves the main menu unpainted and dead under Mono.

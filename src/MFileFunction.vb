@@ -371,10 +371,10 @@ Module MFileFunction
             ' trailing backslash makes the segment empty.
             If cc.Length = 7 Then
                 If Mid(cc, 5, 1) = "-" Then
-                    ' The first day of the folder's month is compared. If f_date is the 15th of a
-                    ' month, that month's own folder is out of range. A non-numeric name throws in
-                    ' CDate and gives False.
-                    DirInLoadRange = CDate("01." & Mid(cc, 6, 2) & "." & Mid(cc, 1, 4)).Date >= f_date.Date
+                    ' Months are compared: a folder holds its whole month, so with f_date the 15th
+                    ' that month's own folder is in range. A non-numeric name throws in CDate and
+                    ' gives False.
+                    DirInLoadRange = CDate("01." & Mid(cc, 6, 2) & "." & Mid(cc, 1, 4)).Date >= f_date.Date.AddDays(1 - f_date.Day)
                 End If
             End If
         Catch ex As Exception

@@ -370,6 +370,9 @@ Module MOtherFunct
         Dim area As Rectangle = If(FMain.Visible, FMain.Bounds, Screen.PrimaryScreen.WorkingArea)
         WF_X = area.Left + area.Width \ 2 - FWait.Width \ 2
         WF_Y = area.Top + area.Height \ 2 - FWait.Height \ 2
+        ' Reset here, not on the window's thread: work that ends before that thread starts has
+        ' already set 100, which must still close the window.
+        WF_Progress = 0
         MThread.Thread_ShowWaitForm()
     End Sub
 
@@ -412,6 +415,20 @@ Module MOtherFunct
         Else
             lbl.ForeColor = Color.Green
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Application.Idle: under Mono a dialog disables the other open forms and enables them again
+    ''' only when it is closed, but the dialogs here end with Hide. Once no shown form is enabled,
+    ''' the shown dialogs (or, with none, the main window) are enabled again.
+    ''' </summary>
+    Sub EnableFormsLeftByDialogs(sender As Object, e As EventArgs)
+        Dim shown = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList()
+        If shown.Count = 0 OrElse shown.Any(Function(f) f.Enabled) Then Exit Sub
+        Dim dialogs = shown.Where(Function(f) f.Modal).ToList()
+        For Each f In If(dialogs.Count > 0, dialogs, shown)
+            f.Enabled = True
+        Next
     End Sub
 
     Sub SetCheckBoxsesItemsEnabled(clb As CheckedListBox, isChecked As Boolean)

@@ -128,10 +128,11 @@ Module MThread
         FWait.Mode = WF_WaitMode
         FWait.Left = 1000
         WF_Terminate = False
-        WF_Progress = 0
         FWait.Left = WF_X
         FWait.Top = WF_Y
-        FWait.ShowDialog()
+        ' Its own message loop, as a dialog on another thread is on Windows: under Mono ShowDialog
+        ' also disables the main window, and from this thread it stays disabled afterwards.
+        Application.Run(FWait)
     End Sub
 #End Region
 #Region "Работа с конкурсами в советме"
