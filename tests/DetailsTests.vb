@@ -1,0 +1,138 @@
+Imports System.Reflection
+Imports TenderManClient.My
+
+''' <summary>
+''' The tender details dialog (FDetails) opened from the main grid, and the dialogs it opens; what
+''' the shell stand-ins (browser, explorer, mailto) and the site stand-in recorded.
+''' </summary>
+<Collection("UI")>
+Public Class DetailsTests
+    Private Const ShellLog As String = "/tmp/tenderman-shell.log"
+
+    ''' <summary>Opens a tender's details as a double-click does; answer gets each dialog.</summary>
+    Private Shared Sub OpenDetails(fm As FMain, rn As String, answer As Action(Of Form))
+        Dim row = ListTests.RowOf(fm, rn)
+        WithDialogs(Sub() fm.show_details(CInt(fm.DGVKonkursi.Rows(row).Cells(0).Value)), answer)
+    End Sub
+
+    Private Shared Sub Click(f As Form, handler As String)
+        Dim m = f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public)
+        m.Invoke(f, {f, New LinkLabelLinkClickedEventArgs(Nothing)})
+    End Sub
+
+    Private Shared Function Recorded(action As Action) As String
+        Dim before = If(File.Exists(ShellLog), File.ReadAllText(ShellLog).Length, 0)
+        action()
+        Threading.Thread.Sleep(300)
+        Return File.ReadAllText(ShellLog).Substring(before)
+    End Function
+
+    <Fact>
+    Public Sub DetailsShowTheTenderMarkItViewedAndKeepWhatIsTyped()
+        Dim fm = ListTests.StartWithServer()
+        OpenDetails(fm, "0373100000126000013",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                Assert.Equal("Сведения о заказе [Статус: Просмотрено]", d.Text)
+                Assert.Contains("Р/Н: 0373100000126000013", d.TBSposobRazm.Text)
+                Assert.Equal("1 250 000.00", d.TBMaxPrice.Text)
+                Assert.Equal("Участники (3)", d.BUchastniki.Text)
+                d.TBResult.Text = "0"
+                Assert.Equal("--", d.TBDown.Text)
+                Assert.Equal(Drawing.Color.LightPink, d.TBResult.BackColor)
+                d.TBOurPrice.Text = "1000000"
+                Assert.Equal("20", d.TBOurDown.Text)
+                d.TBComment.Text = "Готовим заявку"
+                d.Close()
+            End Sub)
+        Dim info = File.ReadAllText(UserDir & "0373100000126000013/konkurs.info", Text.Encoding.GetEncoding(1251))
+        Assert.Contains("ManualStatus=1", info)
+        Assert.Contains("Comment=Готовим заявку", info)
+        OpenDetails(fm, "0373100000126000013",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                Assert.Equal("Готовим заявку", d.TBComment.Text)
+                Assert.Equal("1000000", d.TBOurPrice.Text)
+                d.BSetIzbrano.PerformClick()
+            End Sub)
+        Assert.Contains("ManualStatus=2", File.ReadAllText(UserDir & "0373100000126000013/konkurs.info"))
+    End Sub
+
+    <Fact>
+    Public Sub LinksAndMailReachTheStandIns()
+        Dim fm = ListTests.StartWithServer()
+        OpenDetails(fm, "32612345678",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                Assert.Contains("browser" & vbTab & "https://zakupki.gov.ru/223/purchase/public/purchase/info/common-info.html?regNumber=32612345678",
+                                Recorded(Sub() Click(d, "LinkLabel1_LinkClicked")))
+                Assert.Contains("explorer" & vbTab, Recorded(Sub() d.MOpenFolder.PerformClick()))
+                d.TBContactMAIL.Text = "zakupki@customer.example"
+                Assert.Contains("shellexecute" & vbTab & "mailto:zakupki@customer.example", Recorded(Sub() d.BsendMessage.PerformClick()))
+                d.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ParticipantsCustomerRequirementsAndLotsOpen()
+        Dim fm = ListTests.StartWithServer()
+        Dim seen As New List(Of String)
+        OpenDetails(fm, "0373100000126000013",
+            Sub(f)
+                seen.Add(f.Name)
+                Select Case f.Name
+                    Case "FDetails"
+                        Dim d = CType(f, FDetails)
+                        d.BUchastniki.PerformClick()
+                        d.BShowZakazchik.PerformClick()
+                        d.BRecvirenments.PerformClick()
+                        d.Close()
+                    Case "FOrgs"
+                        Dim o = CType(f, FOrgs)
+                        Assert.Equal(3, o.DGV_Orgs.Rows.Count)
+                        o.Close()
+                    Case "FOrgInfo"
+                        Assert.Contains("7701990016", String.Join("|", f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Append(c)).Select(Function(c) c.Text)))
+                        f.Close()
+                    Case Else
+                        f.Close()
+                End Select
+            End Sub)
+        Assert.Equal({"FDetails", "FOrgs", "FOrgInfo", "Frecvirenments"}, seen)
+        OpenDetails(fm, "0373100000126000012",
+            Sub(f)
+                seen.Add(f.Name)
+                If TypeOf f Is FDetails Then
+                    Dim d = CType(f, FDetails)
+                    Assert.Equal("Показать лоты (1)", d.BShowLotsForm.Text)
+                    d.BShowLotsForm.PerformClick()
+                    d.Close()
+                Else
+                    f.Close()
+                End If
+            End Sub)
+        Assert.Contains("FLotView", seen)
+    End Sub
+
+    <Fact>
+    Public Sub AttachmentsDownloadAndTheQuotationWizardStartsWord()
+        Dim fm = ListTests.StartWithServer()
+        OpenDetails(fm, "0373100000126000012",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                d.TBOurPrice.Text = "11800"
+                d.MDownLoadFilesFromInet.PerformClick()
+                Dim until = Now.AddSeconds(10)
+                Do : System.Windows.Forms.Application.DoEvents() : Loop Until Directory.GetFiles(UserDir & "0373100000126000012").Any(Function(p) Not p.EndsWith(".info")) OrElse Now > until
+                d.MStartMasterKotirovka.PerformClick()
+                d.MStartFastTer.PerformClick()
+                d.Close()
+            End Sub)
+        Assert.NotEmpty(Directory.GetFiles(UserDir & "0373100000126000012").Where(Function(p) Not p.EndsWith(".info")))
+        Dim ext = File.ReadAllText("/tmp/tenderman-kotirovka/External.dat", Text.Encoding.GetEncoding(1251))
+        Assert.Contains("Реестровый номер=0373100000126000012", ext)
+        Assert.Contains("Сумма НДС= в том числе НДС 18%: 1800", ext)
+        Assert.True(MOfficeFunction.WordApp.Visible)
+        Assert.True(MOfficeFunction.CurApp.Visible)
+    End Sub
+End Class
