@@ -6,7 +6,7 @@ cd "$(dirname "$0")"
 source stubs/env.sh
 dotnet build tests/TenderManClient.Tests.vbproj -nologo -v q || exit 1
 cd tests/bin/Debug/net48
-mono xunit.console.exe TenderManClient.Tests.dll -parallel none -noshadow | tee /tmp/tenderman-tests.log
+mono xunit.console.exe TenderManClient.Tests.dll -parallel none -noshadow -noappdomain | tee /tmp/tenderman-tests.log
 summary=$(grep -a "Total:" /tmp/tenderman-tests.log | tail -1)
 num() { echo "$summary" | sed -nE "s/.*$1: ([0-9]+).*/\1/p"; }
 total=$(num Total); failed=$(( $(num Failed) + $(num Errors) )); skipped=$(num Skipped)

@@ -17,7 +17,7 @@ Module Helpers
     Public Sub FreshUser(Optional cfg As String = Nothing)
         If Directory.Exists(UserDir) Then Directory.Delete(UserDir, True)
         Directory.CreateDirectory(UserDir)
-        If cfg IsNot Nothing Then File.WriteAllText(UserDir & "TenderMan.cfg", cfg)
+        If cfg IsNot Nothing Then File.WriteAllText(UserDir & "TenderMan.cfg", cfg, Text.Encoding.GetEncoding(1251))
         MPublicVars.WorkDir = UserDir
         ' A main window left from an earlier test must not redraw (and reset flags) meanwhile.
         TenderManClient.My.MyProject.Forms.FMain.Timer1.Enabled = False

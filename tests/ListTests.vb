@@ -17,6 +17,13 @@ Public Class ListTests
         MPublicVars.AnaliticsArrayIndexToShow = 0
         MDrawInGrid.AdditionalFilterType = 0
         Dim fm = MyProject.Forms.FMain
+        ' The window is reused between tests: its filters go back to the designer's state.
+        MPublicVars.StartAction = True
+        For Each cb In {fm.CBLogic0, fm.CBLogic1, fm.CBLogic2, fm.CBLogic3, fm.CBLogic_m1, fm.CB_FZ44, fm.CB_FZ223}
+            cb.Checked = True
+        Next
+        fm.CBAllTime.Checked = False : fm.CB_Only_White.Checked = False : fm.CB_Ignore_Black.Checked = False
+        fm.TBFindText.Text = ""
         ' The first showing starts the program from Shown; a window left by an earlier test starts
         ' it again directly.
         Dim started = fm.IsHandleCreated

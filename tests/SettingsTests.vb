@@ -119,7 +119,9 @@ Public Class SettingsTests
                 about = String.Join("|", f.Controls.OfType(Of Label).Select(Function(l) l.Text))
                 f.Close()
             End Sub)
-        Assert.Contains("TenderManClient", about)
-        Assert.Contains("Версия 1.0.0", about)
+        ' My.Application.Info describes the program that runs: here the test runner.
+        Dim info = New Microsoft.VisualBasic.ApplicationServices.AssemblyInfo(Reflection.Assembly.GetEntryAssembly())
+        Assert.Contains(info.Title, about)
+        Assert.Contains("Версия " & info.Version.ToString, about)
     End Sub
 End Class
