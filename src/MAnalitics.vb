@@ -599,6 +599,8 @@ Module MAnalitics
                 Dim ak As Analitics_Data
                 InitAnaliticsArraysKonkursi(ak)
                 InitAnaliticsArraysProtocol(ak)
+                ' A saved set holds the notices of both laws: 44-FZ "Notifi" and 223-FZ "Notice" files.
+                MFTP.downloadInfoFromNotification(ak, D1, 1, -1, False)
                 MFTP.downloadInfoFromNotification(ak, D1, 2, -1, False)
                 FixAnaliticsArraysKonkursi(ak)
 

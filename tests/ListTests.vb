@@ -38,13 +38,15 @@ Public Class ListTests
         If change IsNot Nothing Then change()
         Dim until = Now.AddSeconds(15)
         Do
+            ' A message loop going idle, as the program's own loop does between events.
             System.Windows.Forms.Application.DoEvents()
+            System.Windows.Forms.Application.RaiseIdle(EventArgs.Empty)
             Threading.Thread.Sleep(20)
         Loop Until (MClientSide.RequestBuffer.Loaded AndAlso Not MDrawInGrid.GreedNeedToUpdate AndAlso Not MDrawInGrid.RenewGreedStatus AndAlso Not fm.PictureBox1.Visible) OrElse Now > until
     End Sub
 
     Friend Shared Function Shown(fm As FMain) As List(Of KonkursRec)
-        Return fm.DGVKonkursi.Rows.Cast(Of DataGridViewRow).Select(Function(r) MAnalitics.Analitics_Arrays(0).Konkursi(CInt(r.Cells(0).Value))).ToList()
+        Return fm.DGVKonkursi.Rows.Cast(Of DataGridViewRow).Select(Function(r) MAnalitics.Analitics_Arrays(MPublicVars.AnaliticsArrayIndexToShow).Konkursi(CInt(r.Cells(0).Value))).ToList()
     End Function
 
     Friend Shared Function RowOf(fm As FMain, rn As String) As Integer

@@ -1,0 +1,103 @@
+Imports TenderManClient.My
+
+''' <summary>
+''' Analytics data sets built from the downloaded archive (the FTP stand-in's sample notices and
+''' protocols): by customer, by winner, by INN; the "Набор данных" menu, saving, reloading and
+''' deleting a set.
+''' </summary>
+<Collection("UI")>
+Public Class AnalyticsTests
+    ''' <summary>Starts against the stand-ins and loads the theme regions' archive into the list.</summary>
+    Private Shared Function StartWithArchive() As FMain
+        Dim fm = ListTests.StartWithServer()
+        WithDialogs(Sub() fm.MRefreshInfo.PerformClick(), Sub(f) Return)
+        DownloadTests.WaitForLoad(fm)
+        Return fm
+    End Function
+
+    ''' <summary>Waits until the queued set is built and the menu lists it; returns its index.</summary>
+    Private Shared Function WaitForSet(fm As FMain) As Integer
+        Dim until = Now.AddSeconds(20)
+        Do
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop Until (UBound(MAnalitics.Analitics_Buffer) = 0 AndAlso Not MAnalitics.Analitics_In_Progress.Enabled AndAlso
+                    fm.MList.DropDownItems.ContainsKey("MAnalitics" & UBound(MAnalitics.Analitics_Arrays))) OrElse Now > until
+        Dim k = UBound(MAnalitics.Analitics_Arrays)
+        ListTests.WaitForList(fm, Sub() fm.MList.DropDownItems("MAnalitics" & k).PerformClick())
+        Return k
+    End Function
+
+    Private Shared Function Numbers(fm As FMain) As String()
+        Return ListTests.Shown(fm).Select(Function(k) k.ReestrNum).OrderBy(Function(n) n).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub CustomerSetIsBuiltShownSavedReloadedAndDeleted()
+        Dim fm = StartWithArchive()
+        ListTests.RowOf(fm, "0173200001425000012")
+        fm.ЗаВесьДоступныйПериодToolStripMenuItem.PerformClick()
+        Dim k = WaitForSet(fm)
+        Assert.StartsWith("Заказчик: ", MAnalitics.Analitics_Arrays(k).Options.name)
+        ListTests.RowOf(fm, "0173200001425000012")
+        Assert.True(fm.MList.Available)
+        Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
+        Dim won = ListTests.Shown(fm).First(Function(t) t.ReestrNum = "32514700101")
+        Assert.Equal("0077296135", MGetInfoFromFile.GetWinnerOrg(won, MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(k), won), False).inn)
+        Dim opened = ""
+        Dim row = ListTests.RowOf(fm, "32514700101")
+        WithDialogs(Sub() fm.show_details(CInt(fm.DGVKonkursi.Rows(row).Cells(0).Value)),
+                    Sub(f)
+                        opened = CType(f, FDetails).TBSposobRazm.Text
+                        f.Close()
+                    End Sub)
+        Assert.Contains("Р/Н: 32514700101", opened)
+
+        fm.MList.DropDownItems("MAnalitics_Save").PerformClick()
+        Dim saved = Directory.GetDirectories(UserDir & "Sel").Single()
+        Assert.Contains("OrgINN=0077124016", File.ReadAllText(Path.Combine(saved, "Analitics.info")))
+        Assert.Equal(6, Directory.GetFiles(saved, "*.xml").Length)
+
+        WithDialogs(Sub() fm.MRefreshInfo.PerformClick(), Sub(f) Return)
+        DownloadTests.WaitForLoad(fm)
+        Dim loaded = WaitForSet(fm)
+        Assert.True(MAnalitics.Analitics_Arrays(loaded).Options.Loaded)
+        Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
+        ListTests.WaitForList(fm, Sub() fm.MList.DropDownItems("MAnalitics_Clear").PerformClick())
+        Assert.False(MAnalitics.Analitics_Arrays(loaded).Options.Enabled)
+        Assert.False(Directory.Exists(saved))
+        Assert.Equal(0, MPublicVars.AnaliticsArrayIndexToShow)
+    End Sub
+
+    <Fact>
+    Public Sub WinnerAndInnSetsHoldThatOrganisationsTenders()
+        Dim fm = StartWithArchive()
+        ListTests.RowOf(fm, "32514700101")
+        fm.M_SuppliersForAll_Period.PerformClick()
+        Dim k = WaitForSet(fm)
+        Assert.StartsWith("Участник: ООО «ТоргСнабКомплект»", MAnalitics.Analitics_Arrays(k).Options.name)
+        Assert.Contains("32514700101", Numbers(fm))
+        Assert.All(ListTests.Shown(fm), Sub(t) Assert.Contains(MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(k), t).Zayavki.Skip(1), Function(a) a.org.inn = "0077296135"))
+
+        ListTests.WaitForList(fm, Sub() fm.MList.DropDownItems("MAnalitics0").PerformClick())
+        ListTests.RowOf(fm, "0173200001425000012")
+        Dim said As New List(Of String)
+        WithDialogs(Sub() fm.MFindCustomer.PerformClick(),
+            Sub(f)
+                If TypeOf f Is Flabel Then
+                    Dim l = CType(f, Flabel)
+                    l.TB_Text.Text = "ГСЭ"
+                    l.Button1.PerformClick()
+                    Assert.True(l.Visible)
+                    l.TB_Text.Text = "0077124016"
+                    l.Button1.PerformClick()
+                Else
+                    said.Add(f.Text)
+                    f.Close()
+                End If
+            End Sub)
+        Assert.Equal({"TenderManClient"}, said)
+        WaitForSet(fm)
+        Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
+    End Sub
+End Class
