@@ -393,7 +393,8 @@ Module MFileFunction
         Dim ln As Integer = 1
         For Each file In fls
             If ln = fn Then
-                FLoadPrices.PictureBox1.Load(p & My.Computer.FileSystem.GetName(file))
+                ' The picture is read by its own loader, which takes the system's separators only.
+                FLoadPrices.PictureBox1.Load((p & My.Computer.FileSystem.GetName(file)).Replace("\"c, IO.Path.DirectorySeparatorChar))
                 FLoadPrices.Url = GetBannerUrl(file)
                 Exit Sub
             End If

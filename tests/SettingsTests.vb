@@ -124,4 +124,60 @@ Public Class SettingsTests
         Assert.Contains(info.Title, about)
         Assert.Contains("Версия " & info.Version.ToString, about)
     End Sub
+
+    <Fact>
+    Public Sub HelpAndTipsOpenAndTheirLinksGoToTheBrowser()
+        Dim fm = ListTests.StartWithServer()
+        Dim log = "/tmp/tenderman-shell.log"
+        Dim before = If(File.Exists(log), File.ReadAllText(log).Length, 0)
+        fm.MHelp.PerformClick()
+        Dim tips = ""
+        WithDialogs(Sub() fm.M_TIP.PerformClick(),
+            Sub(f)
+                Dim p = CType(f, FLoadPrices)
+                tips = p.RichTextBox1.Text
+                Assert.False(fm.M_TIP.Enabled)
+                p.GetType().GetMethod("RichTextBox1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                    Invoke(p, {p, New LinkClickedEventArgs("http://elladex.example/index.php/ru/razrabotki/tenderman/instruktsiya")})
+                p.Close()
+            End Sub)
+        Threading.Thread.Sleep(300)
+        Assert.StartsWith("Краткое описание TenderManClient", tips)
+        Assert.True(fm.M_TIP.Enabled)
+        Dim opened = File.ReadAllText(log).Substring(before)
+        Assert.Contains("browser" & vbTab & "http://vendor.example/index.php/ru/razrabotki/tenderman/instruktsiya", opened)
+        Assert.Contains("browser" & vbTab & "http://elladex.example/index.php/ru/razrabotki/tenderman/instruktsiya", opened)
+    End Sub
+
+    <Fact>
+    Public Sub BannerShowsAPictureAndOtherwiseClosesForGood()
+        Dim fm = ListTests.StartWithServer()
+        Dim pump = Sub(seconds As Double)
+                       Dim until = Now.AddSeconds(seconds)
+                       Do : System.Windows.Forms.Application.DoEvents() : Threading.Thread.Sleep(20) : Loop Until Now > until
+                   End Sub
+        Using b As New Drawing.Bitmap(40, 20)
+            b.Save(UserDir & "Banners/offer[banners.example].png", Drawing.Imaging.ImageFormat.Png)
+        End Using
+        fm.Timer1.Enabled = True
+        For Each withPicture In {True, False}
+            MyProject.Forms.FLoadPrices = Nothing
+            Dim banner = MyProject.Forms.FLoadPrices
+            Dim shows As New List(Of Boolean)
+            AddHandler banner.Shown, Sub() shows.Add(banner.PictureBox1.Image IsNot Nothing)
+            If Not withPicture Then File.Delete(UserDir & "Banners/offer[banners.example].png")
+            MPublicVars.Tmr = 1800
+            WithDialogs(Sub() pump(3), Sub(f)
+                                           pump(1)
+                                           Assert.True(f.Visible)
+                                           f.Close()
+                                       End Sub)
+            Assert.Equal({withPicture}, shows)
+            If Not withPicture Then
+                pump(2)
+                Assert.False(banner.Visible)
+                Assert.False(banner.Timer_Move.Enabled)
+            End If
+        Next
+    End Sub
 End Class
