@@ -370,7 +370,7 @@ Public Class FDetails
         End If
         LL_Konkurs_NOT.Visible = False
         If tmpResult.missedContest Then
-            LL_Konkurs_NOT.Text = "КОНКУРС НЕ СОТОЯЛСЯ"
+            LL_Konkurs_NOT.Text = "КОНКУРС НЕ СОСТОЯЛСЯ"
             LL_Konkurs_NOT.Visible = True
             Canc_reason = tmpResult.missedReason
             If tmpResult.missedReason <> "" Then

@@ -135,4 +135,36 @@ Public Class DetailsTests
         Assert.True(MOfficeFunction.WordApp.Visible)
         Assert.True(MOfficeFunction.CurApp.Visible)
     End Sub
+
+    <Fact>
+    Public Sub MissedContestShowsItsReasonAndA223NoticeIdIsLookedUp()
+        Dim fm = ListTests.StartWithServer()
+        Dim said As New List(Of String)
+        OpenDetails(fm, "0373200001426000032",
+            Sub(f)
+                If TypeOf f Is FDetails Then
+                    Dim d = CType(f, FDetails)
+                    Assert.Equal("КОНКУРС НЕ СОСТОЯЛСЯ", d.LL_Konkurs_NOT.Text)
+                    Click(d, "LL_Konkurs_NOT_LinkClicked")
+                    d.B_ShowMore.PerformClick()
+                    Assert.Equal("Меньше..", d.B_ShowMore.Text)
+                    d.Close()
+                Else
+                    said.Add(f.Text)
+                    f.Close()
+                End If
+            End Sub)
+        Assert.Equal({"TenderManClient"}, said)
+        Dim kid = CInt(fm.DGVKonkursi.Rows(ListTests.RowOf(fm, "32612345678")).Cells(0).Value)
+        MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID = ""
+        OpenDetails(fm, "32612345678",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                Dim until = Now.AddSeconds(10)
+                Do : System.Windows.Forms.Application.DoEvents() : Threading.Thread.Sleep(20) : Loop Until d.LL_Procedure_Url.Enabled OrElse Now > until
+                Assert.True(d.LL_Procedure_Url.Enabled)
+                d.Close()
+            End Sub)
+        Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
+    End Sub
 End Class
