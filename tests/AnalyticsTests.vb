@@ -17,12 +17,8 @@ Public Class AnalyticsTests
 
     ''' <summary>Waits until the queued set is built and the menu lists it; returns its index.</summary>
     Private Shared Function WaitForSet(fm As FMain) As Integer
-        Dim until = Now.AddSeconds(20)
-        Do
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop Until (UBound(MAnalitics.Analitics_Buffer) = 0 AndAlso Not MAnalitics.Analitics_In_Progress.Enabled AndAlso
-                    fm.MList.DropDownItems.ContainsKey("MAnalitics" & UBound(MAnalitics.Analitics_Arrays))) OrElse Now > until
+        Pump(20, Function() UBound(MAnalitics.Analitics_Buffer) = 0 AndAlso Not MAnalitics.Analitics_In_Progress.Enabled AndAlso
+                            fm.MList.DropDownItems.ContainsKey("MAnalitics" & UBound(MAnalitics.Analitics_Arrays)))
         Dim k = UBound(MAnalitics.Analitics_Arrays)
         ListTests.WaitForList(fm, Sub() fm.MList.DropDownItems("MAnalitics" & k).PerformClick())
         Return k

@@ -122,8 +122,7 @@ Public Class DetailsTests
                 Dim d = CType(f, FDetails)
                 d.TBOurPrice.Text = "11800"
                 d.MDownLoadFilesFromInet.PerformClick()
-                Dim until = Now.AddSeconds(10)
-                Do : System.Windows.Forms.Application.DoEvents() : Loop Until Directory.GetFiles(UserDir & "0373100000126000012").Any(Function(p) Not p.EndsWith(".info")) OrElse Now > until
+                Pump(10, Function() Directory.GetFiles(UserDir & "0373100000126000012").Any(Function(p) Not p.EndsWith(".info")))
                 d.MStartMasterKotirovka.PerformClick()
                 d.MStartFastTer.PerformClick()
                 d.Close()
@@ -160,8 +159,7 @@ Public Class DetailsTests
         OpenDetails(fm, "32612345678",
             Sub(f)
                 Dim d = CType(f, FDetails)
-                Dim until = Now.AddSeconds(10)
-                Do : System.Windows.Forms.Application.DoEvents() : Threading.Thread.Sleep(20) : Loop Until d.LL_Procedure_Url.Enabled OrElse Now > until
+                Pump(10, Function() d.LL_Procedure_Url.Enabled)
                 Assert.True(d.LL_Procedure_Url.Enabled)
                 d.Close()
             End Sub)

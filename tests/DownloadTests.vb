@@ -7,12 +7,8 @@ Imports TenderManClient.My
 <Collection("UI")>
 Public Class DownloadTests
     Friend Shared Sub WaitForLoad(fm As FMain)
-        Dim until = Now.AddSeconds(20)
-        Do
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop Until (Not MFTP.LoadNotificationsFromDownloadDir_ISBUSY AndAlso MAnalitics.Analitics_Arrays(0).Konkursi IsNot Nothing AndAlso
-                    MAnalitics.Analitics_Arrays(0).Konkursi.Any(Function(k) k.ReestrNum = "0173200001425000012")) OrElse Now > until
+        Pump(20, Function() Not MFTP.LoadNotificationsFromDownloadDir_ISBUSY AndAlso MAnalitics.Analitics_Arrays(0).Konkursi IsNot Nothing AndAlso
+                            MAnalitics.Analitics_Arrays(0).Konkursi.Any(Function(k) k.ReestrNum = "0173200001425000012"))
         ListTests.WaitForList(fm)
     End Sub
 

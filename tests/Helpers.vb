@@ -64,6 +64,19 @@ Module Helpers
     End Function
 
     ''' <summary>A server on localhost that answers each connection with the next text.</summary>
+    ''' <summary>
+    ''' Runs the message loop, idle events included as the program's own loop raises them, until done
+    ''' says so (without done, for the whole time) or the seconds are over.
+    ''' </summary>
+    Public Sub Pump(seconds As Double, Optional done As Func(Of Boolean) = Nothing)
+        Dim until = Now.AddSeconds(seconds)
+        Do
+            System.Windows.Forms.Application.DoEvents()
+            System.Windows.Forms.Application.RaiseIdle(EventArgs.Empty)
+            Threading.Thread.Sleep(20)
+        Loop Until (done IsNot Nothing AndAlso done()) OrElse Now > until
+    End Sub
+
     Public Sub Press(f As Form, buttonText As String)
         Dim b = f.Controls.OfType(Of Button).FirstOrDefault(Function(x) x.Text = buttonText)
         If b Is Nothing Then f.Close() Else b.PerformClick()

@@ -36,13 +36,7 @@ Public Class ListTests
     ''' <summary>Runs a change (none: the start) and waits until the grid shows its result.</summary>
     Friend Shared Sub WaitForList(fm As FMain, Optional change As Action = Nothing)
         If change IsNot Nothing Then change()
-        Dim until = Now.AddSeconds(15)
-        Do
-            ' A message loop going idle, as the program's own loop does between events.
-            System.Windows.Forms.Application.DoEvents()
-            System.Windows.Forms.Application.RaiseIdle(EventArgs.Empty)
-            Threading.Thread.Sleep(20)
-        Loop Until (MClientSide.RequestBuffer.Loaded AndAlso Not MDrawInGrid.GreedNeedToUpdate AndAlso Not MDrawInGrid.RenewGreedStatus AndAlso Not fm.PictureBox1.Visible) OrElse Now > until
+        Pump(15, Function() MClientSide.RequestBuffer.Loaded AndAlso Not MDrawInGrid.GreedNeedToUpdate AndAlso Not MDrawInGrid.RenewGreedStatus AndAlso Not fm.PictureBox1.Visible)
     End Sub
 
     Friend Shared Function Shown(fm As FMain) As List(Of KonkursRec)
@@ -67,8 +61,7 @@ Public Class ListTests
         Dim fm = StartWithServer()
         Assert.Equal(7, fm.DGVKonkursi.Rows.Count)
         ' The title follows on the next tick of the one-second timer.
-        Dim until = Now.AddSeconds(1.5)
-        Do : System.Windows.Forms.Application.DoEvents() : Loop Until Now > until
+        Pump(1.5)
         Assert.EndsWith("[Тема: По умолчанию]  отобрано:  7", fm.Text)
         Dim rows = fm.DGVKonkursi.Rows.Cast(Of DataGridViewRow).ToList()
         Dim colour = Function(rn As String) rows(Shown(fm).FindIndex(Function(k) k.ReestrNum = rn)).DefaultCellStyle.BackColor

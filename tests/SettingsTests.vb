@@ -152,10 +152,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub BannerShowsAPictureAndOtherwiseClosesForGood()
         Dim fm = ListTests.StartWithServer()
-        Dim pump = Sub(seconds As Double)
-                       Dim until = Now.AddSeconds(seconds)
-                       Do : System.Windows.Forms.Application.DoEvents() : Threading.Thread.Sleep(20) : Loop Until Now > until
-                   End Sub
         Using b As New Drawing.Bitmap(40, 20)
             b.Save(UserDir & "Banners/offer[banners.example].png", Drawing.Imaging.ImageFormat.Png)
         End Using
@@ -167,14 +163,14 @@ Public Class SettingsTests
             AddHandler banner.Shown, Sub() shows.Add(banner.PictureBox1.Image IsNot Nothing)
             If Not withPicture Then File.Delete(UserDir & "Banners/offer[banners.example].png")
             MPublicVars.Tmr = 1800
-            WithDialogs(Sub() pump(3), Sub(f)
-                                           pump(1)
+            WithDialogs(Sub() Pump(3), Sub(f)
+                                           Pump(1)
                                            Assert.True(f.Visible)
                                            f.Close()
                                        End Sub)
             Assert.Equal({withPicture}, shows)
             If Not withPicture Then
-                pump(2)
+                Pump(2)
                 Assert.False(banner.Visible)
                 Assert.False(banner.Timer_Move.Enabled)
             End If
