@@ -807,7 +807,8 @@ Module MGetInfoFromFile
     End Function
 
     ''' <summary>
-    ''' Regime-1 protocol reader. Returns the registration number and fills only the bid prices.
+    ''' Regime-1 protocol reader. Returns the registration number and fills the bids' prices,
+    ''' bidders and winner marks, which the participant data sets need as with 223-FZ.
     ''' </summary>
     Public Function GetProtocolInfo44(ByRef rr As MPublicVars.ResultRec, Optional ByVal ProtocolFileName As String = "", Optional ByVal ProtocolStr As String = "") As String
         GetProtocolInfo44 = ""
@@ -837,6 +838,8 @@ Module MGetInfoFromFile
         For j = 1 To UBound(sss)
             Try
                 rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(sss(j), New String() {"price"}))
+                rr.Zayavki(j).org = GetSupplierInfo223(sss(j), New String() {"supplierInfo"})
+                rr.Zayavki(j).winnerIndication = MOtherFunct.getFrazaInStr(sss(j), New String() {"winnerIndication"})
             Catch ex As Exception
 
             End Try

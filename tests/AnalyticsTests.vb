@@ -72,7 +72,7 @@ Public Class AnalyticsTests
         fm.M_SuppliersForAll_Period.PerformClick()
         Dim k = WaitForSet(fm)
         Assert.StartsWith("Участник: ООО «ТоргСнабКомплект»", MAnalitics.Analitics_Arrays(k).Options.name)
-        Assert.Contains("32514700101", Numbers(fm))
+        Assert.Equal({"0173200001425000011", "32514700101"}, Numbers(fm))
         Assert.All(ListTests.Shown(fm), Sub(t) Assert.Contains(MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(k), t).Zayavki.Skip(1), Function(a) a.org.inn = "0077296135"))
 
         ListTests.WaitForList(fm, Sub() fm.MList.DropDownItems("MAnalitics0").PerformClick())

@@ -35,6 +35,8 @@ Public Class DownloadTests
         Dim result = MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(0), won)
         Assert.Equal(3, UBound(result.Zayavki))
         Assert.Equal("0077296135", MGetInfoFromFile.GetWinnerOrg(won, result, False).inn)
+        Dim won44 = shown.First(Function(k) k.ReestrNum = "0173200001425000011")
+        Assert.Equal("0077296135", MGetInfoFromFile.GetWinnerOrg(won44, MGetInfoFromFile.GetResult(MAnalitics.Analitics_Arrays(0), won44), False).inn)
     End Sub
 
     <Fact>
