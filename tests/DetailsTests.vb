@@ -125,6 +125,12 @@ Public Class DetailsTests
                 Pump(10, Function() Directory.GetFiles(UserDir & "0373100000126000012").Any(Function(p) Not p.EndsWith(".info")))
                 d.MStartMasterKotirovka.PerformClick()
                 d.MStartFastTer.PerformClick()
+                File.WriteAllText(UserDir & "0373100000126000012/заметки.txt", "мои заметки")
+                Pump(3, Function() d.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(r) CStr(r.Cells(2).Value) = "заметки.txt"))
+                Dim row = d.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(2).Value) = "заметки.txt").Index
+                d.GetType().GetMethod("DataGridView1_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d, {d, New DataGridViewCellEventArgs(2, row)})
+                d.MDeleteFile.PerformClick()
+                Assert.False(File.Exists(UserDir & "0373100000126000012/заметки.txt"))
                 d.Close()
             End Sub)
         Assert.NotEmpty(Directory.GetFiles(UserDir & "0373100000126000012").Where(Function(p) Not p.EndsWith(".info")))
