@@ -313,10 +313,12 @@ Module MOtherFunct
     End Sub
 
     Sub Set_Customer_Status(org As OrgRec)
-        FMain.M_WAB_ToWhite.Checked = LIST_CustomerInLIST(org, WAB) = 1
-        FMain.M_WAB_ToBlack.Checked = LIST_CustomerInLIST(org, WAB) = -1
-        FMain.M_Right.Checked = LIST_CustomerInLIST(org, RAW) = 1
-        FMain.M_Wrong.Checked = LIST_CustomerInLIST(org, RAW) = -1
+        Dim wb As Integer = LIST_CustomerInLIST(org, WAB)
+        Dim rw As Integer = LIST_CustomerInLIST(org, RAW)
+        FMain.M_WAB_ToWhite.Checked = wb = 1
+        FMain.M_WAB_ToBlack.Checked = wb = -1
+        FMain.M_Right.Checked = rw = 1
+        FMain.M_Wrong.Checked = rw = -1
     End Sub
 
     ''' <summary>
