@@ -593,6 +593,7 @@ Partial Class FMain
         Me.NotifyIcon1.ContextMenuStrip = Me.ContextMenuStrip2
         Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
         Me.NotifyIcon1.Text = "Инициализация.."
+        Me.NotifyIcon1.Visible = True
         '
         'ContextMenuStrip2
         '

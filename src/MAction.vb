@@ -31,6 +31,8 @@ Module MAction
     Public Sub action_logout()
         MOtherFunct.Save_NIDS()
         FMain.enableClose = True
+        ' Hidden first: a tray icon left visible fails in its finalizer under Mono after the exit.
+        FMain.NotifyIcon1.Visible = False
         Application.Exit()
     End Sub
 

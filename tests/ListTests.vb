@@ -151,6 +151,7 @@ Public Class ListTests
         Assert.Contains("[Тема: Кровля]", fm.Text)
         fm.Close()
         Assert.False(fm.Visible)
+        Assert.True(fm.NotifyIcon1.Visible)
         fm.ПоказатьОкноToolStripMenuItem.PerformClick()
         Assert.True(fm.Visible)
     End Sub
