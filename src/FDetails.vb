@@ -655,15 +655,15 @@ Public Class FDetails
         SetFormSize(BigFormSize)
     End Sub
     ''' <summary>
-    ''' Heights are 645 (expanded) and 545 (compact). The Больше/Меньше button label follows the
-    ''' state.
+    ''' Heights are 645 (expanded) and 545 (compact), scaled as the form was for its font (designed
+    ''' for 6 x 13). The Больше/Меньше button label follows the state.
     ''' </summary>
     Public Sub SetFormSize(big As Boolean)
         If BigFormSize Then
-            Me.Height = 645
+            Me.Height = 645 * CurrentAutoScaleDimensions.Height / 13
             B_ShowMore.Text = "Меньше.."
         Else
-            Me.Height = 545
+            Me.Height = 545 * CurrentAutoScaleDimensions.Height / 13
             B_ShowMore.Text = "Больше.."
         End If
     End Sub

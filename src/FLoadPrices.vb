@@ -27,8 +27,9 @@ Public Class FLoadPrices
             B_Exit.Visible = TipAction
             PictureBox1.Visible = Not TipAction
             If TipAction Then
-                Height = 308
-                Width = 535
+                ' Scaled as the form was for its font (designed for 6 x 13).
+                Height = 308 * CurrentAutoScaleDimensions.Height / 13
+                Width = 535 * CurrentAutoScaleDimensions.Width / 6
                 Dim t As String = WorkDir & "tips.rtf"
                 ' A missing tips file closes the form before the slide timer starts.
                 If Not My.Computer.FileSystem.FileExists(t) Then Close() : Exit Sub

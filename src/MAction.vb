@@ -81,6 +81,9 @@ Module MAction
             End If
 
             CompLockedStatus = 3
+            ' Saved, so that a later LoadParams (settings, added files) does not read back the -1
+            ' of the first start.
+            MParams.SaveParams()
 
             FMain.Visible = True
             FMain.WindowState = FormWindowState.Normal

@@ -7,7 +7,7 @@ up() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   if ! pgrep -f "Xvfb :99" >/dev/null; then
-    Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+    Xvfb :99 -screen 0 1920x1200x24 >/dev/null 2>&1 &
     sleep 1
   fi
 fi

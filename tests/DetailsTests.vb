@@ -29,10 +29,16 @@ Public Class DetailsTests
 
     <Fact>
     Public Sub DetailsShowTheTenderMarkItViewedAndKeepWhatIsTyped()
-        Dim fm = ListTests.StartWithServer()
+        ' As the first start leaves it; the settings dialog reads the file again.
+        Dim fm = ListTests.StartWithServer("CompLockedStatus=-1" & vbCr)
+        WithDialogs(Sub() fm.ПараметрыToolStripMenuItem1.PerformClick(), Sub(f) f.Close())
         OpenDetails(fm, "0373100000126000013",
             Sub(f)
                 Dim d = CType(f, FDetails)
+                Assert.True(d.Panel1.Enabled)
+                Assert.InRange(d.B_ShowMore.Bottom, 0, d.ClientSize.Height)
+                d.B_ShowMore.PerformClick()
+                Assert.InRange(d.TBComment.Bottom, 0, d.ClientSize.Height)
                 Assert.Equal("Сведения о заказе [Статус: Просмотрено]", d.Text)
                 Assert.Contains("Р/Н: 0373100000126000013", d.TBSposobRazm.Text)
                 Assert.Equal("1 250 000.00", d.TBMaxPrice.Text)

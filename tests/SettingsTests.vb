@@ -136,6 +136,8 @@ Public Class SettingsTests
             Sub(f)
                 Dim p = CType(f, FLoadPrices)
                 tips = p.RichTextBox1.Text
+                Assert.InRange(p.B_Exit.Bottom, 0, p.ClientSize.Height)
+                Assert.InRange(p.RichTextBox1.Right, 0, p.ClientSize.Width)
                 Assert.False(fm.M_TIP.Enabled)
                 p.GetType().GetMethod("RichTextBox1_LinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
                     Invoke(p, {p, New LinkClickedEventArgs("http://elladex.example/index.php/ru/razrabotki/tenderman/instruktsiya")})
