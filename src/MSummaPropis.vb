@@ -1,5 +1,5 @@
 Module MSummaPropis
-    Function SummaString(ByVal Summa_ As Single) As String
+    Function SummaString(ByVal Summa_ As Double) As String
         Dim Result As String
         Dim SummaS As String
         Dim Gene, Mill, Thou, Edint, DropS As String
