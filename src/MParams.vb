@@ -13,10 +13,10 @@ Module MParams
         WriteString(LogNum, fname, SectionName, "Адрес поставки", kr.MestoPostavki)
         WriteString(LogNum, fname, SectionName, "Сумма наша", kr.OUR_PRICE + " " + SummaString(kr.OUR_PRICE))
         ' Extracts the 18% VAT already included in a gross price (gross = net × 1.18, so VAT =
-        ' gross × 18 / 118), rounded to two decimals through CInt on the value times 100. For
-        ' example, 11800 gives 1800 and 1000 gives 152.54. CInt rounds a half to the nearest even
+        ' gross × 18 / 118), rounded to two decimals through CLng on the value times 100. For
+        ' example, 11800 gives 1800 and 1000 gives 152.54. CLng rounds a half to the nearest even
         ' integer.
-        Dim ndsSum$ = CInt(100 * ((CDbl(kr.OUR_PRICE) / 118) * 18)) / 100
+        Dim ndsSum$ = CLng(100 * ((CDbl(kr.OUR_PRICE) / 118) * 18)) / 100
         WriteString(LogNum, fname, SectionName, "Сумма НДС", " в том числе НДС 18%: " + ndsSum + " " + SummaString(ndsSum))
         WriteString(LogNum, fname, SectionName, "_KonkursPath", WorkDir + kr.ReestrNum)
         SaveIniFile(LogNum, fname, False)

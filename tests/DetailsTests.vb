@@ -122,11 +122,12 @@ Public Class DetailsTests
 
     <Fact>
     Public Sub AttachmentsDownloadAndTheQuotationWizardStartsWord()
+        File.Delete("/tmp/tenderman-kotirovka/External.dat")
         Dim fm = ListTests.StartWithServer()
         OpenDetails(fm, "0373100000126000012",
             Sub(f)
                 Dim d = CType(f, FDetails)
-                d.TBOurPrice.Text = "2199999.50"
+                d.TBOurPrice.Text = "212199999.50"
                 d.MDownLoadFilesFromInet.PerformClick()
                 Pump(10, Function() Directory.GetFiles(UserDir & "0373100000126000012").Any(Function(p) Not p.EndsWith(".info")))
                 d.MStartMasterKotirovka.PerformClick()
@@ -142,8 +143,8 @@ Public Class DetailsTests
         Assert.NotEmpty(Directory.GetFiles(UserDir & "0373100000126000012").Where(Function(p) Not p.EndsWith(".info")))
         Dim ext = File.ReadAllText("/tmp/tenderman-kotirovka/External.dat", Text.Encoding.GetEncoding(1251))
         Assert.Contains("Реестровый номер=0373100000126000012", ext)
-        Assert.Contains("Сумма наша=2199999,5 (два миллиона сто девяносто девять тысяч девятьсот девяносто девять ) рублей  50 копеек", ext)
-        Assert.Contains("Сумма НДС= в том числе НДС 18%: 335593,14 (триста тридцать пять тысяч пятьсот девяносто три ) рубля  14 копеек", ext)
+        Assert.Contains("Сумма наша=212199999,5 (двести двенадцать миллионов сто девяносто девять тысяч девятьсот девяносто девять ) рублей  50 копеек", ext)
+        Assert.Contains("Сумма НДС= в том числе НДС 18%: 32369491,45 (тридцать два миллиона триста шестьдесят девять тысяч четыреста девяносто один ) рубль  45 копеек", ext)
         Assert.True(MOfficeFunction.WordApp.Visible)
         Assert.True(MOfficeFunction.CurApp.Visible)
     End Sub
