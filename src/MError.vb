@@ -12,8 +12,8 @@ Module MError
 
         Dim MSG As String = "Что-то пошло не так" & vbCr & vbCr & "Сообщение:"
         MSG = MSG & vbCr & ex.Message
-        ' Only the exception message reaches the box. Execution continues in the caller after it
-        ' closes.
-        MsgBox(MSG, MsgBoxStyle.Critical, "Ошибка")
+        ' Only the exception message reaches the box, and only when Silent is False. Execution
+        ' continues in the caller after it closes.
+        If Not Silent Then MsgBox(MSG, MsgBoxStyle.Critical, "Ошибка")
     End Sub
 End Module
