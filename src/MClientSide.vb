@@ -71,7 +71,7 @@ Module MClientSide
             End If
             If ReqType = 0 Then
                 If sAnswer = "NR" Then NeedRegistration = True
-                If sAnswer = "OK" Then NeedAuthorization = True
+                If sAnswer = "OK" Then NeedAuthorization = False
             End If
             If Val(ReqType) > 0 Then
                 ' The server sends this exact text while results are not ready, so it must not be
