@@ -131,7 +131,7 @@ Module MAction
         Abbr_StrArr(10).str = {"ЧОП", "ЧАСТНОЕ", "ОХРАННОЕ", "ПРЕДПРИЯТИЕ"}
         Abbr_StrArr(11).str = {"ГАУ", "ГОСУДАРСТВЕННОЕ", "АВТОНОМНОЕ", "УЧРЕЖДЕНИЕ"}
         Abbr_StrArr(12).str = {"ФАУ", "ФЕДЕРАЛЬНОЕ", "АВТОНОМНОЕ", "УЧРЕЖДЕНИЕ"}
-        Abbr_StrArr(13).str = {"ФГУП", "ФЕДЕРАЛЬНОЕ", "ГОСУДАРСТВЕННОЕ", "КАЗЕННОЕ", "УЧРЕЖДЕНИЕ"}
+        Abbr_StrArr(13).str = {"ФГКУ", "ФЕДЕРАЛЬНОЕ", "ГОСУДАРСТВЕННОЕ", "КАЗЕННОЕ", "УЧРЕЖДЕНИЕ"}
 
         With My.Application.Info.Version
             CurVerInfo = .Major & "." & .Minor & "." & .Build
@@ -141,6 +141,7 @@ Module MAction
         If curUser.Login = "" Then
             MsgBox_("Не удалось определить пользователя, продолжение невозможно!!", MsgBoxStyle.OkOnly, Nothing)
             MAction.action_logout()
+            Exit Sub
         End If
 
         ' Per-user folder, for example StartupPath C:\App gives "C:\App\Users\<login>\".
@@ -153,13 +154,14 @@ Module MAction
         MParams.LoadParams()
 
         With My.Computer.FileSystem
-            ' Or, not OrElse, so all three folders are attempted even when an earlier one fails.
+            ' Or, not OrElse, so all four folders are attempted even when an earlier one fails.
             If Not MFileFunction.CreateDirectory_My(WorkDir) Or
                         Not MFileFunction.CreateDirectory_My(WorkDir & "Banners") Or
                         Not MFileFunction.CreateDirectory_My(WorkDir & "Request") Or
                         Not MFileFunction.CreateDirectory_My(DownLoadDir) Then
                 MsgBox_("Не удалось подготовить данные пользователя, продолжение невозможно!!", MsgBoxStyle.OkOnly, Nothing)
                 MAction.action_logout()
+                Exit Sub
             End If
             ' The tips ship beside the program; each user reads a copy in the work folder.
             If .FileExists(Application.StartupPath & "\tips.rtf") And Not .FileExists(WorkDir & "tips.rtf") Then
