@@ -52,7 +52,7 @@ Module MCreateSearchString
             Find &= "&agencyInn="
             Find &= "&districts="
             Find &= "&region_regions_5277335=region_regions_5277335"
-            Find &= "&region_regions_5277327 = region_regions_5277327"
+            Find &= "&region_regions_5277327=region_regions_5277327"
             Find &= "&regions=5277335%2C5277327"
             Find &= "&af=on"
             Find &= "&ca=on"
