@@ -242,7 +242,7 @@ Module MParams
             GridBackColors(0) = ReadColor(LogNum, fname, SectionName, "Status_Late_BackColor", Color.Gray)
             GridBackColors(1) = ReadColor(LogNum, fname, SectionName, "Status_FZ44_BackColor", Color.LightGreen)
             GridBackColors(2) = ReadColor(LogNum, fname, SectionName, "Status_FZ223_BackColor", Color.LightCyan)
-
+            LoadParams = True
         Catch ex As Exception
 
         End Try
