@@ -256,7 +256,10 @@ Module MInifunction
         If s = "" Then
         Else 'parse s
 
-            Dim Strings() As String = s.Split(";")
+            ' WriteStrings writes items 1 and up, each followed by ":", so item 0 comes back
+            ' empty and the empty text after the last colon is dropped.
+            Dim Strings() As String = (":" & s).Split(":")
+            ReDim Preserve Strings(UBound(Strings) - 1)
             Return Strings
         End If
 

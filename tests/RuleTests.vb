@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The rules the start and the tender records rest on: XML extraction, the tolerant converters,
-''' legal-form abbreviations, archive names and the Themes.cfg round trip.
+''' legal-form abbreviations, archive names and the INI round trips (Themes.cfg, string lists).
 ''' </summary>
 <Collection("UI")>
 Public Class RuleTests
@@ -62,5 +62,7 @@ Public Class RuleTests
         Assert.Equal("поставка компьютеров", MPublicVars.Konkurses(1).keys(1).Name)
         Assert.False(MOtherFunct.CBool_(MPublicVars.Konkurses(1).keys(2).Code))
         Assert.Equal({0, 2}, MPublicVars.Konkurses(1).RegIds)
+        MInifunction.WriteStrings(9, "", "Списки", "Слова", {"", "ноутбук", "принтер"})
+        Assert.Equal({"", "ноутбук", "принтер"}, MInifunction.ReadStrings(9, "", "Списки", "Слова"))
     End Sub
 End Class
