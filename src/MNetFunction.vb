@@ -107,7 +107,7 @@ Module MNetFunction
 
     Function SendMailByDefClient(ByVal Email_ As String, ByVal subject_ As String, ByVal body_ As String, ByVal att As String)
         Dim url = "mailto:" & Email_ & "?subject=" & subject_ & "&body=" & body_
-        ShellExecuteA(0&, "", url, "", "", 1&)
+        ShellExecuteA(IntPtr.Zero, "", url, "", "", 1)
     End Function
 
     Function TryToGetHTML(ByVal url As String, ByRef HTML As String, ByVal Win1251Code As Boolean) As Boolean

@@ -256,12 +256,12 @@ Module MPublicVars
     ' The strings are plain ANSI inputs: without LPStr a Declare passes them as writable buffers
     ' and copies them back, which breaks on non-ASCII text (a Cyrillic mailto:) under Mono.
     Public Declare Function ShellExecuteA Lib "shell32.dll" _
-    (ByVal hwnd As Long, _
+    (ByVal hwnd As IntPtr, _
     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpOperation As String, _
     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpFile As String, _
     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpParameters As String, _
     <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpDirectory As String, _
-    ByVal nShowDialogCmd As Long) As Long
+    ByVal nShowDialogCmd As Integer) As IntPtr
 
     '------------------------------
     ' общие для всех файлы
