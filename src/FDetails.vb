@@ -266,13 +266,15 @@ Public Class FDetails
         Dim tmpPath, tmpName As String
         ' Attachment arrays are read from index 1, so index 0 is never listed. Only files whose
         ' upper-cased name contains "КОТИРОВ" are offered as quotation files.
-        For i = 1 To UBound(Analitics_Arrays(LID).Konkursi(KID).attachments)
-            tmpPath = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum & "\" & Analitics_Arrays(LID).Konkursi(KID).attachments(i).FName
-            If InStr(UCase(Analitics_Arrays(LID).Konkursi(KID).attachments(i).FName), "КОТИРОВ") > 0 Then
-                FSendZapros.LBFiles.Items.Add(tmpPath)
-            End If
+        If Not IsNothing(Analitics_Arrays(LID).Konkursi(KID).attachments) Then
+            For i = 1 To UBound(Analitics_Arrays(LID).Konkursi(KID).attachments)
+                tmpPath = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum & "\" & Analitics_Arrays(LID).Konkursi(KID).attachments(i).FName
+                If InStr(UCase(Analitics_Arrays(LID).Konkursi(KID).attachments(i).FName), "КОТИРОВ") > 0 Then
+                    FSendZapros.LBFiles.Items.Add(tmpPath)
+                End If
 
-        Next
+            Next
+        End If
         Dim Subj As String = "Котировочная заявка к запросу Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum
         Dim Text As String = "Уважаемый(ая) " + Analitics_Arrays(LID).Konkursi(KID).Contact.FirstName + " " + Analitics_Arrays(LID).Konkursi(KID).Contact.MiddleName + ", " +
         " направляем Вам на рассмотрение котровочную заявку по конкурсу с Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum & ", удостоверенную с помощью ЭЦП" + "'"
@@ -472,7 +474,7 @@ Public Class FDetails
     End Sub
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         Dim rowindex As Integer = e.RowIndex
-        If rowindex < -1 Then
+        If rowindex < 0 Then
             Return
         End If
         Dim fname As String = DataGridView1.Rows(rowindex).Cells(2).Value

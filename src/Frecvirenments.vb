@@ -25,7 +25,7 @@ Public Class Frecvirenments
 
         DGV_Add_Requi.Rows.Clear()
         add_row("Преимущества:", getAddreq(MAnalitics.Analitics_Arrays(lid).Konkursi(KID).customerRequirement.AdditionalRequirenments))
-        add_row("Требования к участникам:", getTextVal(MAnalitics.Analitics_Arrays(lid).Konkursi(KID).customerRequirement.restrictForeignsInfo))
+        add_row("Требования к участникам:", getAddreq(MAnalitics.Analitics_Arrays(lid).Konkursi(KID).customerRequirement.AdditionalRequirenments))
         add_row("Ограничения:", getTextVal(MAnalitics.Analitics_Arrays(lid).Konkursi(KID).customerRequirement.restrictInfo))
         add_row("Иностранные товары:", getTextVal(MAnalitics.Analitics_Arrays(lid).Konkursi(KID).customerRequirement.restrictForeignsInfo))
     End Sub

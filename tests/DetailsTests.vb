@@ -77,6 +77,14 @@ Public Class DetailsTests
                 Assert.Contains("shellexecute" & vbTab & "mailto:zakupki@customer.example", Recorded(Sub() d.BsendMessage.PerformClick()))
                 d.Close()
             End Sub)
+        ' A quotation request that came without attachments.
+        MAnalitics.Analitics_Arrays(0).Konkursi(CInt(fm.DGVKonkursi.Rows(ListTests.RowOf(fm, "0373100000126000013")).Cells(0).Value)).attachments = Nothing
+        OpenDetails(fm, "0373100000126000013",
+            Sub(f)
+                Dim d = CType(f, FDetails)
+                Assert.Contains("shellexecute" & vbTab & "mailto:zakupki@vektor-test.example", Recorded(Sub() d.BSendKotirovka.PerformClick()))
+                d.Close()
+            End Sub)
     End Sub
 
     <Fact>
@@ -97,6 +105,11 @@ Public Class DetailsTests
                         Dim o = CType(f, FOrgs)
                         Assert.Equal(3, o.DGV_Orgs.Rows.Count)
                         o.Close()
+                    Case "Frecvirenments"
+                        Dim rows = CType(f, Frecvirenments).DGV_Add_Requi.Rows
+                        Assert.Equal("Требования к участникам:", rows(1).Cells(0).Value)
+                        Assert.StartsWith("Закупка у субъектов малого предпринимательства", CStr(rows(1).Cells(1).Value))
+                        f.Close()
                     Case "FOrgInfo"
                         Assert.Contains("7701990016", String.Join("|", f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Append(c)).Select(Function(c) c.Text)))
                         f.Close()
