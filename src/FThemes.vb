@@ -25,7 +25,7 @@ Public Class FThemes
             Konkurses(i).RegIds = getRegionIds(i)
         Next
         SaveThemes()
-        If LTID <> CurrenThemeID Then
+        If LTID <> CurrenThemeID Or Not Konkurses(LTID).enable Then
             ' A theme disabled here cannot stay active, so the menu falls back to theme 0.
             If Konkurses(LTID).enable Then
                 CreateThemeMenu(LTID)

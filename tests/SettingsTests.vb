@@ -92,6 +92,25 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub DeletingTheActiveThemeFallsBackToTheDefault()
+        FreshUser()
+        MPublicVars.Konkurses = Nothing
+        MParams.LoadThemes()
+        ReDim Preserve MPublicVars.Konkurses(1)
+        MPublicVars.Konkurses(1) = New ThemesRec With {.name = "Кровля", .enable = True, .keys = {New AtomRec}, .Regions = {New AtomRec}}
+        MPublicVars.CurrenThemeID = 1
+        WithDialogs(Sub() MyProject.Forms.FThemes.ShowDialog(),
+            Sub(f)
+                If Not TypeOf f Is FThemes Then Press(f, "Yes") : Return
+                Dim t = CType(f, FThemes)
+                t.LBThemes.SelectedIndex = 1
+                t.BDelThemes.PerformClick()
+                t.Close()
+            End Sub)
+        Assert.Equal(0, MPublicVars.CurrenThemeID)
+    End Sub
+
+    <Fact>
     Public Sub UserDataDialogKeepsTheUserAndSavesEdits()
         FreshUser()
         MPublicVars.curUser = New MPublicVars.UserRec With {.Login = "ivanov", .Fam = "Иванов", .Nam = "Иван", .Post = "инженер", .EMail = "ivanov@example.org", .ORGName = "ООО Ромашка", .SOPD = True,
