@@ -57,8 +57,8 @@ Public Class FWait
                 WaitTime = WaitTime * 10
                 CurTime = 0
             Else
-                ' A countdown of zero or less closes at once.
-                Me.Close()
+                ' A countdown of zero or less closes at once, and its timer is not started.
+                Me.Close() : Exit Sub
             End If
 
         End If

@@ -155,4 +155,13 @@ Public Class ListTests
         fm.ПоказатьОкноToolStripMenuItem.PerformClick()
         Assert.True(fm.Visible)
     End Sub
+
+    <Fact>
+    Public Sub AWaitCountdownOfZeroClosesAndStopsItsTimer()
+        Dim w As New FWait With {.Mode = 2, .WaitTime = 0}
+        w.Show()
+        Pump(0.5)
+        Assert.False(w.Visible)
+        Assert.False(w.Timer1.Enabled)
+    End Sub
 End Class
