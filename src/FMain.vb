@@ -237,6 +237,7 @@ Public Partial Class FMain
             Next
             If Not Need_New_Region Then
                 Try
+                    curRow = -1
                     DGVKonkursi.Rows.Clear() ' Очищаем сетку
                     Me.Refresh()
                     MsgBox_Wait("Сейчас проиcходит загрузка списка конкурсов!" & vbCrLf &
@@ -274,6 +275,7 @@ Public Partial Class FMain
         Fregion.ShowDialog()
         If Fregion.NeedReload Then
             Try
+                curRow = -1
                 DGVKonkursi.Rows.Clear() ' Очищаем сетку
                 Me.Refresh()
                 MsgBox_Wait("Сейчас проиcходит загрузка списка конкурсов!" & vbCrLf &
@@ -301,6 +303,7 @@ Public Partial Class FMain
     End Sub
     Private Sub MRefreshInfo_Click(sender As Object, e As EventArgs) Handles MRefreshInfo.Click
         Try
+            curRow = -1
             DGVKonkursi.Rows.Clear() ' Очищаем сетку
             Me.Refresh()
             MsgBox_Wait("Сейчас проиcходит загрузка списка конкурсов!" & vbCrLf &

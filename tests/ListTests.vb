@@ -157,6 +157,16 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub ARowActionWhileTheListsReloadDoesNothing()
+        Dim fm = StartWithServer()
+        RowOf(fm, "0373100000126000013")
+        WithDialogs(Sub() fm.MRefreshInfo.PerformClick(), Sub(f) Return)
+        fm.M_SuppliersForAll_Loaded.PerformClick()
+        Assert.Equal(0, MDrawInGrid.AdditionalFilterType)
+        DownloadTests.WaitForLoad(fm)
+    End Sub
+
+    <Fact>
     Public Sub AWaitCountdownOfZeroClosesAndStopsItsTimer()
         Dim w As New FWait With {.Mode = 2, .WaitTime = 0}
         w.Show()
