@@ -10,8 +10,9 @@ Public Partial Class FMain
     Private NewCommentId_ As Integer = -1
     Private Comment_Author_ As String = ""
     Private Sub Form2_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Action_HideMainForm runs even when closing is allowed.
-        e.Cancel = Not enableClose ' Блокируем закрытие процесса по кнопке ХХХ
+        ' Action_HideMainForm runs even when closing is allowed. Only a user's close is blocked, so
+        ' a Windows shutdown or logoff still ends the program.
+        e.Cancel = Not enableClose And e.CloseReason = CloseReason.UserClosing ' Блокируем закрытие процесса по кнопке ХХХ
         MAction.Action_HideMainForm()
     End Sub
     Private Sub Form2_Shown(sender As Object, e As EventArgs) Handles Me.Shown
