@@ -155,4 +155,23 @@ Public Class ListTests
         fm.ПоказатьОкноToolStripMenuItem.PerformClick()
         Assert.True(fm.Visible)
     End Sub
+
+    <Fact>
+    Public Sub ARowActionWhileTheListsReloadDoesNothing()
+        Dim fm = StartWithServer()
+        RowOf(fm, "0373100000126000013")
+        WithDialogs(Sub() fm.MRefreshInfo.PerformClick(), Sub(f) Return)
+        fm.M_SuppliersForAll_Loaded.PerformClick()
+        Assert.Equal(0, MDrawInGrid.AdditionalFilterType)
+        DownloadTests.WaitForLoad(fm)
+    End Sub
+
+    <Fact>
+    Public Sub AWaitCountdownOfZeroClosesAndStopsItsTimer()
+        Dim w As New FWait With {.Mode = 2, .WaitTime = 0}
+        w.Show()
+        Pump(0.5)
+        Assert.False(w.Visible)
+        Assert.False(w.Timer1.Enabled)
+    End Sub
 End Class
