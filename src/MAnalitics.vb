@@ -658,16 +658,17 @@ Module MAnalitics
                                                  Optional Rewrite As Boolean = True) As Boolean
         Save_Current_Analitics_Array = False
         Try
-            ' The folder name joins year, month, day, hour, minute and second without padding. Two
-            ' saves in the same second reach the same folder, and Rewrite then decides between
-            ' replacing it and returning False.
+            ' The folder name joins year, month, day, hour, minute and second, each padded to its
+            ' width. Two saves in the same second reach the same folder, and Rewrite then decides
+            ' between replacing it and returning False.
             Dim fdir As String = WorkDir & "Sel" & "\" &
-                Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second
+                Format(Now, "yyyyMMddHHmmss")
             If My.Computer.FileSystem.DirectoryExists(fdir) Then
                 If Rewrite Then
                     Try
                         My.Computer.FileSystem.DeleteDirectory(fdir,
                                                                FileIO.DeleteDirectoryOption.DeleteAllContents)
+                        My.Computer.FileSystem.CreateDirectory(fdir)
                     Catch ex As Exception
                         Exit Function
                     End Try

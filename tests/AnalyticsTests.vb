@@ -51,6 +51,7 @@ Public Class AnalyticsTests
 
         fm.MList.DropDownItems("MAnalitics_Save").PerformClick()
         Dim saved = Directory.GetDirectories(UserDir & "Sel").Single()
+        Assert.Matches("^\d{14}$", Path.GetFileName(saved))
         Assert.Contains("OrgINN=0077124016", File.ReadAllText(Path.Combine(saved, "Analitics.info")))
         Assert.Equal(6, Directory.GetFiles(saved, "*.xml").Length)
 
