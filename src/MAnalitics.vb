@@ -908,7 +908,9 @@ Module MAnalitics
                 ' is empty.
                 Dim rez = GetResult(Analitics_Arrays(ari), KREC)
                 Dim winOrg = GetWinnerOrg(KREC, rez, isGood)
-                If IsNothing(winOrg) Then
+                ' A tender without a winner queues nothing: the slot added above is taken back.
+                If winOrg.inn = "" Then
+                    ReDim Preserve Analitics_Buffer(cnt - 1)
                     Exit Sub
                 End If
                 Analitics_Buffer(cnt).OrgInn = winOrg.inn

@@ -1178,8 +1178,8 @@ Module MGetInfoFromFile
         If GetWinnerOrgIndex = 0 Then
             If UBound(rez.Zayavki) > 0 Then
                 ' Fallback: the lowest price wins, using LastPrice where Price is 0; ties go to
-                ' the earlier bid. Example: bids priced 0 (last price 500) and 450 give the second
-                ' bid.
+                ' the earlier bid, and a bid with neither price is passed over. Example: bids
+                ' priced 0 (last price 500) and 450 give the second bid.
                 Dim minprice As Single = CSng(rez.Zayavki(1).Price)
                 If minprice = 0 Then minprice = CSng(rez.Zayavki(1).LastPrice)
                 Dim amin As Integer = 1
@@ -1187,12 +1187,12 @@ Module MGetInfoFromFile
                 For i = 2 To UBound(rez.Zayavki)
                     curprice = CSng(rez.Zayavki(i).Price)
                     If curprice = 0 Then curprice = CSng(rez.Zayavki(i).LastPrice)
-                    If curprice < minprice Then
+                    If curprice > 0 And (curprice < minprice Or minprice = 0) Then
                         minprice = curprice
                         amin = i
                     End If
                 Next
-                If curprice > 0 Then
+                If minprice > 0 Then
                     GetWinnerOrgIndex = amin
                 Else
                     IsReal = True

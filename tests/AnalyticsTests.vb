@@ -69,6 +69,16 @@ Public Class AnalyticsTests
     <Fact>
     Public Sub WinnerAndInnSetsHoldThatOrganisationsTenders()
         Dim fm = StartWithArchive()
+        ' A tender without a protocol has no winner to build a set for.
+        ListTests.RowOf(fm, "0173200001425000012")
+        fm.M_SuppliersForAll_Period.PerformClick()
+        Assert.Equal(0, UBound(MAnalitics.Analitics_Buffer))
+        ' Without a flag the lowest positive price wins, also for a lone bid.
+        Dim bids As New ResultRec With {.Zayavki = {Nothing, New ApplicationRec With {.Price = 500}, Nothing}}
+        Assert.Equal(1, MGetInfoFromFile.GetWinnerOrgIndex(bids, False, False))
+        ReDim Preserve bids.Zayavki(1)
+        Assert.Equal(1, MGetInfoFromFile.GetWinnerOrgIndex(bids, False, False))
+
         ListTests.RowOf(fm, "32514700101")
         fm.M_SuppliersForAll_Period.PerformClick()
         Dim k = WaitForSet(fm)
