@@ -446,15 +446,16 @@ Module MAnalitics
                 End If
                 Dim rn As Long = ValLong(krec.ReestrNum)
                 For ikonkurs = 1 To UBound(ar.Konkursi)
-                    ' A repeated registry number replaces the stored record only when the stored
-                    ' notice file name compares less than or equal, as a string, to the new one.
+                    ' A repeated registry number is never stored twice. It replaces the stored
+                    ' record only when the stored notice file name compares less than or equal, as a
+                    ' string, to the new one.
                     If rn = ar.RNs_k(ikonkurs) Then
                         If My.Computer.FileSystem.GetName(ar.Konkursi(ikonkurs).TmpNotifyFileFullName) _
                             <= My.Computer.FileSystem.GetName(krec.TmpNotifyFileFullName) Then
                             ar.Konkursi(ikonkurs) = krec
-                            a_add_new_konkurs = ikonkurs
-                            Exit Function
                         End If
+                        a_add_new_konkurs = ikonkurs
+                        Exit Function
                     End If
                 Next
 

@@ -1239,11 +1239,12 @@ Module MGetInfoFromFile
                 For i = 1 To AR.konkursCounter
                     If RNs_k = AR.RNs_k(i) Then
                         ' An existing record is replaced only when its notice file name does not
-                        ' sort after the new one, so the same or later name wins.
+                        ' sort after the new one, so the same or later name wins; it is never
+                        ' added twice.
                         If Not (My.Computer.FileSystem.GetName(AR.Konkursi(i).TmpNotifyFileFullName) > My.Computer.FileSystem.GetName(KR.TmpNotifyFileFullName)) Then
                             AR.Konkursi(i) = KR
-                            Return i
                         End If
+                        Return i
                     End If
                 Next
             End If

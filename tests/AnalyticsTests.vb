@@ -107,4 +107,19 @@ Public Class AnalyticsTests
         WaitForSet(fm)
         Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
     End Sub
+
+    <Fact>
+    Public Sub ANoticeReadAgainUnderAnEarlierNameIsKeptOnce()
+        FreshUser()
+        Dim sets, loads As MAnalitics.Analitics_Data
+        MAnalitics.InitAnaliticsArraysKonkursi(sets)
+        MAnalitics.InitAnaliticsArraysKonkursi(loads)
+        For Each name In {"b.xml", "a.xml"}
+            File.WriteAllText(UserDir & name, "<purchaseNumber>0173200001425000011</purchaseNumber>")
+            Assert.Equal(1, MAnalitics.a_add_new_konkurs(sets, UserDir & name, 0, -1))
+            Dim kr As New KonkursRec With {.ReestrNum = "0173200001425000011", .TmpNotifyFileFullName = UserDir & name}
+            Assert.Equal(1, MGetInfoFromFile.add_new_konkurs(loads, kr, True, False, False, False))
+        Next
+        Assert.EndsWith("b.xml", loads.Konkursi(1).TmpNotifyFileFullName)
+    End Sub
 End Class
