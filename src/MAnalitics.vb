@@ -728,8 +728,8 @@ Module MAnalitics
     End Sub
 
     ''' <summary>
-    ''' Only the counter is reset. The allocated arrays keep their length and old entries until new
-    ''' adds overwrite them from index 1 and the Fix routines trim them.
+    ''' The counter is reset and the arrays start again with only the placeholder slot 0; adds grow
+    ''' them from index 1 and the Fix routines trim them.
     ''' </summary>
     Public Sub InitAnaliticsArraysKonkursi(ByRef ar As Analitics_Data)
         ar.konkursCounter = 0

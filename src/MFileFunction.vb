@@ -161,7 +161,6 @@ Module MFileFunction
             If My.Computer.FileSystem.FileExists(fn) Then
                 Call LoadIniFile(iniFileNum, fn, False)
                 Ss = ReadSections(iniFileNum)
-                ReDim Konkurses(UBound(vr) - 1)
                 ' Sections are read from index 1 and section i fills vr(i - 1). With no sections,
                 ' or a missing file, the result is one empty record.
                 If UBound(Ss) > 1 Then ReDim vr(UBound(Ss) - 1)
@@ -202,8 +201,15 @@ Module MFileFunction
             st.Close()
         Catch ex As Exception
             TakeError(ex, False)
+            ' A failed write still closes the file (closing may fail the same way) and returns
+            ' False.
+            Try
+                If Not IsNothing(st) Then st.Close()
+            Catch
+            End Try
+            Exit Function
         End Try
-        ' True is returned whenever the function ends. A write failure only goes to TakeError.
+        ' True is returned only when the index file was written and closed.
         SaveIndexFile = True
     End Function
 

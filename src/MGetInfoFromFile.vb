@@ -38,6 +38,7 @@ Module MGetInfoFromFile
             sw.WriteLine(text)
             sw.Flush()
             sw.Close()
+            SaveTextToFile = True
         Catch ex As Exception
             MError.TakeError(ex, False)
         End Try
@@ -518,7 +519,6 @@ Module MGetInfoFromFile
                     pr.sum = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(t, New String() {"sum"}))
                     pr.AdditionalInfo = MOtherFunct.getFrazaInStr(t, New String() {"additionalInfo"})
 
-                    pr.AdditionalInfo = ""
                     If pr.name <> "" Then
                         Dim u As Integer = UBound(LIList) + 1
                         ReDim Preserve LIList(u)
@@ -574,8 +574,8 @@ Module MGetInfoFromFile
 
             If zt = 1 Then
                 res.FullName = (MOtherFunct.getFrazaInStr(html, New String() {"fullName"}))
-                res.PostAddres = (MOtherFunct.getFrazaInStr(html, New String() {"factAddress"}))
-                res.urAddress = (MOtherFunct.getFrazaInStr(html, New String() {"postAddress"}))
+                res.PostAddres = (MOtherFunct.getFrazaInStr(html, New String() {"postAddress"}))
+                res.urAddress = (MOtherFunct.getFrazaInStr(html, New String() {"factAddress"}))
                 res.ShortName = (res.FullName)
                 res.inn = (MOtherFunct.getFrazaInStr(html, New String() {"INN"}))
                 res.kpp = (MOtherFunct.getFrazaInStr(html, New String() {"KPP"}))
@@ -1059,7 +1059,7 @@ Module MGetInfoFromFile
         Dim i As Integer = InStr(s, "purchase")
         If i = 0 Then Exit Function
         s = Mid(s, i)
-        AddNewIndex = s
+        AddNewIndex = True
 
     End Function
 
@@ -1100,6 +1100,7 @@ Module MGetInfoFromFile
                 End Try
             Next
         Next
+        CreateLinksNotifyWithProts = linkCount
     End Function
 
     ''' <summary>
