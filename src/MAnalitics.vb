@@ -446,15 +446,16 @@ Module MAnalitics
                 End If
                 Dim rn As Long = ValLong(krec.ReestrNum)
                 For ikonkurs = 1 To UBound(ar.Konkursi)
-                    ' A repeated registry number replaces the stored record only when the stored
-                    ' notice file name compares less than or equal, as a string, to the new one.
+                    ' A repeated registry number is never stored twice. It replaces the stored
+                    ' record only when the stored notice file name compares less than or equal, as a
+                    ' string, to the new one.
                     If rn = ar.RNs_k(ikonkurs) Then
                         If My.Computer.FileSystem.GetName(ar.Konkursi(ikonkurs).TmpNotifyFileFullName) _
                             <= My.Computer.FileSystem.GetName(krec.TmpNotifyFileFullName) Then
                             ar.Konkursi(ikonkurs) = krec
-                            a_add_new_konkurs = ikonkurs
-                            Exit Function
                         End If
+                        a_add_new_konkurs = ikonkurs
+                        Exit Function
                     End If
                 Next
 
@@ -658,16 +659,17 @@ Module MAnalitics
                                                  Optional Rewrite As Boolean = True) As Boolean
         Save_Current_Analitics_Array = False
         Try
-            ' The folder name joins year, month, day, hour, minute and second without padding. Two
-            ' saves in the same second reach the same folder, and Rewrite then decides between
-            ' replacing it and returning False.
+            ' The folder name joins year, month, day, hour, minute and second, each padded to its
+            ' width. Two saves in the same second reach the same folder, and Rewrite then decides
+            ' between replacing it and returning False.
             Dim fdir As String = WorkDir & "Sel" & "\" &
-                Now.Year & Now.Month & Now.Day & Now.Hour & Now.Minute & Now.Second
+                Format(Now, "yyyyMMddHHmmss")
             If My.Computer.FileSystem.DirectoryExists(fdir) Then
                 If Rewrite Then
                     Try
                         My.Computer.FileSystem.DeleteDirectory(fdir,
                                                                FileIO.DeleteDirectoryOption.DeleteAllContents)
+                        My.Computer.FileSystem.CreateDirectory(fdir)
                     Catch ex As Exception
                         Exit Function
                     End Try
@@ -726,8 +728,8 @@ Module MAnalitics
     End Sub
 
     ''' <summary>
-    ''' Only the counter is reset. The allocated arrays keep their length and old entries until new
-    ''' adds overwrite them from index 1 and the Fix routines trim them.
+    ''' The counter is reset and the arrays start again with only the placeholder slot 0; adds grow
+    ''' them from index 1 and the Fix routines trim them.
     ''' </summary>
     Public Sub InitAnaliticsArraysKonkursi(ByRef ar As Analitics_Data)
         ar.konkursCounter = 0
@@ -907,7 +909,9 @@ Module MAnalitics
                 ' is empty.
                 Dim rez = GetResult(Analitics_Arrays(ari), KREC)
                 Dim winOrg = GetWinnerOrg(KREC, rez, isGood)
-                If IsNothing(winOrg) Then
+                ' A tender without a winner queues nothing: the slot added above is taken back.
+                If winOrg.inn = "" Then
+                    ReDim Preserve Analitics_Buffer(cnt - 1)
                     Exit Sub
                 End If
                 Analitics_Buffer(cnt).OrgInn = winOrg.inn

@@ -38,6 +38,7 @@ Module MGetInfoFromFile
             sw.WriteLine(text)
             sw.Flush()
             sw.Close()
+            SaveTextToFile = True
         Catch ex As Exception
             MError.TakeError(ex, False)
         End Try
@@ -518,7 +519,6 @@ Module MGetInfoFromFile
                     pr.sum = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(t, New String() {"sum"}))
                     pr.AdditionalInfo = MOtherFunct.getFrazaInStr(t, New String() {"additionalInfo"})
 
-                    pr.AdditionalInfo = ""
                     If pr.name <> "" Then
                         Dim u As Integer = UBound(LIList) + 1
                         ReDim Preserve LIList(u)
@@ -574,8 +574,8 @@ Module MGetInfoFromFile
 
             If zt = 1 Then
                 res.FullName = (MOtherFunct.getFrazaInStr(html, New String() {"fullName"}))
-                res.PostAddres = (MOtherFunct.getFrazaInStr(html, New String() {"factAddress"}))
-                res.urAddress = (MOtherFunct.getFrazaInStr(html, New String() {"postAddress"}))
+                res.PostAddres = (MOtherFunct.getFrazaInStr(html, New String() {"postAddress"}))
+                res.urAddress = (MOtherFunct.getFrazaInStr(html, New String() {"factAddress"}))
                 res.ShortName = (res.FullName)
                 res.inn = (MOtherFunct.getFrazaInStr(html, New String() {"INN"}))
                 res.kpp = (MOtherFunct.getFrazaInStr(html, New String() {"KPP"}))
@@ -1059,7 +1059,7 @@ Module MGetInfoFromFile
         Dim i As Integer = InStr(s, "purchase")
         If i = 0 Then Exit Function
         s = Mid(s, i)
-        AddNewIndex = s
+        AddNewIndex = True
 
     End Function
 
@@ -1100,6 +1100,7 @@ Module MGetInfoFromFile
                 End Try
             Next
         Next
+        CreateLinksNotifyWithProts = linkCount
     End Function
 
     ''' <summary>
@@ -1178,8 +1179,8 @@ Module MGetInfoFromFile
         If GetWinnerOrgIndex = 0 Then
             If UBound(rez.Zayavki) > 0 Then
                 ' Fallback: the lowest price wins, using LastPrice where Price is 0; ties go to
-                ' the earlier bid. Example: bids priced 0 (last price 500) and 450 give the second
-                ' bid.
+                ' the earlier bid, and a bid with neither price is passed over. Example: bids
+                ' priced 0 (last price 500) and 450 give the second bid.
                 Dim minprice As Single = CSng(rez.Zayavki(1).Price)
                 If minprice = 0 Then minprice = CSng(rez.Zayavki(1).LastPrice)
                 Dim amin As Integer = 1
@@ -1187,12 +1188,12 @@ Module MGetInfoFromFile
                 For i = 2 To UBound(rez.Zayavki)
                     curprice = CSng(rez.Zayavki(i).Price)
                     If curprice = 0 Then curprice = CSng(rez.Zayavki(i).LastPrice)
-                    If curprice < minprice Then
+                    If curprice > 0 And (curprice < minprice Or minprice = 0) Then
                         minprice = curprice
                         amin = i
                     End If
                 Next
-                If curprice > 0 Then
+                If minprice > 0 Then
                     GetWinnerOrgIndex = amin
                 Else
                     IsReal = True
@@ -1239,11 +1240,12 @@ Module MGetInfoFromFile
                 For i = 1 To AR.konkursCounter
                     If RNs_k = AR.RNs_k(i) Then
                         ' An existing record is replaced only when its notice file name does not
-                        ' sort after the new one, so the same or later name wins.
+                        ' sort after the new one, so the same or later name wins; it is never
+                        ' added twice.
                         If Not (My.Computer.FileSystem.GetName(AR.Konkursi(i).TmpNotifyFileFullName) > My.Computer.FileSystem.GetName(KR.TmpNotifyFileFullName)) Then
                             AR.Konkursi(i) = KR
-                            Return i
                         End If
+                        Return i
                     End If
                 Next
             End If

@@ -51,6 +51,7 @@ Public Class AnalyticsTests
 
         fm.MList.DropDownItems("MAnalitics_Save").PerformClick()
         Dim saved = Directory.GetDirectories(UserDir & "Sel").Single()
+        Assert.Matches("^\d{14}$", Path.GetFileName(saved))
         Assert.Contains("OrgINN=0077124016", File.ReadAllText(Path.Combine(saved, "Analitics.info")))
         Assert.Equal(6, Directory.GetFiles(saved, "*.xml").Length)
 
@@ -68,6 +69,16 @@ Public Class AnalyticsTests
     <Fact>
     Public Sub WinnerAndInnSetsHoldThatOrganisationsTenders()
         Dim fm = StartWithArchive()
+        ' A tender without a protocol has no winner to build a set for.
+        ListTests.RowOf(fm, "0173200001425000012")
+        fm.M_SuppliersForAll_Period.PerformClick()
+        Assert.Equal(0, UBound(MAnalitics.Analitics_Buffer))
+        ' Without a flag the lowest positive price wins, also for a lone bid.
+        Dim bids As New ResultRec With {.Zayavki = {Nothing, New ApplicationRec With {.Price = 500}, Nothing}}
+        Assert.Equal(1, MGetInfoFromFile.GetWinnerOrgIndex(bids, False, False))
+        ReDim Preserve bids.Zayavki(1)
+        Assert.Equal(1, MGetInfoFromFile.GetWinnerOrgIndex(bids, False, False))
+
         ListTests.RowOf(fm, "32514700101")
         fm.M_SuppliersForAll_Period.PerformClick()
         Dim k = WaitForSet(fm)
@@ -95,5 +106,20 @@ Public Class AnalyticsTests
         Assert.Equal({"TenderManClient"}, said)
         WaitForSet(fm)
         Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
+    End Sub
+
+    <Fact>
+    Public Sub ANoticeReadAgainUnderAnEarlierNameIsKeptOnce()
+        FreshUser()
+        Dim sets, loads As MAnalitics.Analitics_Data
+        MAnalitics.InitAnaliticsArraysKonkursi(sets)
+        MAnalitics.InitAnaliticsArraysKonkursi(loads)
+        For Each name In {"b.xml", "a.xml"}
+            File.WriteAllText(UserDir & name, "<purchaseNumber>0173200001425000011</purchaseNumber>")
+            Assert.Equal(1, MAnalitics.a_add_new_konkurs(sets, UserDir & name, 0, -1))
+            Dim kr As New KonkursRec With {.ReestrNum = "0173200001425000011", .TmpNotifyFileFullName = UserDir & name}
+            Assert.Equal(1, MGetInfoFromFile.add_new_konkurs(loads, kr, True, False, False, False))
+        Next
+        Assert.EndsWith("b.xml", loads.Konkursi(1).TmpNotifyFileFullName)
     End Sub
 End Class
