@@ -52,7 +52,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             ' The Finally block also runs after the successful close above, so these calls can
             ' throw. The empty Catch keeps that from escaping.
             Try
-                CurDoc.Close()
+                If CurDoc IsNot Nothing Then CurDoc.Close()
                 CurApp.Quit()
 
             Catch ex As Exception
@@ -75,7 +75,6 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
         Dim WDoc As Microsoft.Office.Interop.Word.Document
         Dim datPath As String
         Try
-            WDoc = New Microsoft.Office.Interop.Word.Document
             datPath = getKotirovkiStartPath()
             ' An empty path means the registry key or value was missing. Then no External.dat is
             ' written, but Word still starts.
@@ -84,10 +83,12 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             ' add-in loads with that instance.
             setKotirovkaStatus(3)
             WordApp = New Microsoft.Office.Interop.Word.Application
-            WordApp.Documents.Add()
+            WDoc = WordApp.Documents.Add()
 
             WordApp.Visible = True
+            StartWORD = True
         Catch ex As Exception
+            MError.TakeError(ex, False)
 
         Finally
             ' LoadBehavior goes back to 0 whether or not Word started. The add-in then loads only
@@ -173,8 +174,8 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                             kk.Font.Size = Strs(i).FontSize
                             ' A default Color is empty, so an omitted colour leaves the cell's
                             ' existing Excel colour in place.
-                            If Not Strs(i).FontColor.IsEmpty Then kk.Font.Color = Strs(i).FontColor
-                            If Not Strs(i).BackColor.IsEmpty Then kk.Interior.Color = Strs(i).BackColor
+                            If Not Strs(i).FontColor.IsEmpty Then kk.Font.Color = ColorTranslator.ToOle(Strs(i).FontColor)
+                            If Not Strs(i).BackColor.IsEmpty Then kk.Interior.Color = ColorTranslator.ToOle(Strs(i).BackColor)
 
                             If Strs(i).BottomBorder Then
                                 ' Border index 9 is the bottom edge, 7 the left and 10 the right.
@@ -214,7 +215,8 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
 
 
         Catch ex As Exception
-
+            ' A line that fails part way keeps its row, so the next line does not overwrite it.
+            row = row + 1
         End Try
 
 
@@ -417,10 +419,10 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             CreateReportByAnalitics = True
 
         Catch ex As Exception
-
+            MError.TakeError(ex, False)
         Finally
-            CurDoc.Close()
-            CurApp.Quit()
+            If CurDoc IsNot Nothing Then CurDoc.Close()
+            If CurApp IsNot Nothing Then CurApp.Quit()
         End Try
 
     End Function

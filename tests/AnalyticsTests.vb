@@ -96,4 +96,15 @@ Public Class AnalyticsTests
         WaitForSet(fm)
         Assert.Equal({"0173200001425000011", "0173200001425000012", "32514700101", "32514700115"}, Numbers(fm))
     End Sub
+
+    <Fact>
+    Public Sub ReportLineGivesExcelOleColoursAndMovesToTheNextRow()
+        Dim app As New Microsoft.Office.Interop.Excel.Application
+        Dim ws = CType(app.Workbooks.Add().Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim row = 1
+        MOfficeFunction.Add_Line_To_Excel(ws, row, {MOfficeFunction.ConvStrToExcel("|Электронный аукцион| ремонт", FontColor_:=Drawing.Color.Red, BackColor_:=Drawing.Color.LightGreen)})
+        Assert.Equal(2, row)
+        Assert.Equal(Of Object)(Drawing.ColorTranslator.ToOle(Drawing.Color.LightGreen), ws.Cells(1, 1).Interior.Color)
+        Assert.Equal(Of Object)(Drawing.ColorTranslator.ToOle(Drawing.Color.Red), ws.Cells(1, 1).Font.Color)
+    End Sub
 End Class
