@@ -143,6 +143,7 @@ Module MFTP
             UploadFTPFile_cont_ = True
         Catch ex As Exception
         Finally
+            If request IsNot Nothing Then request.Dispose()
         End Try
 
         Return UploadFTPFile_cont_
@@ -165,9 +166,10 @@ Module MFTP
         Dim GetFTPDirectoryList_ As String() = New String(0) {}
         GetFTPDirectoryList = GetFTPDirectoryList_
         Try
-            ' Up to two attempts; the first success returns at once.
+            ' Up to two attempts; the first success returns at once, and only a failed second one
+            ' is shown when showerr is set.
             For j = 1 To 2
-                If GetFTPDirectoryList_cont(GetFTPDirectoryList_, ServerDirectory, showerr, ftpLogin, ftpPass) Then
+                If GetFTPDirectoryList_cont(GetFTPDirectoryList_, ServerDirectory, showerr And j = 2, ftpLogin, ftpPass) Then
                     GetFTPDirectoryList = GetFTPDirectoryList_
                     Exit Function
                 End If
@@ -194,6 +196,8 @@ Module MFTP
             Dim ResponseStream As Stream = str.GetResponseStream
             Dim sr As StreamReader = New StreamReader(ResponseStream)
             Dim row As String = sr.ReadToEnd
+            sr.Close()
+            str.Close()
 
             ' ListDirectory returns bare names separated by CRLF; "." and ".." are dropped in case
             ' the server includes them.
@@ -212,7 +216,7 @@ Module MFTP
             GetFTPDirectoryList_cont_ = True
 
         Catch ex As Exception
-
+            If showerr Then TakeError(ex, False)
         End Try
 
         Return GetFTPDirectoryList_cont_
@@ -246,6 +250,7 @@ Module MFTP
             FTP_.Method = WebRequestMethods.Ftp.MakeDirectory
             FTP_.Timeout = 5000
             Dim str As FtpWebResponse = FTP_.GetResponse
+            str.Close()
             ' Any error response, including one for a directory that already exists, returns
             ' False.
             FTP_CreateDirectory_ = True
@@ -277,12 +282,12 @@ Module MFTP
             request.Credentials = New NetworkCredential(ftpLogin, ftpPass)
             'Download the file. 
             request.DownloadFile(FtpPath & ftpFileName, LocalFileName)
-            'release the resources.
-            request.Dispose()
             DonloadFTPFile_cont_ = True
         Catch ex As Exception
 
         Finally
+            'release the resources.
+            If request IsNot Nothing Then request.Dispose()
         End Try
 
         Return DonloadFTPFile_cont_
@@ -365,14 +370,12 @@ Module MFTP
                         For k = 1 To UBound(FileList)
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
                                 If getappendDateFromFileName(FileList(k), d1, d2) Then
-                                    ' And binds tighter than Or, so this reads (fromDate <= d1 And
-                                    ' fromDate <= d2) Or (toDate <= d1 And toDate <= d2). With
-                                    ' toDate on or after fromDate it keeps a file only when both
-                                    ' its dates are on or after fromDate, and toDate sets no upper
-                                    ' limit. For example, with fromDate the 1st, a file dated 5th
-                                    ' to 6th is kept and one dated 28th to 29th of the month
-                                    ' before is dropped.
-                                    If fromDate <= d1 And fromDate <= d2 Or toDate <= d1 And toDate <= d2 Then
+                                    ' A file is kept when both its dates are on or after fromDate
+                                    ' and it starts on or before the day toDate. For example, with
+                                    ' fromDate the 1st and toDate the 10th, a file dated 5th to 6th
+                                    ' is kept, and ones dated 28th to 29th of the month before or
+                                    ' 11th to 12th are dropped.
+                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)
@@ -423,7 +426,7 @@ Module MFTP
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
 
                                 If getappendDateFromFileName(FileList(k), d1, d2) Then
-                                    If fromDate <= d1 And fromDate <= d2 Or toDate <= d1 And toDate <= d2 Then
+                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)     'FtpPath
@@ -440,12 +443,14 @@ Module MFTP
                     If WF_Terminate Then Exit Function
                 Next
             End If
+            LoadAllNewNoticeFromZakupkiGovRu_ = True
         Catch ex As Exception
         Finally
             DownLoadNotificationsFromFTP_ISBUSY = False
             msg("", False, "")
             SaveParams()
         End Try
+        Return LoadAllNewNoticeFromZakupkiGovRu_
     End Function
 
     Public Function DownloadNewFilesFromFTP(fls() As FileDLDRec, ftpLog As String, ftpPass As String, ForceDownloadAndRewrite As Boolean) As Integer
