@@ -57,17 +57,11 @@ Module MThread
     End Function
 
     Public Sub Thread_Get_NID(ByVal KID As Integer, ByVal LID As Integer, ByVal RN As String)
-        GET_NID_RN = RN
-        GET_NID_KID = KID
-        GET_NID_LID = LID
-        Dim getInfo As New TaskDelegate(AddressOf Thread_Get_NID_Realize)
+        Dim getInfo As New TaskDelegate(Sub() Thread_Get_NID_Realize(RN, KID, LID))
         getInfo.BeginInvoke(Nothing, Nothing)
     End Sub
 
-    Private GET_NID_RN As String
-    Private GET_NID_KID As Integer
-    Private GET_NID_LID As Integer
-    Public Sub Thread_Get_NID_Realize()
+    Public Sub Thread_Get_NID_Realize(ByVal GET_NID_RN As String, ByVal GET_NID_KID As Integer, ByVal GET_NID_LID As Integer)
         Analitics_Arrays(GET_NID_LID).Konkursi(GET_NID_KID).NID = Get_NID(GET_NID_RN, True)
     End Sub
 #Region "Аналитика"
@@ -155,18 +149,12 @@ Module MThread
     Public Sub downloadListAndDocs()
         Dim RN As String = Trim(RNDLD)
     End Sub
-    Private ADD_NEW_KONKURS_KR As KonkursRec
-    Private ADD_NEW_KONKURS_LID As Integer
     Public Sub THREAD_ADD_NEW_KONKURS_ASYNC(ByVal cr_ As KonkursRec, ByVal LID_ As Integer)
-        ADD_NEW_KONKURS_KR = cr_
-        ADD_NEW_KONKURS_LID = LID_
-        Dim AddNewKonkurs As New TaskDelegate(AddressOf AddNewKonkurs_realize)
+        Dim AddNewKonkurs As New TaskDelegate(Sub() AddNewKonkurs_realize(cr_, LID_))
         AddNewKonkurs.BeginInvoke(Nothing, Nothing)
     End Sub
-    Public Sub AddNewKonkurs_realize()
+    Public Sub AddNewKonkurs_realize(ByVal cr As KonkursRec, ByVal LID As Integer)
         Dim errors_cnt As Integer
-        Dim cr As KonkursRec = ADD_NEW_KONKURS_KR
-        Dim LID As Integer = ADD_NEW_KONKURS_LID
 LABSTART:
         errors_cnt = add_new_konkurs(Analitics_Arrays(LID), cr, True, True, True, True)
         If errors_cnt > 0 Then
@@ -282,11 +270,13 @@ LABSTART:
 #End Region
 #Region "Загрузка уведомлений из директории загрузки"
     Public Sub LoadNotificationsFromDownloadDir_FromThread()
-        While LoadNotificationsFromDownloadDir_ISBUSY
-            Thread.Sleep(0)
-        End While
-        Try
+        SyncLock THREAD_NP_LOAD_LOCK
+            While LoadNotificationsFromDownloadDir_ISBUSY
+                Thread.Sleep(0)
+            End While
             LoadNotificationsFromDownloadDir_ISBUSY = True
+        End SyncLock
+        Try
             InitAnaliticsArraysKonkursi(Analitics_Arrays(0))
             InitAnaliticsArraysProtocol(Analitics_Arrays(0))
             LoadDataFromDownloadDir(0, THREAD_NP_LOAD_REGIONS, True, True, False, THREAD_NP_LOAD_FZ44, THREAD_NP_LOAD_FZ223, THREAD_NP_LOAD_FROMDATE)
@@ -300,6 +290,7 @@ LABSTART:
             LoadNotificationsFromDownloadDir_ISBUSY = False
         End Try
     End Sub
+    Private THREAD_NP_LOAD_LOCK As New Object
     Private THREAD_NP_LOAD_REGIONS As String()
     Private THREAD_NP_LOAD_FZ44 As Boolean
     Private THREAD_NP_LOAD_FZ223 As Boolean
@@ -316,18 +307,12 @@ LABSTART:
     End Sub
 #End Region
 #Region "Функции работы с аналитикой"
-    Public DLD_DOC_KID As Integer
-    Public DLD_DOC_LID As Integer
     Public Sub Thread_downLoadDocFromKonkurs(ByVal KID As Integer, ByVal LID As Integer)
-        DLD_DOC_KID = KID
-        DLD_DOC_LID = LID
-        Dim DowndLoad As New TaskDelegate(AddressOf downLoadDocFromKonkurs)
+        Dim DowndLoad As New TaskDelegate(Sub() downLoadDocFromKonkurs(KID, LID))
         DowndLoad.BeginInvoke(Nothing, Nothing)
     End Sub
-    Public Sub downLoadDocFromKonkurs()
+    Public Sub downLoadDocFromKonkurs(ByVal KID As Integer, ByVal LID As Integer)
         Dim Path As String
-        Dim LID As Integer = DLD_DOC_LID
-        Dim KID As Integer = DLD_DOC_KID
         Dim rr1 As ResultRec = GetResult(Analitics_Arrays(LID), Analitics_Arrays(LID).Konkursi(KID))
         If Not IsNothing(Analitics_Arrays(LID).Konkursi(KID).attachments) Then
             For j As Integer = 1 To UBound(Analitics_Arrays(LID).Konkursi(KID).attachments)

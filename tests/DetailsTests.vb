@@ -140,6 +140,14 @@ Public Class DetailsTests
                 d.Close()
             End Sub)
         Assert.NotEmpty(Directory.GetFiles(UserDir & "0373100000126000012").Where(Function(p) Not p.EndsWith(".info")))
+        ' Two tenders' files asked for one right after the other both arrive.
+        Dim two = {"0373100000126000013", "32612345678"}
+        Dim kids = two.Select(Function(rn) Array.FindIndex(MAnalitics.Analitics_Arrays(0).Konkursi, Function(k) k.ReestrNum = rn)).ToArray()
+        Array.ForEach(two, Sub(rn) Directory.CreateDirectory(UserDir & rn))
+        MThread.Thread_downLoadDocFromKonkurs(kids(0), 0)
+        MThread.Thread_downLoadDocFromKonkurs(kids(1), 0)
+        Pump(10, Function() two.All(Function(rn) Directory.GetFiles(UserDir & rn).Any()))
+        Assert.All(two, Sub(rn) Assert.NotEmpty(Directory.GetFiles(UserDir & rn)))
         Dim ext = File.ReadAllText("/tmp/tenderman-kotirovka/External.dat", Text.Encoding.GetEncoding(1251))
         Assert.Contains("Реестровый номер=0373100000126000012", ext)
         Assert.Contains("Сумма наша=2199999,5 (два миллиона сто девяносто девять тысяч девятьсот девяносто девять ) рублей  50 копеек", ext)
@@ -177,5 +185,14 @@ Public Class DetailsTests
                 d.Close()
             End Sub)
         Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
+        ' Two lookups started one right after the other each reach their own tender.
+        Dim kid2 = Array.FindIndex(MAnalitics.Analitics_Arrays(0).Konkursi, Function(k) k.ReestrNum = "32612345690")
+        MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID = ""
+        MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID = ""
+        MThread.Thread_Get_NID(kid, 0, "32612345678")
+        MThread.Thread_Get_NID(kid2, 0, "32612345690")
+        Pump(10, Function() MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID <> "" AndAlso MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID <> "")
+        Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
+        Assert.Equal("932612345690", MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID)
     End Sub
 End Class

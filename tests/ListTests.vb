@@ -138,6 +138,23 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub TendersAddedByNumberOneRightAfterTheOtherBothArrive()
+        StartWithServer()
+        ' Into a data set of their own, as "Добавить по реестровому номеру" adds to the one shown.
+        Dim lid = UBound(MAnalitics.Analitics_Arrays) + 1
+        ReDim Preserve MAnalitics.Analitics_Arrays(lid)
+        ReDim MAnalitics.Analitics_Arrays(lid).Konkursi(10)
+        ReDim MAnalitics.Analitics_Arrays(lid).RNs_k(10)
+        MThread.THREAD_ADD_NEW_KONKURS_ASYNC(New KonkursRec With {.ReestrNum = "32600000001"}, lid)
+        MThread.THREAD_ADD_NEW_KONKURS_ASYNC(New KonkursRec With {.ReestrNum = "32600000002"}, lid)
+        Dim added = Function() MAnalitics.Analitics_Arrays(lid).Konkursi.Skip(1).Take(MAnalitics.Analitics_Arrays(lid).konkursCounter).Select(Function(k) k.ReestrNum).OrderBy(Function(n) n).ToArray()
+        Pump(10, Function() MAnalitics.Analitics_Arrays(lid).konkursCounter = 2)
+        Dim got = added()
+        ReDim Preserve MAnalitics.Analitics_Arrays(lid - 1)
+        Assert.Equal({"32600000001", "32600000002"}, got)
+    End Sub
+
+    <Fact>
     Public Sub ThemeMenuSwitchesTheThemeAndTheTrayHidesAndShowsTheWindow()
         Dim fm = StartWithServer()
         ReDim Preserve MPublicVars.Konkurses(1)
