@@ -126,6 +126,7 @@ Module MNetFunction
     End Function
     Public Function GetHTML_(ByVal url As String, ByVal Win1251Code As Boolean, Optional ByVal silent As Boolean = False) As String
         Dim sHTML As String = ""
+        Dim objHttpResponce As System.Net.HttpWebResponse = Nothing
         GetHTML_ = ""
         Try
             Dim objHttpRequest As System.Net.HttpWebRequest
@@ -135,7 +136,6 @@ Module MNetFunction
             objHttpRequest.Accept =
                 "image/gif, image/x-xbitmap, image/jpeg, image/pjpeg, application/x-shockwave-flash, application/vnd.ms-excel, application/vnd.ms-powerpoint, application/msword, */*" ' Настройки браузера
             objHttpRequest.Headers.Add("Accept-Language", "ru") ' Настройки браузера
-            Dim objHttpResponce As System.Net.HttpWebResponse
             objHttpResponce = CType(objHttpRequest.GetResponse, System.Net.HttpWebResponse) ' Ответ сервера
             Dim Stream As System.IO.Stream = objHttpResponce.GetResponseStream() ' Поток, полученный с сервера
             Dim objEnc As System.Text.Encoding
@@ -160,6 +160,8 @@ Module MNetFunction
             objHttpResponce.Close() ' Процедуры освобождения памяти и закрытия объектов
             GetHTML_ = sHTML
         Catch ex As Exception ' В случае ошибки
+            If Not IsNothing(objHttpResponce) Then objHttpResponce.Close()
+            Throw
         End Try
 
     End Function
@@ -193,7 +195,7 @@ Module MNetFunction
                 For i = 0 To objHttpResponce.Headers.Count - 1
                     newPathList = objHttpResponce.Headers(i)
                     If InStr(newPathList, "filename=") <> 0 Then
-                        Dim headerName As String = Path.GetFileName(Mid(newPathList, 10, Len(newPathList) - 10 + 1))
+                        Dim headerName As String = Path.GetFileName(Replace(Mid(newPathList, InStr(newPathList, "filename=") + 9), """", ""))
                         If headerName <> "" Then FNs = headerName
                     End If
                 Next i
@@ -204,7 +206,7 @@ Module MNetFunction
                 Dim Nbytes = CInt(objHttpResponce.ContentLength)
                 If Nbytes = -1 Then
                     outputStream = objHttpResponce.GetResponseStream() ' Поток, полученный с сервера
-                    outputFileStream = New FileStream(dir & FNs, FileMode.OpenOrCreate, FileAccess.Write)
+                    outputFileStream = New FileStream(dir & FNs, FileMode.Create, FileAccess.Write)
                     Dim maxrec As Integer = 256
                     Dim cBuffer(maxrec) As Byte
 
@@ -241,7 +243,7 @@ id13:
                     outputStream.Close()
                     objHttpResponce.Close() ' Процедуры освобождения памяти и закрытия объектов
 
-                    outputFileStream = New FileStream(dir & FNs, FileMode.OpenOrCreate, FileAccess.Write)
+                    outputFileStream = New FileStream(dir & FNs, FileMode.Create, FileAccess.Write)
                     outputFileStream.Write(cBuffer, 0, UBound(cBuffer))
                     outputFileStream.Close()
                     GetHTTPPage = dir & FNs
@@ -278,7 +280,8 @@ id13:
                 x += bytesReaded
                 System.Threading.Thread.Sleep(0)
             End While
-            readFromStream = True
+            If x < length_ Then ReDim Preserve b(start_ + x)
+            readFromStream = (x = length_)
         Catch ex As Exception
         End Try
     End Function
@@ -292,7 +295,7 @@ id13:
                 StrToURL &= "%20"
                 Continue For
             End If
-            If ch < "А" Then
+            If ch < "А" Or ch = "ё" Then
                 If ch = "ё" Then
                     StrToURL &= "%D1%" & Hex(&H91)
                 Else

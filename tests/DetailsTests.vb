@@ -195,4 +195,21 @@ Public Class DetailsTests
         Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
         Assert.Equal("932612345690", MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID)
     End Sub
+
+    <Fact>
+    Public Sub SitePagesAndFilesArriveWholeOrFail()
+        Dim html = ""
+        Assert.False(MNetFunction.TryToGetHTML("http://zakupki.gov.ru/epz/no-such-page.html", html, False))
+        ' With no file name given, the download takes the one the site names.
+        Dim named = MNetFunction.GetHTTPPage("http://zakupki.gov.ru/223/purchase/public/download/download.html?id=77")
+        File.Delete(named)
+        Assert.Equal("doc223_77.txt", Path.GetFileName(named))
+        ' An answer without a length ends with its last byte.
+        Dim port = AnswerServer("HTTP/1.0 200 OK" & vbCrLf & "Content-Type: application/download" & vbCrLf & vbCrLf & "файл без длины")
+        Dim target = Path.GetTempFileName()
+        Dim load = Threading.Tasks.Task.Run(Function() MNetFunction.GetHTTPPage("http://localhost:" & port & "/file", target))
+        Assert.True(load.Wait(5000))
+        Assert.Equal("файл без длины", File.ReadAllText(target))
+        File.Delete(target)
+    End Sub
 End Class
