@@ -663,7 +663,6 @@ lab1_:
                 TextMod = TextMod & Chr(13) & Chr(13) & "Информация о пользователе: " & Chr(13)
                 TextMod = TextMod & "Пользователь: " & curUser.Fam & " " & curUser.Nam & Chr(13)
                 TextMod = TextMod & "Логин: " & curUser.Login & Chr(13)
-                TextMod = TextMod & "Пароль: " & curUser.Pass & Chr(13)
             End If
             If AddUserOrgInfo Then
                 TextMod = TextMod & "Организация: " & curUser.ORGName & Chr(13)
@@ -692,6 +691,7 @@ lab1_:
             Return True
         Catch ex As Exception
             MsgBox_("Не удалось отправить следующее сообщение: " & Chr(13) & mail.Subject, MsgBoxStyle.Critical, "Error")
+            mail.Dispose()
         End Try
     End Function
 End Module

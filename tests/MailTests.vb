@@ -74,6 +74,15 @@ Public Class MailTests
     End Sub
 
     <Fact>
+    Public Sub UserInfoIsMailedWithoutThePassword()
+        ListTests.StartWithServer()
+        MPublicVars.curUser.Pass = "пароль123"
+        Dim mails = Delivered(Sub() Assert.True(MNetFunction.SendMail("Отзыв", "Всё работает.", "support@vendor.example", Nothing, True)))
+        Assert.Contains("Пользователь: Иванов Иван", mails(0))
+        Assert.DoesNotContain("пароль123", mails(0))
+    End Sub
+
+    <Fact>
     Public Sub AFailedSendSaysSoAndKeepsTheMessage()
         Dim fm = ListTests.StartWithServer()
         Dim stubs = Path.GetFullPath(Path.Combine(System.Windows.Forms.Application.StartupPath, "../../../../stubs/mail/start.sh"))
