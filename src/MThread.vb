@@ -212,15 +212,16 @@ LABSTART:
     End Sub
     Public Sub Thread_FindKonkurses()
         If Not InetIsConnected("zakupki.gov.ru") Then Exit Sub
-        Dim GetInfo As New TaskDelegate(AddressOf findKonkurses)
+        Dim words As String() = ss
+        Dim GetInfo As New TaskDelegate(Sub() findKonkurses(words))
         GetInfo.BeginInvoke(Nothing, Nothing)
     End Sub
-    Public Sub findKonkurses()
+    Public Sub findKonkurses(ByVal ss As String())
         Dim res As Boolean
         Dim sHTML As String = Nothing
         Try
             For i As Integer = 1 To UBound(ss)
-                TryToGetHTML(ss(i), sHTML, False)
+                If Not TryToGetHTML(ss(i), sHTML, False) Then Continue For
                 Dim notIDList() As String = get_notificationsIDs(sHTML, New String() {"?noticeId="})
                 For j As Integer = 1 To UBound(notIDList)
                     Dim cr_info As New KonkursRec
