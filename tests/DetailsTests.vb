@@ -154,6 +154,14 @@ Public Class DetailsTests
                 d.Close()
             End Sub)
         Assert.NotEmpty(Directory.GetFiles(UserDir & "0373100000126000012").Where(Function(p) Not p.EndsWith(".info")))
+        ' Two tenders' files asked for one right after the other both arrive.
+        Dim two = {"0373100000126000013", "32612345678"}
+        Dim kids = two.Select(Function(rn) Array.FindIndex(MAnalitics.Analitics_Arrays(0).Konkursi, Function(k) k.ReestrNum = rn)).ToArray()
+        Array.ForEach(two, Sub(rn) Directory.CreateDirectory(UserDir & rn))
+        MThread.Thread_downLoadDocFromKonkurs(kids(0), 0)
+        MThread.Thread_downLoadDocFromKonkurs(kids(1), 0)
+        Pump(10, Function() two.All(Function(rn) Directory.GetFiles(UserDir & rn).Any()))
+        Assert.All(two, Sub(rn) Assert.NotEmpty(Directory.GetFiles(UserDir & rn)))
         Dim ext = File.ReadAllText("/tmp/tenderman-kotirovka/External.dat", Text.Encoding.GetEncoding(1251))
         Assert.Contains("Реестровый номер=0373100000126000012", ext)
         Assert.Contains("Сумма наша=212199999,5 (двести двенадцать миллионов сто девяносто девять тысяч девятьсот девяносто девять ) рублей  50 копеек", ext)
@@ -191,5 +199,31 @@ Public Class DetailsTests
                 d.Close()
             End Sub)
         Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
+        ' Two lookups started one right after the other each reach their own tender.
+        Dim kid2 = Array.FindIndex(MAnalitics.Analitics_Arrays(0).Konkursi, Function(k) k.ReestrNum = "32612345690")
+        MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID = ""
+        MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID = ""
+        MThread.Thread_Get_NID(kid, 0, "32612345678")
+        MThread.Thread_Get_NID(kid2, 0, "32612345690")
+        Pump(10, Function() MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID <> "" AndAlso MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID <> "")
+        Assert.Equal("932612345678", MAnalitics.Analitics_Arrays(0).Konkursi(kid).NID)
+        Assert.Equal("932612345690", MAnalitics.Analitics_Arrays(0).Konkursi(kid2).NID)
+    End Sub
+
+    <Fact>
+    Public Sub SitePagesAndFilesArriveWholeOrFail()
+        Dim html = ""
+        Assert.False(MNetFunction.TryToGetHTML("http://zakupki.gov.ru/epz/no-such-page.html", html, False))
+        ' With no file name given, the download takes the one the site names.
+        Dim named = MNetFunction.GetHTTPPage("http://zakupki.gov.ru/223/purchase/public/download/download.html?id=77")
+        File.Delete(named)
+        Assert.Equal("doc223_77.txt", Path.GetFileName(named))
+        ' An answer without a length ends with its last byte.
+        Dim port = AnswerServer("HTTP/1.0 200 OK" & vbCrLf & "Content-Type: application/download" & vbCrLf & vbCrLf & "файл без длины")
+        Dim target = Path.GetTempFileName()
+        Dim load = Threading.Tasks.Task.Run(Function() MNetFunction.GetHTTPPage("http://localhost:" & port & "/file", target))
+        Assert.True(load.Wait(5000))
+        Assert.Equal("файл без длины", File.ReadAllText(target))
+        File.Delete(target)
     End Sub
 End Class
