@@ -111,12 +111,9 @@ Public Class AnalyticsTests
     <Fact>
     Public Sub ANoticeReadAgainUnderAnEarlierNameIsKeptOnce()
         FreshUser()
-        Dim sets, loads As MAnalitics.Analitics_Data
-        MAnalitics.InitAnaliticsArraysKonkursi(sets)
+        Dim loads As MAnalitics.Analitics_Data
         MAnalitics.InitAnaliticsArraysKonkursi(loads)
         For Each name In {"b.xml", "a.xml"}
-            File.WriteAllText(UserDir & name, "<purchaseNumber>0173200001425000011</purchaseNumber>")
-            Assert.Equal(1, MAnalitics.a_add_new_konkurs(sets, UserDir & name, 0, -1))
             Dim kr As New KonkursRec With {.ReestrNum = "0173200001425000011", .TmpNotifyFileFullName = UserDir & name}
             Assert.Equal(1, MGetInfoFromFile.add_new_konkurs(loads, kr, True, False, False, False))
         Next

@@ -65,4 +65,13 @@ Public Class RuleTests
         MInifunction.WriteStrings(9, "", "Списки", "Слова", {"", "ноутбук", "принтер"})
         Assert.Equal({"", "ноутбук", "принтер"}, MInifunction.ReadStrings(9, "", "Списки", "Слова"))
     End Sub
+
+    <Fact>
+    Public Sub ASilentErrorShowsNoBox()
+        Dim boxes = WithDialogs(Sub()
+                                    MError.TakeError(New Exception("нет связи"), True)
+                                    MError.TakeError(New Exception("нет связи"))
+                                End Sub, Sub(f) f.Close())
+        Assert.Equal({"Ошибка"}, boxes)
+    End Sub
 End Class
