@@ -50,7 +50,8 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
         Finally
 
             ' The Finally block also runs after the successful close above, so these calls can
-            ' throw. The empty Catch keeps that from escaping.
+            ' throw. The empty Catch keeps that from escaping. A workbook that failed to open is
+            ' not closed here, so Quit still runs and no hidden Excel stays behind.
             Try
                 If CurDoc IsNot Nothing Then CurDoc.Close()
                 CurApp.Quit()
