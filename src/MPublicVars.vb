@@ -300,7 +300,7 @@ Module MPublicVars
 
     ' ---------------------
     ' общие для порограммы данные
-    Public Const С_ZakupkiUrl As String = "zakupki.gov.ru"
+    Public Const C_ZakupkiUrl As String = "zakupki.gov.ru"
     Public Const C_ProjOrgUrl As String = "elladex.example"
     Public Const C_ProjUrl As String = "http://elladex.example"
     Public Const C_ProjHelpUrl As String = "http://elladex.example/index.php/ru/razrabotki/tenderman/instruktsiya"
