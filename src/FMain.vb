@@ -6,9 +6,6 @@ Public Partial Class FMain
     Public OrgName As String = ""
     Public enableClose As Boolean
     Public DrawMode As Integer = 1
-    Private NewCommentTheme_ As Integer = -1
-    Private NewCommentId_ As Integer = -1
-    Private Comment_Author_ As String = ""
     Private Sub Form2_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Action_HideMainForm runs even when closing is allowed. Only a user's close is blocked, so
         ' a Windows shutdown or logoff still ends the program.
@@ -47,8 +44,6 @@ Public Partial Class FMain
     End Sub
 
     Sub show_details(ByVal i As Integer)
-        Dim K As KonkursRec
-        K = New KonkursRec
         ' The dialog instance is reused, so its backgrounds are reset before each show.
         FDetails.TBNaim.BackColor = Color.LightSteelBlue
         FDetails.TBZakazchik.BackColor = Color.LightSteelBlue
@@ -744,7 +739,6 @@ Public Partial Class FMain
                     If RequestBuffer.counter <= 0 Then RequestBuffer.Loaded = True
                     GreedNeedToUpdate = RequestBuffer.Loaded
                 End If
-            Else
             End If
 
         Catch ex As Exception
@@ -759,12 +753,6 @@ Public Partial Class FMain
                     KonkursiToGrid(RenewGreedStatus, Analitics_Arrays(AnaliticsArrayIndexToShow))
                     GridIsDrawing = False
                 End If
-            Else
-                Try
-                Catch ex As Exception
-
-                End Try
-
             End If
         End Try
     End Sub

@@ -57,7 +57,6 @@ Module MNetFunction
         GetProtokolFromInet = False
         Dim html As String = ""
         Try
-            GetProtokolFromInet = False
             Dim NotificationID = kr.NID
             If NotificationID = "" Then Exit Function
             Dim Url = "http://zakupki.gov.ru/pgz/printForm?type=PROTOCOL&id=" & NotificationID
@@ -172,7 +171,6 @@ Module MNetFunction
         Dim outputFileStream As System.IO.FileStream = Nothing
 
         Dim newPathList As String
-        Dim FN_ As String
         Dim fullName As String
         If fn = "" Then
             fullName = My.Computer.FileSystem.GetTempFileName()
@@ -213,7 +211,6 @@ Module MNetFunction
                     While readFromStream(cBuffer, outputStream, 0, maxrec, True)
                         For ii = 0 To maxrec - 3
                             If cBuffer(ii) = Asc("1") And cBuffer(ii + 1) = Asc("3") And cBuffer(ii + 2) = Asc(vbLf) And cBuffer(ii + 3) = Asc(vbNullChar) Then
-                                FN_ = ""
                                 ReDim Preserve cBuffer(ii + 2)
                                 GoTo id13
                             End If
@@ -231,8 +228,6 @@ id13:
                     GetHTTPPage = dir & FNs
                 Else
 
-                    Dim x = 1
-                    Dim j As Integer = 0
                     Dim cBuffer(Nbytes) As Byte
                     outputStream = objHttpResponce.GetResponseStream()
                     If Not readFromStream(cBuffer, outputStream, 0, Nbytes, True) Then
@@ -316,8 +311,6 @@ id13:
         Dim html As String = ""
         getAdditionalInfo = False
         Try
-            getAdditionalInfo = False
-            Dim kid = ""
             Dim PageURLList As String = ""
             If IsNothing(CR.NID) Then CR.NID = ""
             If IsNothing(CR.ReestrNum) Then CR.ReestrNum = ""
@@ -366,11 +359,9 @@ id13:
 
             If Len(rn) > 15 Then
                 searchType = 1
-            Else
             End If
 
             If SearchInLoacalPlace And Not IsNothing(NIDs) Then
-                Dim localDir As String = DownLoadDir
                 For i = 1 To UBound(NIDs)
                     If InStr(NIDs(i), rn) > 0 Then
                         Dim ii = InStr(NIDs(i), "=")
@@ -383,13 +374,9 @@ id13:
                         End If
                     End If
                 Next i
-            Else
             End If
 
             Dim url = ""
-            If searchType = 1 Then
-                url = ""
-            End If
             If searchType = 2 Then
                 url = createFindString(rn, "", #1/1/1978#, #1/1/1978#, True)
             End If
@@ -410,7 +397,6 @@ id13:
         Dim html As String
         getKonkursInfoByNotificationID = False
         Try
-            getKonkursInfoByNotificationID = False
             Dim Url As String = "http://zakupki.gov.ru/epz/order/notice/printForm/view.html?printFormId=" & CR.NID
 
             If CR.ZakazType = 2 Then Url = "http://zakupki.gov.ru/223/purchase/public/notification/print-form/show.html?noticeId=" & CR.NID
@@ -431,15 +417,11 @@ id13:
     Public Function getNetFileInformation(ByRef KR As KonkursRec, silent As Boolean)
         getNetFileInformation = Nothing
         Try
-            Dim rec_ As FileRec()
-            ReDim rec_(0)
             If Not IsNothing(KR.NID) Then
                 If InetIsConnected("zakupki.gov.ru") Then
                     Dim Url As String = "http://zakupki.gov.ru/epz/order/notice/zk44/view/documents.html?regNumber=" & KR.NID
                     If KR.ZakazType = 2 Then
                         Url = "http://zakupki.gov.ru/223/purchase/public/purchase/info/documents.html?noticeId=" & KR.NID & "&epz=true"
-                    End If
-                    If KR.ZakazType = 3 Then
                     End If
 
                     Dim html As String
@@ -449,7 +431,7 @@ id13:
                     Dim str As String = "downloadDocument("
                     If KR.ZakazType = 2 Then str = "download.html?id="
 
-                    Dim i, j, ii, k As Integer
+                    Dim j, ii As Integer
                     Dim ch As String
 
                     j = InStr(1, html, str)
@@ -467,7 +449,6 @@ id13:
                         End If
                         j = InStr(ii, html, str)
                     Loop
-                Else
                 End If
             End If
         Catch ex As Exception
@@ -496,7 +477,6 @@ id13:
         KRt.attachments(i).FName = filename
         addNewFileToKonkursRec = i
 lab1_:
-        Dim fp As String = WorkDir & KRt.ReestrNum & "\" & filename
         KRt.attachments(i).NetPlace = FromNetPlace
 
     End Function
@@ -513,7 +493,6 @@ lab1_:
         GetFileName2 = ""
         Dim str As String = "title=""" ' Искомая строка
         Dim i, j As Integer
-        Dim ch As String
         i = InStr(p, Html, str)
         If i = 0 Then Exit Function
         Dim Str2 = ""
@@ -613,9 +592,6 @@ lab1_:
     End Function
 
     Public Sub getAllKonkursIds(ByVal html As String)
-        Dim str As String = "?notificationId="
-        Dim str2 As String = "?noticeId="
-        Dim strLine As String ' Строка с уже обрезанными тегами
         Dim i, j As Integer
         Dim ch As String
         Dim startStr = "<div class=""registerBox"">"
