@@ -33,8 +33,7 @@ Public Partial Class FMain
         ' row points at.
         Dim cid As Integer = DGVKonkursi.Rows(kid_rowIndex).Cells(0).Value ' Номер конкурса в массиве
 
-        Dim new_cid As Integer = cid
-        Call show_details(new_cid)
+        Call show_details(cid)
         If AdditionalFilterType <> 0 Then
             ' This must come after show_details, which sets RenewGreedStatus to True after the
             ' dialog closes. Moving it earlier would let the timer redraw as well as this request.

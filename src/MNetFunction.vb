@@ -572,7 +572,7 @@ lab1_:
                     outStr &= Chr(ch_ + kircode)
                     i += 3
                 Else
-                    outStr &= CStr(ch)
+                    outStr &= ch
                     i += 1
                 End If
             End While
