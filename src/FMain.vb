@@ -42,7 +42,7 @@ Public Partial Class FMain
         End If
     End Sub
 
-    Sub show_details(ByVal i As Integer)
+    Sub show_details(ByVal kid As Integer)
         ' The dialog instance is reused, so its backgrounds are reset before each show.
         FDetails.TBNaim.BackColor = Color.LightSteelBlue
         FDetails.TBZakazchik.BackColor = Color.LightSteelBlue
@@ -52,13 +52,13 @@ Public Partial Class FMain
         FDetails.TBObespVipoln.BackColor = Color.LightSteelBlue
         FDetails.TBObespZayavki.BackColor = Color.LightSteelBlue
 
-        FDetails.KID = i
+        FDetails.KID = kid
         ' KID -1, passed from MNewKonkurs, means a new tender.
         FDetails.LID = AnaliticsArrayIndexToShow
         FDetails.ShowDialog()
         ' This runs only after the modal dialog closes, so the timer updates the row with the
         ' edited data.
-        GreedUpdateItemIndex = i ' Это индекс конкурса, который обновим
+        GreedUpdateItemIndex = kid ' Это индекс конкурса, который обновим
         RenewGreedStatus = True ' Выставляем необходимость обновления в списке
     End Sub
     Private Sub ВыходToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ВыходToolStripMenuItem.Click
@@ -96,14 +96,14 @@ Public Partial Class FMain
         MList.Visible = AA_EnabledCount() > 0
     End Sub
     Function AA_EnabledCount() As Integer
-        Dim CC = 0
+        Dim enabledCount = 0
         ' Slot 0 holds the base list and is not counted as a data set.
         For i = 1 To UBound(Analitics_Arrays)
             If Analitics_Arrays(i).Options.Enabled = True Then
-                CC = CC + 1
+                enabledCount = enabledCount + 1
             End If
         Next
-        Return CC
+        Return enabledCount
     End Function
     Private Sub НеИнтересноеToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles НеИнтересноеToolStripMenuItem.Click
         Set_Manual_Status_To_All_Selected(-1)
@@ -278,13 +278,13 @@ Public Partial Class FMain
                             3, 5, True, "TenderManClient")
                 ' The window runs from the date part of the chosen day through today.
                 Dim minDate As Date = Fregion.DTP_Date_Deep.Value.Date
-                Dim sgetfromAtom As AtomRec() = CheckedListToAtom(Fregion.CLBRegion, True)
-                Dim ss As String() = getEnabledStringsFromAtom(sgetfromAtom)
+                Dim checkedRegions As AtomRec() = CheckedListToAtom(Fregion.CLBRegion, True)
+                Dim regionNames As String() = getEnabledStringsFromAtom(checkedRegions)
                 ' Exit Sub inside Try still runs Finally, so WF_Progress is set even when no
                 ' region is checked.
-                If UBound(ss) = 0 Then Exit Sub
-                LoadAllNewNoticeFromZakupkiGovRu(Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, ss, minDate, Now.Date, Fregion.CBRefreshFiles.Checked)
-                Thread_LoadNotificationsFromDownloadDir(ss, Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, minDate)
+                If UBound(regionNames) = 0 Then Exit Sub
+                LoadAllNewNoticeFromZakupkiGovRu(Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, regionNames, minDate, Now.Date, Fregion.CBRefreshFiles.Checked)
+                Thread_LoadNotificationsFromDownloadDir(regionNames, Fregion.CB_fz44.Checked, Fregion.CB_fz223.Checked, minDate)
                 ' This spins on the UI thread until loading finishes. Timer1 and the grid do not
                 ' update in the meantime.
                 While LoadNotificationsFromDownloadDir_ISBUSY
@@ -381,7 +381,7 @@ Public Partial Class FMain
         RunBrowser("http://vendor.example/index.php/ru/razrabotki/tenderman/instruktsiya", AppWinStyle.NormalFocus)
     End Sub
     Private Sub ЗапросВТехподдержкуToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ЗапросВТехподдержкуToolStripMenuItem.Click
-        Dim AlBall As String = vbCrLf &
+        Dim signature As String = vbCrLf &
                                "--------------------" & vbCrLf &
                                "С уважением" & vbCrLf &
                                curUser.Fam & " " & curUser.Nam & vbCrLf &
@@ -394,7 +394,7 @@ Public Partial Class FMain
         FSendZapros.TB_SelfEmail.Text = curUser.EMail
         FSendZapros.TBMessage.Text = "Добрый день! " & vbCrLf &
                                      "Есть предложение по улучшению работы программы:" & vbCrLf &
-                                     AlBall
+                                     signature
         FSendZapros.ShowDialog()
     End Sub
     Private Sub ВыходToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ВыходToolStripMenuItem2.Click
@@ -657,7 +657,7 @@ Public Partial Class FMain
 
             ' Следим за новыми конкурсами
             Tmr = Tmr + 1
-            Dim LocAnal As String
+            Dim listSuffix As String
             If Counter_N.NeedToShow Then
                 Dim stMessage As String = "Статиcтика по текущему сеансу.." & vbCr & vbCr
                 If Counter_N.NewUnreadKonkurses > 0 Then stMessage = stMessage & "Всего непросмотренных конкурсов: " & NumbWithRazryad(Counter_N.NewUnreadKonkurses, 0, ".")
@@ -694,11 +694,11 @@ Public Partial Class FMain
             End If
 
 
-            LocAnal = ""
-            If AnaliticsArrayIndexToShow > 0 Then LocAnal = " [Список конкурсов: " & Analitics_Arrays(AnaliticsArrayIndexToShow).Options.name & "]"
+            listSuffix = ""
+            If AnaliticsArrayIndexToShow > 0 Then listSuffix = " [Список конкурсов: " & Analitics_Arrays(AnaliticsArrayIndexToShow).Options.name & "]"
             ' "### ###" puts a literal space, not the culture's group separator, between the
             ' groups. For example, 12345 is shown as "12 345".
-            Me.Text = "TenderManClient" & LocAnal & " [Тема: " & Konkurses(CurrenThemeID).name & "]  отобрано: " & DGVKonkursi.Rows.Count.ToString("### ###")
+            Me.Text = "TenderManClient" & listSuffix & " [Тема: " & Konkurses(CurrenThemeID).name & "]  отобрано: " & DGVKonkursi.Rows.Count.ToString("### ###")
             PictureBox1.Refresh()
             ' Следим за прогресс баром
             If Analitics_In_Progress.Enabled Then

@@ -170,7 +170,7 @@ Module MNetFunction
         Dim outputStream As System.IO.Stream = Nothing
         Dim outputFileStream As System.IO.FileStream = Nothing
 
-        Dim newPathList As String
+        Dim headerValue As String
         Dim fullName As String
         If fn = "" Then
             fullName = My.Computer.FileSystem.GetTempFileName()
@@ -178,7 +178,7 @@ Module MNetFunction
             fullName = fn
         End If
         Dim dir = ExtractDirectory(fullName)
-        Dim FNs = ExtractFileName(fullName)
+        Dim fileName = ExtractFileName(fullName)
         GetHTTPPage = ""
         Try
             Dim objHttpRequest As System.Net.HttpWebRequest
@@ -191,10 +191,10 @@ Module MNetFunction
             objHttpResponce = CType(objHttpRequest.GetResponse, System.Net.HttpWebResponse) ' Ответ сервера
             If fn = "" Then
                 For i = 0 To objHttpResponce.Headers.Count - 1
-                    newPathList = objHttpResponce.Headers(i)
-                    If InStr(newPathList, "filename=") <> 0 Then
-                        Dim headerName As String = Path.GetFileName(Replace(Mid(newPathList, InStr(newPathList, "filename=") + 9), """", ""))
-                        If headerName <> "" Then FNs = headerName
+                    headerValue = objHttpResponce.Headers(i)
+                    If InStr(headerValue, "filename=") <> 0 Then
+                        Dim headerName As String = Path.GetFileName(Replace(Mid(headerValue, InStr(headerValue, "filename=") + 9), """", ""))
+                        If headerName <> "" Then fileName = headerName
                     End If
                 Next i
             End If
@@ -204,7 +204,7 @@ Module MNetFunction
                 Dim Nbytes = CInt(objHttpResponce.ContentLength)
                 If Nbytes = -1 Then
                     outputStream = objHttpResponce.GetResponseStream() ' Поток, полученный с сервера
-                    outputFileStream = New FileStream(dir & FNs, FileMode.Create, FileAccess.Write)
+                    outputFileStream = New FileStream(dir & fileName, FileMode.Create, FileAccess.Write)
                     Dim maxrec As Integer = 256
                     Dim cBuffer(maxrec) As Byte
 
@@ -212,20 +212,20 @@ Module MNetFunction
                         For ii = 0 To maxrec - 3
                             If cBuffer(ii) = Asc("1") And cBuffer(ii + 1) = Asc("3") And cBuffer(ii + 2) = Asc(vbLf) And cBuffer(ii + 3) = Asc(vbNullChar) Then
                                 ReDim Preserve cBuffer(ii + 2)
-                                GoTo id13
+                                GoTo writeTail
                             End If
                         Next ii
                         outputFileStream.Write(cBuffer, 0, UBound(cBuffer))
                         ReDim cBuffer(maxrec)
                     End While
-id13:
+writeTail:
                     outputFileStream.Write(cBuffer, 0, UBound(cBuffer))
 
                     outputFileStream.Close()
                     outputStream.Close()
                     objHttpResponce.Close() ' Процедуры освобождения памяти и закрытия объектов
 
-                    GetHTTPPage = dir & FNs
+                    GetHTTPPage = dir & fileName
                 Else
 
                     Dim cBuffer(Nbytes) As Byte
@@ -238,10 +238,10 @@ id13:
                     outputStream.Close()
                     objHttpResponce.Close() ' Процедуры освобождения памяти и закрытия объектов
 
-                    outputFileStream = New FileStream(dir & FNs, FileMode.Create, FileAccess.Write)
+                    outputFileStream = New FileStream(dir & fileName, FileMode.Create, FileAccess.Write)
                     outputFileStream.Write(cBuffer, 0, UBound(cBuffer))
                     outputFileStream.Close()
-                    GetHTTPPage = dir & FNs
+                    GetHTTPPage = dir & fileName
                 End If
             End If
         Catch ex As Exception
@@ -266,17 +266,17 @@ id13:
     Public Function readFromStream(ByRef b() As Byte, dataStream As Stream,
                                    start_ As Integer, length_ As Long, showbar As Boolean) As Boolean
         Dim bytesReaded As Integer = 1
-        Dim x As Integer = 0
+        Dim totalRead As Integer = 0
         readFromStream = False
         Try
             While (bytesReaded > 0)
-                bytesReaded = dataStream.Read(b, start_ + x, length_ - x)
+                bytesReaded = dataStream.Read(b, start_ + totalRead, length_ - totalRead)
 
-                x += bytesReaded
+                totalRead += bytesReaded
                 System.Threading.Thread.Sleep(0)
             End While
-            If x < length_ Then ReDim Preserve b(start_ + x)
-            readFromStream = (x = length_)
+            If totalRead < length_ Then ReDim Preserve b(start_ + totalRead)
+            readFromStream = (totalRead = length_)
         Catch ex As Exception
         End Try
     End Function
@@ -495,11 +495,11 @@ lab1_:
         Dim i, j As Integer
         i = InStr(p, Html, str)
         If i = 0 Then Exit Function
-        Dim Str2 = ""
+        Dim ch = ""
         i += Len(str) ' Переход к заголовку
         For j = i To Len(Html)
-            Str2 = Mid(Html, j, 1)
-            If Str2 = """" Then Exit For
+            ch = Mid(Html, j, 1)
+            If ch = """" Then Exit For
         Next
         GetFileName2 = Mid(Html, i, j - i)
 
@@ -508,8 +508,8 @@ lab1_:
         ' Процедура получения имени и информации файла (результат - объект с информацией)
         Dim objHttpRequest As System.Net.HttpWebRequest ' Объекты
         Dim objHttpResponse As System.Net.HttpWebResponse
-        Dim newPathList, newBOS, ss As String ' Строки
-        Dim i, j, bbb As Integer
+        Dim headerValue, afterKey, rawName As String ' Строки
+        Dim i, j, keyPos As Integer
         Dim str As String = "filename=" ' Искомая строка
         GetFileName = id
 
@@ -524,16 +524,16 @@ lab1_:
             objHttpRequest.Headers.Add("Accept-Language", "ru") ' Настройки браузера
             objHttpResponse = CType(objHttpRequest.GetResponse, System.Net.HttpWebResponse) ' Ответ сервера
             For i = 0 To objHttpResponse.Headers.Count - 1
-                newPathList = objHttpResponse.Headers(i)
-                bbb = InStr(newPathList, str)
-                If bbb > 0 Then
-                    newBOS = Mid(newPathList, bbb + Len(str), Len(newPathList) - bbb - Len(str))
-                    ss = ""
-                    For j = 2 To Len(newBOS)
-                        If Mid(newBOS, j, 1) = """" Then Exit For
-                        ss = ss & Mid(newBOS, j, 1)
+                headerValue = objHttpResponse.Headers(i)
+                keyPos = InStr(headerValue, str)
+                If keyPos > 0 Then
+                    afterKey = Mid(headerValue, keyPos + Len(str), Len(headerValue) - keyPos - Len(str))
+                    rawName = ""
+                    For j = 2 To Len(afterKey)
+                        If Mid(afterKey, j, 1) = """" Then Exit For
+                        rawName = rawName & Mid(afterKey, j, 1)
                     Next j
-                    Dim decodedName As String = Path.GetFileName(EncodeFileName(ss))
+                    Dim decodedName As String = Path.GetFileName(EncodeFileName(rawName))
                     If decodedName <> "" Then GetFileName = decodedName
                     Exit For
                 End If
