@@ -79,17 +79,17 @@ Module MAnalitics
                                    startProgress As Integer,
                                    maxProgress As Integer,
                                    dcnt_ As Integer) As IndexInfoRec()
-        Dim ii2(0) As IndexInfoRec
+        Dim allEntries(0) As IndexInfoRec
         Dim cnt = 0
         Try
             For m = 1 To UBound(dirs)
-                Dim ii As IndexInfoRec() = LoadIndexFile(dirs(m), True, True)
-                Dim Ub = UBound(ii2)
-                ReDim Preserve ii2(Ub + UBound(ii))
+                Dim dirEntries As IndexInfoRec() = LoadIndexFile(dirs(m), True, True)
+                Dim Ub = UBound(allEntries)
+                ReDim Preserve allEntries(Ub + UBound(dirEntries))
                 ' Slot 0 of each folder's index is empty: its records 1..UBound follow the last one
                 ' gathered so far.
-                Array.Copy(ii, 1, ii2, Ub + 1, UBound(ii))
-                ii = Nothing
+                Array.Copy(dirEntries, 1, allEntries, Ub + 1, UBound(dirEntries))
+                dirEntries = Nothing
                 cnt += 1
                 ' Progress counts directories, not entries. With dcnt_ 10, startProgress 0 and
                 ' maxProgress 20, the fifth directory gives 0 + Int(5/10*20) = 10. The band ends
@@ -105,7 +105,7 @@ Module MAnalitics
         Finally
             ' Set in Finally, so an error or a terminate request still returns what was gathered
             ' so far.
-            GetAllIndexses = ii2
+            GetAllIndexses = allEntries
         End Try
 
     End Function
@@ -269,8 +269,8 @@ Module MAnalitics
                     If AddMode = 1 Then
                         Dim RN As Long = ValLong(II(m).RN)
 
-                        Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
-                        If prot_id > 0 Then
+                        Dim konkIndex = getKonkursIDbyRN_Int(RN, ar)
+                        If konkIndex > 0 Then
                             Dim PREC As New ResultRec
                             Dim s = MGetInfoFromFile.GetProtocolInfo(PREC,
                                                                      0,
@@ -331,8 +331,8 @@ Module MAnalitics
         'addmode=2 - Supplier
         If addmode = 1 Then
             Dim RN As Long = ValLong(II.RN)
-            Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
-            If prot_id > 0 Then
+            Dim konkIndex = getKonkursIDbyRN_Int(RN, ar)
+            If konkIndex > 0 Then
                 Dim PREC As New ResultRec
                 Dim s = MGetInfoFromFile.GetProtocolInfo(PREC, 0, II.FileName, "", False)
 

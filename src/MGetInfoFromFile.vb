@@ -827,19 +827,19 @@ Module MGetInfoFromFile
 
         Dim SupplierFStartFlag As String
         Dim Applications As String
-        Dim sss() As String
+        Dim bidFragments() As String
         ' The leading space is part of the split marker, so a bid is found only when its tag
         ' follows a space.
         SupplierFStartFlag = " <application>"
         Applications = MOtherFunct.getFrazaInStr(s, New String() {"<applications>"})
-        sss = MOtherFunct.getAllTextFarmes(Applications, SupplierFStartFlag)
+        bidFragments = MOtherFunct.getAllTextFarmes(Applications, SupplierFStartFlag)
         ' Bids are filled from index 1. A bid whose price cannot be read keeps its default value.
-        ReDim rr.Zayavki(UBound(sss))
-        For j = 1 To UBound(sss)
+        ReDim rr.Zayavki(UBound(bidFragments))
+        For j = 1 To UBound(bidFragments)
             Try
-                rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(sss(j), New String() {"price"}))
-                rr.Zayavki(j).org = GetSupplierInfo223(sss(j), New String() {"supplierInfo"})
-                rr.Zayavki(j).winnerIndication = MOtherFunct.getFrazaInStr(sss(j), New String() {"winnerIndication"})
+                rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(bidFragments(j), New String() {"price"}))
+                rr.Zayavki(j).org = GetSupplierInfo223(bidFragments(j), New String() {"supplierInfo"})
+                rr.Zayavki(j).winnerIndication = MOtherFunct.getFrazaInStr(bidFragments(j), New String() {"winnerIndication"})
             Catch ex As Exception
 
             End Try
@@ -953,18 +953,18 @@ Module MGetInfoFromFile
             arr = My.Computer.FileSystem.GetDirectories(MPublicVars.WorkDir, FileIO.SearchOption.SearchTopLevelOnly)
             d = Now.Date
             tt = arr.Count
-            For Each tstr As String In arr
+            For Each konkDir As String In arr
 
-                Dim fj As String = tstr & "\konkurs.info"
-                Dim fn As String = tstr & "\" & "Notification.info"
+                Dim fj As String = konkDir & "\konkurs.info"
+                Dim fn As String = konkDir & "\" & "Notification.info"
 
                 If My.Computer.FileSystem.FileExists(fj) Or My.Computer.FileSystem.FileExists(fn) Then
 
-                    MParams.LoadKonkursInfo(krec, tstr & "\", False, False)
+                    MParams.LoadKonkursInfo(krec, konkDir & "\", False, False)
                     ' A folder whose loaded record has a different number is deleted with all its
                     ' contents.
-                    If MPublicVars.WorkDir & krec.ReestrNum <> tstr Then
-                        My.Computer.FileSystem.DeleteDirectory(tstr, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                    If MPublicVars.WorkDir & krec.ReestrNum <> konkDir Then
+                        My.Computer.FileSystem.DeleteDirectory(konkDir, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     End If
 
                     If krec.ManualStatus <> 0 Or FParams.CBShowNotInterest.Checked Then
@@ -993,7 +993,7 @@ Module MGetInfoFromFile
     Public Function Create_Dir_IndexFile(ByVal dir As String, Optional ByVal rewrite As Boolean = True) As Boolean
         Dim CurIAinfo(0) As MAnalitics.IndexInfoRec
         Dim xI As Integer
-        Dim buf As String
+        Dim xmlFile As String
         Create_Dir_IndexFile = False
 
         Dim zakaztype As Integer = 0 ' вид архива .... 1-44, 2-223
@@ -1012,28 +1012,28 @@ Module MGetInfoFromFile
 
             If Not My.Computer.FileSystem.FileExists(dir + "DirIndex.info") Or rewrite Then
                 Dim arr As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly, "*.xml")
-                For Each buf In arr
+                For Each xmlFile In arr
                     ' A file may pass both checks and then be indexed once as a notice and once as
                     ' a protocol.
-                    If MFileFunction.ChechForNeededEntry(buf, True, False) Then
+                    If MFileFunction.ChechForNeededEntry(xmlFile, True, False) Then
 
                         Dim krec As New MPublicVars.KonkursRec
                         krec.ZakazType = zakaztype
-                        If GetNotifiCationInfo(krec, buf, "", True) Then
+                        If GetNotifiCationInfo(krec, xmlFile, "", True) Then
                             xI = UBound(CurIAinfo) + 1
                             ReDim Preserve CurIAinfo(xI)
-                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(buf)
+                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(xmlFile)
                             CurIAinfo(xI).RN = krec.ReestrNum
                             CurIAinfo(xI).INN = krec.customer.inn
                             Threading.Thread.Sleep(0)
                         End If
                     End If
-                    If MFileFunction.ChechForNeededEntry(buf, False, True) Then
+                    If MFileFunction.ChechForNeededEntry(xmlFile, False, True) Then
                         Dim Rez As New MPublicVars.ResultRec
-                        If GetProtocolInfo(Rez, 0, buf, "", True) <> "" Then
+                        If GetProtocolInfo(Rez, 0, xmlFile, "", True) <> "" Then
                             xI = UBound(CurIAinfo) + 1
                             ReDim Preserve CurIAinfo(xI)
-                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(buf)
+                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(xmlFile)
                             CurIAinfo(xI).RN = Rez.ReestrNum
                             CurIAinfo(xI).INN = MOtherFunct.getAllSupInn(Rez)
                             Threading.Thread.Sleep(0)
@@ -1158,9 +1158,9 @@ Module MGetInfoFromFile
     ''' must reset it first. When it stays unchanged, the index was picked by lowest price and was
     ''' not read from the protocol.
     ''' </summary>
-    Public Function GetWinnerOrgIndex(ByRef rez As MPublicVars.ResultRec, ByVal FOS As Boolean, ByRef IsReal As Boolean) As Integer
+    Public Function GetWinnerOrgIndex(ByRef rez As MPublicVars.ResultRec, ByVal forOneSupplier As Boolean, ByRef IsReal As Boolean) As Integer
         GetWinnerOrgIndex = 0
-        If FOS Then
+        If forOneSupplier Then
             IsReal = True
             ' A single-supplier purchase gets index 1 only when exactly one bid exists.
             If UBound(rez.Zayavki) = 1 Then GetWinnerOrgIndex = 1
@@ -1233,12 +1233,12 @@ Module MGetInfoFromFile
             End If
             ' The lookup key is the numeric value of the leading digits of the registration
             ' number.
-            Dim RNs_k As Long = ValLong(KR.ReestrNum)
+            Dim rn As Long = ValLong(KR.ReestrNum)
 
 
             If UpdateRec Then
                 For i = 1 To AR.konkursCounter
-                    If RNs_k = AR.RNs_k(i) Then
+                    If rn = AR.RNs_k(i) Then
                         ' An existing record is replaced only when its notice file name does not
                         ' sort after the new one, so the same or later name wins; it is never
                         ' added twice.
@@ -1259,7 +1259,7 @@ Module MGetInfoFromFile
                 ReDim Preserve AR.RNs_k(UBound(AR.Konkursi))
             End If
             AR.Konkursi(add_new_konkurs) = KR
-            AR.RNs_k(add_new_konkurs) = RNs_k
+            AR.RNs_k(add_new_konkurs) = rn
 
         Catch ex As Exception
 
