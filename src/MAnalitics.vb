@@ -408,7 +408,7 @@ Module MAnalitics
                             ' contains the index RN.
                             If InStr(ar.Protocols(i1).ReestrNum, II(m).RN) <> 0 Then
 
-                                Dim ikonk = a_add_new_konkurs(ar, II(m).FileName, 0, -1)
+                                a_add_new_konkurs(ar, II(m).FileName, 0, -1)
 
                                 Exit For
                             End If

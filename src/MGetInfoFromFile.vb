@@ -123,8 +123,7 @@ Module MGetInfoFromFile
 
                 ' A placing-way name containing this word marks a purchase from a single supplier.
                 ' This branch compares the name as it stands, while regime 2 upper-cases it first.
-                Dim s As String = "ЕДИНСТВЕННОГО"
-                cr.KonkursForOneSupplier = (InStr(cr.PlacingWay.Name, s) <> 0)
+                cr.KonkursForOneSupplier = (InStr(cr.PlacingWay.Name, "ЕДИНСТВЕННОГО") <> 0)
                 If (cr.KonkursForOneSupplier) Then cr.ManualStatus = -1
 
                 If cr.KonkursForOneSupplier Then
@@ -622,7 +621,7 @@ Module MGetInfoFromFile
     ''' Only the first kladrPlace is read, and deliveryPlace is taken from inside it.
     ''' </summary>
     Public Function getCustomerRequirements(ByVal ht_ As String) As MPublicVars.customerRequirementRec
-        Dim res, res_ As MPublicVars.customerRequirementRec
+        Dim res_ As MPublicVars.customerRequirementRec
         Try
 
             res_.customerRegNum = MOtherFunct.getFrazaInStr(ht_, New String() {"customer", "regNum"})
@@ -643,7 +642,6 @@ Module MGetInfoFromFile
             res_.kladr.fullName = MOtherFunct.getFrazaInStr(klad, New String() {"fullName"})
             res_.deliveryPlace = MOtherFunct.getFrazaInStr(klad, New String() {"deliveryPlace"})
 
-            res = res_
             getCustomerRequirements = res_
         Catch ex As Exception
 
