@@ -140,7 +140,6 @@ Module MAnalitics
             AII = GetAllIndexses(DirResult, 0, 20, UBound(DirResult))
             If Analitics_Need_terminate Then Exit Function
             Dim dcnt As Integer = UBound(AII)
-            Dim cnt_ As Integer = 0
 
             InitAnaliticsArraysKonkursi(ar_konk)
             InitAnaliticsArraysProtocol(ar_konk)
@@ -335,10 +334,6 @@ Module MAnalitics
             If konkIndex > 0 Then
                 Dim PREC As New ResultRec
                 Dim s = MGetInfoFromFile.GetProtocolInfo(PREC, 0, II.FileName, "", False)
-
-                If s <> "" Then
-                Else
-                End If
             End If
         End If
 
@@ -746,7 +741,6 @@ Module MAnalitics
     Public Function GetMiddleDown(ByRef AR As Analitics_Data,
                                   krecs_ind() As Integer,
                                   Optional ORG_INN As String = "") As Double
-        Dim IKONKURS As Integer = 0
         Dim RESmoney As Double = 0
         Dim MaxMoney As Double = 0
 
@@ -763,7 +757,6 @@ Module MAnalitics
                     If Val(AR.Konkursi(krecs_ind(ICNT)).Result) > 0 Then
                         MaxMoney += maxPrice
                         RESmoney += Val(AR.Konkursi(krecs_ind(ICNT)).Result)
-                        IKONKURS += 1
                     End If
                 Else
                     For icnt2 = 1 To UBound(rez.Zayavki)
@@ -777,7 +770,6 @@ Module MAnalitics
                             If price_ > 0 Then
                                 MaxMoney += maxPrice
                                 RESmoney += price_
-                                IKONKURS += 1
                             End If
                         End If
                     Next

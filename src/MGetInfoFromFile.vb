@@ -612,7 +612,6 @@ Module MGetInfoFromFile
             res.type = (MOtherFunct.getFrazaInStr(html, New String() {"type"}))
 
             GetSupplierInfo223 = res
-            res.IsCustomer = False
         Catch ex As Exception
 
         End Try
@@ -821,7 +820,6 @@ Module MGetInfoFromFile
         If s = "" Then Exit Function
 
         GetProtocolInfo44 = MOtherFunct.getFrazaInStr(s, New String() {"ns2:registrationNumber"})
-        Dim first_zt = True
 
         Dim SupplierFStartFlag As String
         Dim Applications As String
@@ -889,10 +887,6 @@ Module MGetInfoFromFile
     ''' Then it writes Info.txt with the notice links for the record's regime.
     ''' </summary>
     Public Sub CopyKonkursInfo(ByVal DPath As String, ByVal kid As Integer, ByVal lid As Integer)
-        Dim s As String = ""
-        Dim h As String = ""
-        h = MAnalitics.Analitics_Arrays(lid).Konkursi(kid).purchaseObjectInfo
-        If Len(h) > 30 Then h = Mid(h, 1, 30) & "..."
         Dim NDir As String = DPath & "\" & MAnalitics.Analitics_Arrays(lid).Konkursi(kid).ReestrNum
 
         My.Computer.FileSystem.CreateDirectory(NDir)
@@ -938,19 +932,13 @@ Module MGetInfoFromFile
 
     Public Sub loadRecentKonkursi(ByVal visualMode As Boolean)
         Dim krec As New MPublicVars.KonkursRec
-        Dim imax As Integer = 0
-        Dim j As Integer = 0
         Dim arr As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
-        Dim d As Date = Now.Date
-        Dim tt As Integer
 
         Try
 
             ' Each top-level folder of WorkDir is expected to be named after the registration
             ' number of the record it holds.
             arr = My.Computer.FileSystem.GetDirectories(MPublicVars.WorkDir, FileIO.SearchOption.SearchTopLevelOnly)
-            d = Now.Date
-            tt = arr.Count
             For Each konkDir As String In arr
 
                 Dim fj As String = konkDir & "\konkurs.info"
@@ -966,8 +954,6 @@ Module MGetInfoFromFile
                     End If
 
                     If krec.ManualStatus <> 0 Or FParams.CBShowNotInterest.Checked Then
-                        Dim f As Boolean = False
-                        f = krec.NID = ""
 
                     End If
                 End If
@@ -995,17 +981,13 @@ Module MGetInfoFromFile
         Create_Dir_IndexFile = False
 
         Dim zakaztype As Integer = 0 ' вид архива .... 1-44, 2-223
-        Dim nametype As String = "Protocol"
-        Dim notifitype As String = "Notice"
 
         If InStr(dir, "\44\") > 0 Then
             zakaztype = 1
-            notifitype = "Notifi"
         End If
         If InStr(dir, "\223\") > 0 Then zakaztype = 2
 
 
-        xI = 0
         Try
 
             If Not My.Computer.FileSystem.FileExists(dir + "DirIndex.info") Or rewrite Then
@@ -1056,7 +1038,6 @@ Module MGetInfoFromFile
         AddNewIndex = False
         Dim i As Integer = InStr(s, "purchase")
         If i = 0 Then Exit Function
-        s = Mid(s, i)
         AddNewIndex = True
 
     End Function
