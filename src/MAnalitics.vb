@@ -460,7 +460,7 @@ Module MAnalitics
                 ar.konkursCounter += 1
                 a_add_new_konkurs = ar.konkursCounter
                 If a_add_new_konkurs > UBound(ar.Konkursi) Then
-                    ReDim Preserve ar.Konkursi(UBound(ar.Konkursi) + 10000)
+                    ReDim Preserve ar.Konkursi(UBound(ar.Konkursi) + C_ArrayIncStep)
                     ReDim Preserve ar.RNs_k(UBound(ar.Konkursi))
                 End If
                 ar.Konkursi(a_add_new_konkurs) = krec

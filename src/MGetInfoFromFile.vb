@@ -1234,7 +1234,7 @@ Module MGetInfoFromFile
             ' The counter is raised before the bounds check. Both arrays grow together by 10000
             ' slots so they keep the same upper bound.
             If add_new_konkurs > UBound(AR.Konkursi) Then
-                ReDim Preserve AR.Konkursi(UBound(AR.Konkursi) + 10000)
+                ReDim Preserve AR.Konkursi(UBound(AR.Konkursi) + C_ArrayIncStep)
                 ReDim Preserve AR.RNs_k(UBound(AR.Konkursi))
             End If
             AR.Konkursi(add_new_konkurs) = KR
