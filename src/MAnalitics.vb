@@ -79,17 +79,17 @@ Module MAnalitics
                                    startProgress As Integer,
                                    maxProgress As Integer,
                                    dcnt_ As Integer) As IndexInfoRec()
-        Dim ii2(0) As IndexInfoRec
+        Dim allEntries(0) As IndexInfoRec
         Dim cnt = 0
         Try
             For m = 1 To UBound(dirs)
-                Dim ii As IndexInfoRec() = LoadIndexFile(dirs(m), True, True)
-                Dim Ub = UBound(ii2)
-                ReDim Preserve ii2(Ub + UBound(ii))
+                Dim dirEntries As IndexInfoRec() = LoadIndexFile(dirs(m), True, True)
+                Dim Ub = UBound(allEntries)
+                ReDim Preserve allEntries(Ub + UBound(dirEntries))
                 ' Slot 0 of each folder's index is empty: its records 1..UBound follow the last one
                 ' gathered so far.
-                Array.Copy(ii, 1, ii2, Ub + 1, UBound(ii))
-                ii = Nothing
+                Array.Copy(dirEntries, 1, allEntries, Ub + 1, UBound(dirEntries))
+                dirEntries = Nothing
                 cnt += 1
                 ' Progress counts directories, not entries. With dcnt_ 10, startProgress 0 and
                 ' maxProgress 20, the fifth directory gives 0 + Int(5/10*20) = 10. The band ends
@@ -105,7 +105,7 @@ Module MAnalitics
         Finally
             ' Set in Finally, so an error or a terminate request still returns what was gathered
             ' so far.
-            GetAllIndexses = ii2
+            GetAllIndexses = allEntries
         End Try
 
     End Function
@@ -140,7 +140,6 @@ Module MAnalitics
             AII = GetAllIndexses(DirResult, 0, 20, UBound(DirResult))
             If Analitics_Need_terminate Then Exit Function
             Dim dcnt As Integer = UBound(AII)
-            Dim cnt_ As Integer = 0
 
             InitAnaliticsArraysKonkursi(ar_konk)
             InitAnaliticsArraysProtocol(ar_konk)
@@ -269,8 +268,8 @@ Module MAnalitics
                     If AddMode = 1 Then
                         Dim RN As Long = ValLong(II(m).RN)
 
-                        Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
-                        If prot_id > 0 Then
+                        Dim konkIndex = getKonkursIDbyRN_Int(RN, ar)
+                        If konkIndex > 0 Then
                             Dim PREC As New ResultRec
                             Dim s = MGetInfoFromFile.GetProtocolInfo(PREC,
                                                                      0,
@@ -331,14 +330,10 @@ Module MAnalitics
         'addmode=2 - Supplier
         If addmode = 1 Then
             Dim RN As Long = ValLong(II.RN)
-            Dim prot_id = getKonkursIDbyRN_Int(RN, ar)
-            If prot_id > 0 Then
+            Dim konkIndex = getKonkursIDbyRN_Int(RN, ar)
+            If konkIndex > 0 Then
                 Dim PREC As New ResultRec
                 Dim s = MGetInfoFromFile.GetProtocolInfo(PREC, 0, II.FileName, "", False)
-
-                If s <> "" Then
-                Else
-                End If
             End If
         End If
 
@@ -408,7 +403,7 @@ Module MAnalitics
                             ' contains the index RN.
                             If InStr(ar.Protocols(i1).ReestrNum, II(m).RN) <> 0 Then
 
-                                Dim ikonk = a_add_new_konkurs(ar, II(m).FileName, 0, -1)
+                                a_add_new_konkurs(ar, II(m).FileName, 0, -1)
 
                                 Exit For
                             End If
@@ -465,7 +460,7 @@ Module MAnalitics
                 ar.konkursCounter += 1
                 a_add_new_konkurs = ar.konkursCounter
                 If a_add_new_konkurs > UBound(ar.Konkursi) Then
-                    ReDim Preserve ar.Konkursi(UBound(ar.Konkursi) + 10000)
+                    ReDim Preserve ar.Konkursi(UBound(ar.Konkursi) + C_ArrayIncStep)
                     ReDim Preserve ar.RNs_k(UBound(ar.Konkursi))
                 End If
                 ar.Konkursi(a_add_new_konkurs) = krec
@@ -746,7 +741,6 @@ Module MAnalitics
     Public Function GetMiddleDown(ByRef AR As Analitics_Data,
                                   krecs_ind() As Integer,
                                   Optional ORG_INN As String = "") As Double
-        Dim IKONKURS As Integer = 0
         Dim RESmoney As Double = 0
         Dim MaxMoney As Double = 0
 
@@ -763,7 +757,6 @@ Module MAnalitics
                     If Val(AR.Konkursi(krecs_ind(ICNT)).Result) > 0 Then
                         MaxMoney += maxPrice
                         RESmoney += Val(AR.Konkursi(krecs_ind(ICNT)).Result)
-                        IKONKURS += 1
                     End If
                 Else
                     For icnt2 = 1 To UBound(rez.Zayavki)
@@ -777,7 +770,6 @@ Module MAnalitics
                             If price_ > 0 Then
                                 MaxMoney += maxPrice
                                 RESmoney += price_
-                                IKONKURS += 1
                             End If
                         End If
                     Next

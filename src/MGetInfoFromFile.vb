@@ -123,8 +123,7 @@ Module MGetInfoFromFile
 
                 ' A placing-way name containing this word marks a purchase from a single supplier.
                 ' This branch compares the name as it stands, while regime 2 upper-cases it first.
-                Dim s As String = "ЕДИНСТВЕННОГО"
-                cr.KonkursForOneSupplier = (InStr(cr.PlacingWay.Name, s) <> 0)
+                cr.KonkursForOneSupplier = (InStr(cr.PlacingWay.Name, "ЕДИНСТВЕННОГО") <> 0)
                 If (cr.KonkursForOneSupplier) Then cr.ManualStatus = -1
 
                 If cr.KonkursForOneSupplier Then
@@ -613,7 +612,6 @@ Module MGetInfoFromFile
             res.type = (MOtherFunct.getFrazaInStr(html, New String() {"type"}))
 
             GetSupplierInfo223 = res
-            res.IsCustomer = False
         Catch ex As Exception
 
         End Try
@@ -622,7 +620,7 @@ Module MGetInfoFromFile
     ''' Only the first kladrPlace is read, and deliveryPlace is taken from inside it.
     ''' </summary>
     Public Function getCustomerRequirements(ByVal ht_ As String) As MPublicVars.customerRequirementRec
-        Dim res, res_ As MPublicVars.customerRequirementRec
+        Dim res_ As MPublicVars.customerRequirementRec
         Try
 
             res_.customerRegNum = MOtherFunct.getFrazaInStr(ht_, New String() {"customer", "regNum"})
@@ -643,7 +641,6 @@ Module MGetInfoFromFile
             res_.kladr.fullName = MOtherFunct.getFrazaInStr(klad, New String() {"fullName"})
             res_.deliveryPlace = MOtherFunct.getFrazaInStr(klad, New String() {"deliveryPlace"})
 
-            res = res_
             getCustomerRequirements = res_
         Catch ex As Exception
 
@@ -823,23 +820,22 @@ Module MGetInfoFromFile
         If s = "" Then Exit Function
 
         GetProtocolInfo44 = MOtherFunct.getFrazaInStr(s, New String() {"ns2:registrationNumber"})
-        Dim first_zt = True
 
         Dim SupplierFStartFlag As String
         Dim Applications As String
-        Dim sss() As String
+        Dim bidFragments() As String
         ' The leading space is part of the split marker, so a bid is found only when its tag
         ' follows a space.
         SupplierFStartFlag = " <application>"
         Applications = MOtherFunct.getFrazaInStr(s, New String() {"<applications>"})
-        sss = MOtherFunct.getAllTextFarmes(Applications, SupplierFStartFlag)
+        bidFragments = MOtherFunct.getAllTextFarmes(Applications, SupplierFStartFlag)
         ' Bids are filled from index 1. A bid whose price cannot be read keeps its default value.
-        ReDim rr.Zayavki(UBound(sss))
-        For j = 1 To UBound(sss)
+        ReDim rr.Zayavki(UBound(bidFragments))
+        For j = 1 To UBound(bidFragments)
             Try
-                rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(sss(j), New String() {"price"}))
-                rr.Zayavki(j).org = GetSupplierInfo223(sss(j), New String() {"supplierInfo"})
-                rr.Zayavki(j).winnerIndication = MOtherFunct.getFrazaInStr(sss(j), New String() {"winnerIndication"})
+                rr.Zayavki(j).Price = MOtherFunct.CSng_(MOtherFunct.getFrazaInStr(bidFragments(j), New String() {"price"}))
+                rr.Zayavki(j).org = GetSupplierInfo223(bidFragments(j), New String() {"supplierInfo"})
+                rr.Zayavki(j).winnerIndication = MOtherFunct.getFrazaInStr(bidFragments(j), New String() {"winnerIndication"})
             Catch ex As Exception
 
             End Try
@@ -891,10 +887,6 @@ Module MGetInfoFromFile
     ''' Then it writes Info.txt with the notice links for the record's regime.
     ''' </summary>
     Public Sub CopyKonkursInfo(ByVal DPath As String, ByVal kid As Integer, ByVal lid As Integer)
-        Dim s As String = ""
-        Dim h As String = ""
-        h = MAnalitics.Analitics_Arrays(lid).Konkursi(kid).purchaseObjectInfo
-        If Len(h) > 30 Then h = Mid(h, 1, 30) & "..."
         Dim NDir As String = DPath & "\" & MAnalitics.Analitics_Arrays(lid).Konkursi(kid).ReestrNum
 
         My.Computer.FileSystem.CreateDirectory(NDir)
@@ -940,36 +932,28 @@ Module MGetInfoFromFile
 
     Public Sub loadRecentKonkursi(ByVal visualMode As Boolean)
         Dim krec As New MPublicVars.KonkursRec
-        Dim imax As Integer = 0
-        Dim j As Integer = 0
         Dim arr As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
-        Dim d As Date = Now.Date
-        Dim tt As Integer
 
         Try
 
             ' Each top-level folder of WorkDir is expected to be named after the registration
             ' number of the record it holds.
             arr = My.Computer.FileSystem.GetDirectories(MPublicVars.WorkDir, FileIO.SearchOption.SearchTopLevelOnly)
-            d = Now.Date
-            tt = arr.Count
-            For Each tstr As String In arr
+            For Each konkDir As String In arr
 
-                Dim fj As String = tstr & "\konkurs.info"
-                Dim fn As String = tstr & "\" & "Notification.info"
+                Dim fj As String = konkDir & "\konkurs.info"
+                Dim fn As String = konkDir & "\" & "Notification.info"
 
                 If My.Computer.FileSystem.FileExists(fj) Or My.Computer.FileSystem.FileExists(fn) Then
 
-                    MParams.LoadKonkursInfo(krec, tstr & "\", False, False)
+                    MParams.LoadKonkursInfo(krec, konkDir & "\", False, False)
                     ' A folder whose loaded record has a different number is deleted with all its
                     ' contents.
-                    If MPublicVars.WorkDir & krec.ReestrNum <> tstr Then
-                        My.Computer.FileSystem.DeleteDirectory(tstr, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                    If MPublicVars.WorkDir & krec.ReestrNum <> konkDir Then
+                        My.Computer.FileSystem.DeleteDirectory(konkDir, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     End If
 
                     If krec.ManualStatus <> 0 Or FParams.CBShowNotInterest.Checked Then
-                        Dim f As Boolean = False
-                        f = krec.NID = ""
 
                     End If
                 End If
@@ -993,47 +977,43 @@ Module MGetInfoFromFile
     Public Function Create_Dir_IndexFile(ByVal dir As String, Optional ByVal rewrite As Boolean = True) As Boolean
         Dim CurIAinfo(0) As MAnalitics.IndexInfoRec
         Dim xI As Integer
-        Dim buf As String
+        Dim xmlFile As String
         Create_Dir_IndexFile = False
 
         Dim zakaztype As Integer = 0 ' вид архива .... 1-44, 2-223
-        Dim nametype As String = "Protocol"
-        Dim notifitype As String = "Notice"
 
         If InStr(dir, "\44\") > 0 Then
             zakaztype = 1
-            notifitype = "Notifi"
         End If
         If InStr(dir, "\223\") > 0 Then zakaztype = 2
 
 
-        xI = 0
         Try
 
             If Not My.Computer.FileSystem.FileExists(dir + "DirIndex.info") Or rewrite Then
                 Dim arr As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly, "*.xml")
-                For Each buf In arr
+                For Each xmlFile In arr
                     ' A file may pass both checks and then be indexed once as a notice and once as
                     ' a protocol.
-                    If MFileFunction.ChechForNeededEntry(buf, True, False) Then
+                    If MFileFunction.ChechForNeededEntry(xmlFile, True, False) Then
 
                         Dim krec As New MPublicVars.KonkursRec
                         krec.ZakazType = zakaztype
-                        If GetNotifiCationInfo(krec, buf, "", True) Then
+                        If GetNotifiCationInfo(krec, xmlFile, "", True) Then
                             xI = UBound(CurIAinfo) + 1
                             ReDim Preserve CurIAinfo(xI)
-                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(buf)
+                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(xmlFile)
                             CurIAinfo(xI).RN = krec.ReestrNum
                             CurIAinfo(xI).INN = krec.customer.inn
                             Threading.Thread.Sleep(0)
                         End If
                     End If
-                    If MFileFunction.ChechForNeededEntry(buf, False, True) Then
+                    If MFileFunction.ChechForNeededEntry(xmlFile, False, True) Then
                         Dim Rez As New MPublicVars.ResultRec
-                        If GetProtocolInfo(Rez, 0, buf, "", True) <> "" Then
+                        If GetProtocolInfo(Rez, 0, xmlFile, "", True) <> "" Then
                             xI = UBound(CurIAinfo) + 1
                             ReDim Preserve CurIAinfo(xI)
-                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(buf)
+                            CurIAinfo(xI).FileName = My.Computer.FileSystem.GetName(xmlFile)
                             CurIAinfo(xI).RN = Rez.ReestrNum
                             CurIAinfo(xI).INN = MOtherFunct.getAllSupInn(Rez)
                             Threading.Thread.Sleep(0)
@@ -1058,7 +1038,6 @@ Module MGetInfoFromFile
         AddNewIndex = False
         Dim i As Integer = InStr(s, "purchase")
         If i = 0 Then Exit Function
-        s = Mid(s, i)
         AddNewIndex = True
 
     End Function
@@ -1158,9 +1137,9 @@ Module MGetInfoFromFile
     ''' must reset it first. When it stays unchanged, the index was picked by lowest price and was
     ''' not read from the protocol.
     ''' </summary>
-    Public Function GetWinnerOrgIndex(ByRef rez As MPublicVars.ResultRec, ByVal FOS As Boolean, ByRef IsReal As Boolean) As Integer
+    Public Function GetWinnerOrgIndex(ByRef rez As MPublicVars.ResultRec, ByVal forOneSupplier As Boolean, ByRef IsReal As Boolean) As Integer
         GetWinnerOrgIndex = 0
-        If FOS Then
+        If forOneSupplier Then
             IsReal = True
             ' A single-supplier purchase gets index 1 only when exactly one bid exists.
             If UBound(rez.Zayavki) = 1 Then GetWinnerOrgIndex = 1
@@ -1233,12 +1212,12 @@ Module MGetInfoFromFile
             End If
             ' The lookup key is the numeric value of the leading digits of the registration
             ' number.
-            Dim RNs_k As Long = ValLong(KR.ReestrNum)
+            Dim rn As Long = ValLong(KR.ReestrNum)
 
 
             If UpdateRec Then
                 For i = 1 To AR.konkursCounter
-                    If RNs_k = AR.RNs_k(i) Then
+                    If rn = AR.RNs_k(i) Then
                         ' An existing record is replaced only when its notice file name does not
                         ' sort after the new one, so the same or later name wins; it is never
                         ' added twice.
@@ -1255,11 +1234,11 @@ Module MGetInfoFromFile
             ' The counter is raised before the bounds check. Both arrays grow together by 10000
             ' slots so they keep the same upper bound.
             If add_new_konkurs > UBound(AR.Konkursi) Then
-                ReDim Preserve AR.Konkursi(UBound(AR.Konkursi) + 10000)
+                ReDim Preserve AR.Konkursi(UBound(AR.Konkursi) + C_ArrayIncStep)
                 ReDim Preserve AR.RNs_k(UBound(AR.Konkursi))
             End If
             AR.Konkursi(add_new_konkurs) = KR
-            AR.RNs_k(add_new_konkurs) = RNs_k
+            AR.RNs_k(add_new_konkurs) = rn
 
         Catch ex As Exception
 
