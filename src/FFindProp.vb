@@ -13,11 +13,11 @@ Public Class FFindProp
 	End Sub
 
 	Private Sub BAdd_Click(sender As Object, e As EventArgs) Handles BAdd.Click
-		Dim val = Trim(TBNewItem.Text)
+		Dim newWord = Trim(TBNewItem.Text)
 		TBNewItem.Text = ""
 		' Exact case-sensitive duplicates are skipped.
-		If Not CLBWord.Items.Contains(val) Then
-			CLBWord.Items.Add(val, CheckState.Checked)
+		If Not CLBWord.Items.Contains(newWord) Then
+			CLBWord.Items.Add(newWord, CheckState.Checked)
 		End If
 	End Sub
 

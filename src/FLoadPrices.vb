@@ -30,10 +30,10 @@ Public Class FLoadPrices
                 ' Scaled as the form was for its font (designed for 6 x 13).
                 Height = 308 * CurrentAutoScaleDimensions.Height / 13
                 Width = 535 * CurrentAutoScaleDimensions.Width / 6
-                Dim t As String = WorkDir & "tips.rtf"
+                Dim tipsPath As String = WorkDir & "tips.rtf"
                 ' A missing tips file closes the form before the slide timer starts.
-                If Not My.Computer.FileSystem.FileExists(t) Then Close() : Exit Sub
-                RichTextBox1.LoadFile(t)
+                If Not My.Computer.FileSystem.FileExists(tipsPath) Then Close() : Exit Sub
+                RichTextBox1.LoadFile(tipsPath)
             Else
                 LoadNewPictures()
                 If Not IsNothing(PictureBox1.Image) Then

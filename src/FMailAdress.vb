@@ -36,16 +36,16 @@ Public Class FMailAdress
 
         For i = 0 To CLBAdress.CheckedItems.Count - 1
             Dim sAddr As String = Trim(CLBAdress.CheckedItems(i))
-            Dim uro As String = "просит"
+            Dim requestVerb As String = "просит"
             If isVery Then
-                uro = "НАСТОЯТЕЛЬНО ПРОСИТ"
+                requestVerb = "НАСТОЯТЕЛЬНО ПРОСИТ"
             End If
 
-            Dim v As String = "Пользователь " + MPublicVars.curUser.Fam + " " + MPublicVars.curUser.Nam + Chr(13) + uro + " Вас обратить внимание на конкурс Р/Н: " + rn + Chr(13) + "Ссылка на страницу конкурса: " + Chr(13) + HyperLink
+            Dim messageText As String = "Пользователь " + MPublicVars.curUser.Fam + " " + MPublicVars.curUser.Nam + Chr(13) + requestVerb + " Вас обратить внимание на конкурс Р/Н: " + rn + Chr(13) + "Ссылка на страницу конкурса: " + Chr(13) + HyperLink
             ' Ticked entries that fail the address check are skipped silently; a send failure
             ' shows a message and the loop moves on to the next address.
             If isgoodEmail(sAddr) = True Then
-                If Not SendMail(Theme_Letter, v, sAddr, Nothing, False, False, False) Then
+                If Not SendMail(Theme_Letter, messageText, sAddr, Nothing, False, False, False) Then
                     MsgBox_("Не удалось отправить сообщение адресату: " + sAddr, Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "TenderManClient")
                 Else
                     Beep()

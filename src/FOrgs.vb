@@ -17,13 +17,13 @@ Public Class FOrgs
             Me.Hide()
         Else
 
-            Dim TmpMaxResult As Boolean = False
-            Dim WinnerOrgIndex As Integer = MGetInfoFromFile.GetWinnerOrgIndex(tmpres, MAnalitics.Analitics_Arrays(lid).Konkursi(kid).KonkursForOneSupplier, TmpMaxResult)
+            Dim winnerIsReal As Boolean = False
+            Dim WinnerOrgIndex As Integer = MGetInfoFromFile.GetWinnerOrgIndex(tmpres, MAnalitics.Analitics_Arrays(lid).Konkursi(kid).KonkursForOneSupplier, winnerIsReal)
             comp_ind = -1
             DGV_Orgs.Rows.Clear()
             Dim NewRow As Integer
-            Dim tmpV As Double
-            Dim tmp As String
+            Dim price As Double
+            Dim placeText As String
 
             For i = 1 To UBound(tmpres.Zayavki)
                 NewRow = DGV_Orgs.Rows.Add()
@@ -32,21 +32,21 @@ Public Class FOrgs
                 ' Only "L" and "F" leave the box unchecked.
                 DGV_Orgs.Rows(NewRow).Cells(1).Value = Not (tmpres.Zayavki(i).accepted = "L" Or tmpres.Zayavki(i).accepted = "F")
                 DGV_Orgs.Rows(NewRow).Cells(2).Value = MOtherFunct.GetShortORGOPF(tmpres.Zayavki(i).org.ShortName)
-                tmpV = tmpres.Zayavki(i).Price
+                price = tmpres.Zayavki(i).Price
                 ' A zero Price falls back to LastPrice. Show_app_info uses the same rule, so keep
                 ' the two in step.
-                If tmpV = 0 Then tmpV = tmpres.Zayavki(i).LastPrice
-                DGV_Orgs.Rows(NewRow).Cells(3).Value = MOtherFunct.NumbWithRazryad(tmpV, 2, ".")
+                If price = 0 Then price = tmpres.Zayavki(i).LastPrice
+                DGV_Orgs.Rows(NewRow).Cells(3).Value = MOtherFunct.NumbWithRazryad(price, 2, ".")
 
-                tmp = "-"
-                If tmpres.Zayavki(i).winnerIndication = "S" Then tmp = "2-е место"
-                ' The winner label overrides "2-е место". When TmpMaxResult is False, it gets a
+                placeText = "-"
+                If tmpres.Zayavki(i).winnerIndication = "S" Then placeText = "2-е место"
+                ' The winner label overrides "2-е место". When winnerIsReal is False, it gets a
                 ' "???: " prefix.
                 If i = WinnerOrgIndex Then
-                    tmp = "Победитель"
-                    If Not TmpMaxResult Then tmp = "???: " + tmp
+                    placeText = "Победитель"
+                    If Not winnerIsReal Then placeText = "???: " + placeText
                 End If
-                DGV_Orgs.Rows(NewRow).Cells(4).Value = tmp
+                DGV_Orgs.Rows(NewRow).Cells(4).Value = placeText
             Next
             cr = 0
             DGV_Orgs.Rows(0).Selected = True
@@ -86,12 +86,12 @@ Public Class FOrgs
         ' rows are sorted.
         comp_ind = CType(DGV_Orgs.Rows(cr).Cells(0).Value, Integer)
         TBDateTime.Text = tmpres.Zayavki(comp_ind).applicationDate
-        Dim tmpV As Double
-        tmpV = tmpres.Zayavki(comp_ind).Price
-        If tmpV = 0 Then tmpV = tmpres.Zayavki(comp_ind).LastPrice
+        Dim price As Double
+        price = tmpres.Zayavki(comp_ind).Price
+        If price = 0 Then price = tmpres.Zayavki(comp_ind).LastPrice
 
 
-        TBPrice.Text = MOtherFunct.NumbWithRazryad(tmpV, 2, ".")
+        TBPrice.Text = MOtherFunct.NumbWithRazryad(price, 2, ".")
 
         TBZayavkaForm.Text = tmpres.Zayavki(comp_ind).applicationType
     End Sub

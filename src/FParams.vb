@@ -2,7 +2,7 @@ Public Class FParams
 
     Public Need_Notify_Reload As Boolean
     Private Color_Is_Changed As Boolean
-    Private Back_c As Color
+    Private previewBackColor As Color
     Public ConnectResult As Boolean
 
     Private Sub FParams_Shown(sender As Object, e As EventArgs) Handles Me.Shown
@@ -14,7 +14,7 @@ Public Class FParams
         ' The saved value must lie within the control's range of 100 to 5000, or setting Value
         ' throws ArgumentOutOfRangeException.
         NUDMaxKonkurses.Value = MaxCountSendedKonkurses
-        Back_c = Color.LightSteelBlue
+        previewBackColor = Color.LightSteelBlue
         ColorsToForm()
         ' This is cleared after ColorsToForm, so loading the saved colours does not count as a
         ' change.
@@ -71,7 +71,7 @@ Public Class FParams
     End Sub
     ''' <summary>
     ''' Shows the shared colour arrays on the sample boxes. The status boxes get their text colour
-    ''' from GridForeColors and their background from Back_c, so each status colour can be previewed
+    ''' from GridForeColors and their background from previewBackColor, so each status colour can be previewed
     ''' on the chosen row background.
     ''' </summary>
     Public Sub ColorsToForm()
@@ -84,12 +84,12 @@ Public Class FParams
         TB_Late.BackColor = GridBackColors(0)
         TB_44.BackColor = GridBackColors(1)
         TB_223.BackColor = GridBackColors(2)
-        TB_223_m1.BackColor = Back_c
-        TB_223_0.BackColor = Back_c
-        TB_223_1.BackColor = Back_c
-        TB_223_2.BackColor = Back_c
-        TB_223_3.BackColor = Back_c
-        TB_223_NotBeen.BackColor = Back_c
+        TB_223_m1.BackColor = previewBackColor
+        TB_223_0.BackColor = previewBackColor
+        TB_223_1.BackColor = previewBackColor
+        TB_223_2.BackColor = previewBackColor
+        TB_223_3.BackColor = previewBackColor
+        TB_223_NotBeen.BackColor = previewBackColor
     End Sub
 
     Private Sub B_223_m1_Click(sender As Object, e As EventArgs) Handles B_223_m1.Click
@@ -134,20 +134,20 @@ Public Class FParams
 
     ''' <summary>
     ''' Clicking a row sample makes its background the preview background for the status samples.
-    ''' Back_c itself is never saved.
+    ''' previewBackColor itself is never saved.
     ''' </summary>
     Private Sub TB_Late_MouseClick(sender As Object, e As MouseEventArgs) Handles TB_Late.MouseClick
-        Back_c = GridBackColors(0)
+        previewBackColor = GridBackColors(0)
         ColorsToForm()
     End Sub
 
     Private Sub TB_44_MouseClick(sender As Object, e As MouseEventArgs) Handles TB_44.MouseClick
-        Back_c = GridBackColors(1)
+        previewBackColor = GridBackColors(1)
         ColorsToForm()
     End Sub
 
     Private Sub TB_223_MouseClick(sender As Object, e As MouseEventArgs) Handles TB_223.MouseClick
-        Back_c = GridBackColors(2)
+        previewBackColor = GridBackColors(2)
         ColorsToForm()
     End Sub
 

@@ -46,19 +46,19 @@ Public Class FSendZapros
         CheckCorrectMessage()
     End Sub
     Function CheckCorrectMessage() As Boolean
-        Dim ifF As Boolean = True
+        Dim allValid As Boolean = True
 
         ' Lengths count after trimming, so twenty spaces still fail.
-        If Len(Trim(Me.TBMessage.Text)) < 20 Then Me.TBMessage.BackColor = C_Color_BadData : ifF = False Else Me.TBMessage.BackColor = C_Color_GoodData
-        If Len(Trim(Me.TBSubject.Text)) < 5 Then Me.TBSubject.BackColor = C_Color_BadData : ifF = False Else Me.TBSubject.BackColor = C_Color_GoodData
-        If Not isgoodEmail(Me.TBEmail.Text) Then Me.TBEmail.BackColor = C_Color_BadData : ifF = False Else Me.TBEmail.BackColor = C_Color_GoodData
+        If Len(Trim(Me.TBMessage.Text)) < 20 Then Me.TBMessage.BackColor = C_Color_BadData : allValid = False Else Me.TBMessage.BackColor = C_Color_GoodData
+        If Len(Trim(Me.TBSubject.Text)) < 5 Then Me.TBSubject.BackColor = C_Color_BadData : allValid = False Else Me.TBSubject.BackColor = C_Color_GoodData
+        If Not isgoodEmail(Me.TBEmail.Text) Then Me.TBEmail.BackColor = C_Color_BadData : allValid = False Else Me.TBEmail.BackColor = C_Color_GoodData
         ' A bad or empty copy address is highlighted but never blocks sending.
         If Not isgoodEmail(Me.TBEmail2.Text) Then Me.TBEmail2.BackColor = C_Color_BadData Else Me.TBEmail2.BackColor = C_Color_GoodData
-        If Not isgoodEmail(Me.TB_SelfEmail.Text) Then Me.TB_SelfEmail.BackColor = C_Color_BadData : ifF = False Else Me.TB_SelfEmail.BackColor = C_Color_GoodData
+        If Not isgoodEmail(Me.TB_SelfEmail.Text) Then Me.TB_SelfEmail.BackColor = C_Color_BadData : allValid = False Else Me.TB_SelfEmail.BackColor = C_Color_GoodData
 
-        Me.Button3.Enabled = ifF
+        Me.Button3.Enabled = allValid
 
-        Return ifF
+        Return allValid
     End Function
     Private Sub TBEmail_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TBEmail.TextChanged
         CheckCorrectMessage()

@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 
 Public Class FThemes
-    Dim LTID As Integer
+    Dim themeIdOnOpen As Integer
     Dim CurThemeIndex As Integer = -1
     Dim Edited As Boolean
 
@@ -25,23 +25,23 @@ Public Class FThemes
             Konkurses(i).RegIds = getRegionIds(i)
         Next
         SaveThemes()
-        If LTID <> CurrenThemeID Or Not Konkurses(LTID).enable Then
+        If themeIdOnOpen <> CurrenThemeID Or Not Konkurses(themeIdOnOpen).enable Then
             ' A theme disabled here cannot stay active, so the menu falls back to theme 0.
-            If Konkurses(LTID).enable Then
-                CreateThemeMenu(LTID)
-                SetCurrentTheme(LTID)
+            If Konkurses(themeIdOnOpen).enable Then
+                CreateThemeMenu(themeIdOnOpen)
+                SetCurrentTheme(themeIdOnOpen)
             Else
                 CreateThemeMenu(0)
                 SetCurrentTheme(0)
             End If
         Else
-            CreateThemeMenu(LTID)
-            SetCurrentTheme(LTID)
+            CreateThemeMenu(themeIdOnOpen)
+            SetCurrentTheme(themeIdOnOpen)
         End If
     End Sub
 
     Private Sub FFindProp_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
-        LTID = CurrenThemeID
+        themeIdOnOpen = CurrenThemeID
         ' While this is -1, FormToData and DataToForm do nothing; SetSelected(0) below raises
         ' SelectedIndexChanged, which loads theme 0.
         CurThemeIndex = -1
@@ -186,11 +186,11 @@ Public Class FThemes
     End Sub
 
     Private Sub BAdd_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles BAdd.Click
-        Dim a As String = Trim(TBNewItem.Text)
-        If (a = "") Then Exit Sub
+        Dim newWord As String = Trim(TBNewItem.Text)
+        If (newWord = "") Then Exit Sub
         TBNewItem.Text = ""
         ' Duplicates are skipped, and new words start unchecked.
-        If Not clbWords.Items.Contains(a) Then clbWords.Items.Add(a)
+        If Not clbWords.Items.Contains(newWord) Then clbWords.Items.Add(newWord)
     End Sub
 
     Private Sub BDel_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles BDel.Click

@@ -400,7 +400,7 @@ Module MInifunction
     End Function
     Public Sub Write(ByVal index As Integer, ByVal filename As String, ByVal section As String, ByVal name As String, ByVal value As String)
         Dim i, j, k As Integer
-        Dim n As Boolean = False
+        Dim found As Boolean = False
         If IsNothing(value) Then value = ""
         If (index > UBound(INI, 1)) Then
             ReDim Preserve INI(index)
@@ -421,13 +421,13 @@ Module MInifunction
 
         For i = 1 To UBound(INI(index).section(k).values, 1)
             If INI(index).section(k).values(i).name = name Then
-                n = True 'find 
+                found = True
                 INI(index).section(k).values(i).value = value
                 Exit For
             End If
         Next i
 
-        If Not n Then
+        If Not found Then
             '  no, add 
             j = UBound(INI(index).section(k).values, 1) + 1
             ReDim Preserve INI(index).section(k).values(j)

@@ -341,16 +341,16 @@ Module MParams
                 Konkurses(i - 1).RegIds = getRegionIds(i - 1)
             Next
         End If
-        Dim condition As Boolean
+        Dim useDefaultTheme As Boolean
 
         ' If Themes.cfg is absent, themes already in memory are kept. Only a missing or empty
         ' array falls back to the single default theme.
         If IsNothing(Konkurses) Then
             ReDim Konkurses(0)
-            condition = True
+            useDefaultTheme = True
         End If
-        If Konkurses.Length = 0 Then condition = True
-        If condition Then
+        If Konkurses.Length = 0 Then useDefaultTheme = True
+        If useDefaultTheme Then
             ReDim Konkurses(0)
             ReDim Konkurses(0).keys(0)
             ReDim Konkurses(0).regions(1)

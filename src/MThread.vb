@@ -154,10 +154,10 @@ Module MThread
         AddNewKonkurs.BeginInvoke(Nothing, Nothing)
     End Sub
     Public Sub AddNewKonkurs_realize(ByVal cr As KonkursRec, ByVal LID As Integer)
-        Dim errors_cnt As Integer
+        Dim konkursIndex As Integer
 LABSTART:
-        errors_cnt = add_new_konkurs(Analitics_Arrays(LID), cr, True, True, True, True)
-        If errors_cnt > 0 Then
+        konkursIndex = add_new_konkurs(Analitics_Arrays(LID), cr, True, True, True, True)
+        If konkursIndex > 0 Then
             GreedNeedToUpdate = True
         Else
             If MsgBox("Не удалось получить информацию по конкурсу!" & vbCr & "RN:" & cr.ReestrNum & vbCr & vbCr & "Повторить попытку?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "TenderManClient") = MsgBoxResult.Yes Then
@@ -216,12 +216,12 @@ LABSTART:
         Dim GetInfo As New TaskDelegate(Sub() findKonkurses(words))
         GetInfo.BeginInvoke(Nothing, Nothing)
     End Sub
-    Public Sub findKonkurses(ByVal ss As String())
+    Public Sub findKonkurses(ByVal searchUrls As String())
         Dim res As Boolean
         Dim sHTML As String = Nothing
         Try
-            For i As Integer = 1 To UBound(ss)
-                If Not TryToGetHTML(ss(i), sHTML, False) Then Continue For
+            For i As Integer = 1 To UBound(searchUrls)
+                If Not TryToGetHTML(searchUrls(i), sHTML, False) Then Continue For
                 Dim notIDList() As String = get_notificationsIDs(sHTML, New String() {"?noticeId="})
                 For j As Integer = 1 To UBound(notIDList)
                     Dim cr_info As New KonkursRec
@@ -229,7 +229,7 @@ LABSTART:
                     cr_info.ZakazType = 2
                     If getKonkursInfoByNotificationID(cr_info) Then 'получаем информацию о конкурсе по NID
 
-                        Dim errors_cnt As Integer = add_new_konkurs(Analitics_Arrays(0), cr_info, True, True, True, False)
+                        Dim konkursIndex As Integer = add_new_konkurs(Analitics_Arrays(0), cr_info, True, True, True, False)
                         res = isNewKonkurs(cr_info.ReestrNum)
                     End If
                     Thread.Sleep(0)
