@@ -100,8 +100,6 @@ Public Class FEditUser
     ''' Boolean default.
     ''' </summary>
     Public Function isgoodPhone(s As String) As Boolean
-        Dim res As Boolean
-        res = False
         s = Trim(s)
         If Len(s) < 7 Then Exit Function
         Dim cnt As Integer
@@ -112,8 +110,7 @@ Public Class FEditUser
         Next i
         ' The 7-character check above lets shorter strings fail fast, but this count decides.
         If cnt < 10 Then Exit Function
-        res = True
-        Return res
+        Return True
     End Function
 
     Public Function isgoodDoljnost(s As String) As Boolean
@@ -123,30 +120,21 @@ Public Class FEditUser
         Return True
     End Function
     Public Function isgoodFam(s As String) As Boolean
-        Dim res As Boolean
-        res = False
         s = Trim(s)
         If Len(s) < 3 Then Exit Function
-        res = True
-        Return res
+        Return True
     End Function
 
     Public Function isgoodOrg(s As String) As Boolean
-        Dim res As Boolean
-        res = False
         s = Trim(s)
         If Len(s) < 3 Then Exit Function
-        res = True
-        Return res
+        Return True
     End Function
 
     Public Function isgoodPass(s As String) As Boolean
-        Dim res As Boolean
-        res = False
         s = Trim(s)
         If Len(s) < 4 Then Exit Function
-        res = True
-        Return res
+        Return True
     End Function
 
     ''' <summary>
@@ -154,13 +142,10 @@ Public Class FEditUser
     ''' so OK never needs a separate TBPass check.
     ''' </summary>
     Public Function isgoodPass1(s As String) As Boolean
-        Dim res As Boolean
-        res = False
         s = Trim(s)
         If Len(s) < 4 Then Exit Function
         If s <> Trim(TBPass.Text) Then Exit Function
-        res = True
-        Return res
+        Return True
     End Function
     Private Sub BOK_Click(sender As Object, e As EventArgs) Handles BOK.Click
         accept = True

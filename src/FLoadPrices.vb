@@ -133,8 +133,7 @@ Public Class FLoadPrices
     End Sub
 
     Private Sub RichTextBox1_LinkClicked(sender As Object, e As LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
-        Dim l As String = e.LinkText
-        RunBrowser(l, AppWinStyle.NormalFocus)
+        RunBrowser(e.LinkText, AppWinStyle.NormalFocus)
     End Sub
 
 End Class

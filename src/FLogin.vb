@@ -63,7 +63,7 @@ Public Class FLogin
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        If SendMail(CStr(2), "", "", New String() {}, False, False, False) Then
+        If SendMail("2", "", "", New String() {}, False, False, False) Then
             MsgBox("Информация о пароле отправлена на указанный при регистрации Email.", MsgBoxStyle.Information, "TenderManClient")
         End If
     End Sub

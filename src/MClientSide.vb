@@ -73,7 +73,7 @@ Module MClientSide
                 If sAnswer = "NR" Then NeedRegistration = True
                 If sAnswer = "OK" Then NeedAuthorization = False
             End If
-            If Val(ReqType) > 0 Then
+            If ReqType > 0 Then
                 ' The server sends this exact text while results are not ready, so it must not be
                 ' parsed as JSON.
                 If sAnswer <> C_NotReadyAnswMsg Then
@@ -214,18 +214,11 @@ Module MClientSide
         DataStructure.CurrentTheme = Konkurses(CurrenThemeID)
         DataStructure.MaxCount = MaxCountSendedKonkurses
 
-        Dim JsonDataStructure As String
-        JsonDataStructure = JsonConvert.SerializeObject(DataStructure)
-
-        Return JsonDataStructure
+        Return JsonConvert.SerializeObject(DataStructure)
     End Function
 
     Public Function GetUserInfo(additionaldata As Boolean) As String
-        Dim UserInfo As String
-
-        UserInfo = curUser.UserID
-
-        Return UserInfo
+        Return curUser.UserID
     End Function
 
     Public Function GetKonkursRec(GetServerData As String) As Boolean

@@ -350,8 +350,7 @@ Module MInifunction
         ReadSingle = f
     End Function
     Public Function isSectionExists(ByVal index As Integer, ByVal filename As String, ByVal secName As String) As Boolean
-        Dim seind As Integer = GetSectionIndexByName(index, secName)
-        isSectionExists = seind > 0
+        isSectionExists = GetSectionIndexByName(index, secName) > 0
 
 
     End Function
