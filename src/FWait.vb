@@ -69,10 +69,6 @@ Public Class FWait
             ProgressBar1.Style = ProgressBarStyle.Marquee
             ProgressBar1.Visible = True
             TB_Text.Height = 43
-
-
-            Timer1.Enabled = True
-
         End If
         Timer1.Enabled = True
 
@@ -106,10 +102,6 @@ Public Class FWait
         End If
 
 
-
-        If Mode = 3 Then
-
-        End If
 
         If WF_Progress >= 100 Then Me.Close()
 

@@ -13,8 +13,6 @@ Public Class Fregion
         CLBRegion.Items.Clear()
         Dim ExistRegion() As String = MFTP.GetRegionForAllTheme()
 
-        CLBRegion.Items.Clear()
-
         ' Both arrays are read from index 1, so element 0 is never listed or compared.
         For i As Integer = 1 To UBound(Regions_Common)
             Dim NeedCheck As Boolean = False

@@ -102,7 +102,6 @@ Module MClientSide
             Dim rcvMsg() As Byte = New Byte(1000) {}
             Dim stb As New StringBuilder
             Dim totalBytesRead As Integer = 0
-            ReDim rcvMsg(1000)
             Dim decoder As Decoder = Encoding.UTF8.GetDecoder()
             Dim chars(Encoding.UTF8.GetMaxCharCount(rcvMsg.Length) - 1) As Char
             Dim numberOfBytesRead As Integer

@@ -22,9 +22,7 @@ Module MInifunction
         Public bta() As Byte
     End Structure
     Public Sub WRString(ByVal index As Integer, ByVal s As String)
-        Dim cc As Integer, i As Integer, chac As Integer
-        Dim MyLine As String = ""
-        cc = 1
+        Dim i As Integer, chac As Integer
         For i = 1 To Len(s)
             chac = UBound(BT(index).bta, 1) + 1
             ReDim Preserve BT(index).bta(chac)
@@ -41,7 +39,6 @@ Module MInifunction
     Public Function RDString(ByVal index As Integer) As String()
 
         Dim s As String = ""
-        Dim st As String = ""
         Dim rdstring1() As String = New String(0) {}
         RDString = rdstring1
         Do While cpos(index) <= UBound(BT(index).bta, 1) - 1
@@ -54,16 +51,13 @@ Module MInifunction
             Dim ub As Integer = UBound(rdstring1) + 1
             ReDim Preserve rdstring1(ub)
             rdstring1(ub) = s
-            st = st & s & Chr(13)
         Loop
         RDString = rdstring1
 
     End Function
     Public Sub CodeDecode(ByVal INDEX As Integer, ByVal key As String)
         Dim t As Integer
-        Dim s As String = ""
-        Dim pos As Integer = 0
-        Dim k As Integer
+        Dim pos As Integer
 
         If key = "" Then Exit Sub
         pos = 1
@@ -122,12 +116,9 @@ Module MInifunction
     End Function
     Public Function LoadIniFile(ByVal index As Integer, ByVal filename As String, ByVal needcode As Boolean) As Boolean
         Dim Res As Boolean
-        Dim s As String
-        Dim s2 As String
         Dim sv() As String
         Dim i As Integer
         Dim k As Integer
-        Dim indc As Integer
         Dim ind As Integer = 0
         Dim indv As Integer = 0
         Dim key As String = "http://inikey.example"
@@ -154,8 +145,6 @@ Module MInifunction
 
             INI(index).FileName = filename
 
-            s = ""
-            s2 = ""
             ReDim INI(index).section(0)
             sv = RDString(index)
 
@@ -236,7 +225,6 @@ Module MInifunction
                 End If
             Next
 
-            ReadAtoms = aa
             Return aa
         End If
 
@@ -248,8 +236,6 @@ Module MInifunction
 
 
         Dim aa(-1) As String
-        Dim i As Integer
-        Dim j As Integer
 
         s = Trim(Read(index, filename, section, name))
         If IsNothing(s) Then s = ""
@@ -273,8 +259,6 @@ Module MInifunction
 
         Dim aa As Color = defvalue
 
-        Dim i As Integer
-        Dim j As Integer
         Dim r, g, b, a As Integer
 
         s = Trim(Read(index, filename, section, name))

@@ -39,7 +39,6 @@ Module MParams
             My.Computer.FileSystem.CreateDirectory(dname)
         Try
 
-            LogNum = 1
             Dim SectionName$ = "Info"
             WriteInteger(LogNum, fname, SectionName, "ZakazType", cr.ZakazType)
             WriteString(LogNum, fname, SectionName, "NotificationID", cr.NID)
@@ -179,7 +178,6 @@ Module MParams
         WriteColor(LogNum, fname, SectionName, "Status_FZ44_BackColor", GridBackColors(1))
         WriteColor(LogNum, fname, SectionName, "Status_FZ223_BackColor", GridBackColors(2))
 
-1:
         On Error GoTo 0
         SaveIniFile(LogNum, fname, False)
 
