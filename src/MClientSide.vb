@@ -73,7 +73,7 @@ Module MClientSide
                 If sAnswer = "NR" Then NeedRegistration = True
                 If sAnswer = "OK" Then NeedAuthorization = False
             End If
-            If Val(ReqType) > 0 Then
+            If ReqType > 0 Then
                 ' The server sends this exact text while results are not ready, so it must not be
                 ' parsed as JSON.
                 If sAnswer <> C_NotReadyAnswMsg Then
@@ -102,7 +102,6 @@ Module MClientSide
             Dim rcvMsg() As Byte = New Byte(1000) {}
             Dim stb As New StringBuilder
             Dim totalBytesRead As Integer = 0
-            ReDim rcvMsg(1000)
             Dim decoder As Decoder = Encoding.UTF8.GetDecoder()
             Dim chars(Encoding.UTF8.GetMaxCharCount(rcvMsg.Length) - 1) As Char
             Dim numberOfBytesRead As Integer
@@ -214,18 +213,11 @@ Module MClientSide
         DataStructure.CurrentTheme = Konkurses(CurrenThemeID)
         DataStructure.MaxCount = MaxCountSendedKonkurses
 
-        Dim JsonDataStructure As String
-        JsonDataStructure = JsonConvert.SerializeObject(DataStructure)
-
-        Return JsonDataStructure
+        Return JsonConvert.SerializeObject(DataStructure)
     End Function
 
     Public Function GetUserInfo(additionaldata As Boolean) As String
-        Dim UserInfo As String
-
-        UserInfo = curUser.UserID
-
-        Return UserInfo
+        Return curUser.UserID
     End Function
 
     Public Function GetKonkursRec(GetServerData As String) As Boolean

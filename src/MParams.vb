@@ -39,7 +39,6 @@ Module MParams
             My.Computer.FileSystem.CreateDirectory(dname)
         Try
 
-            LogNum = 1
             Dim SectionName$ = "Info"
             WriteInteger(LogNum, fname, SectionName, "ZakazType", cr.ZakazType)
             WriteString(LogNum, fname, SectionName, "NotificationID", cr.NID)
@@ -179,7 +178,6 @@ Module MParams
         WriteColor(LogNum, fname, SectionName, "Status_FZ44_BackColor", GridBackColors(1))
         WriteColor(LogNum, fname, SectionName, "Status_FZ223_BackColor", GridBackColors(2))
 
-1:
         On Error GoTo 0
         SaveIniFile(LogNum, fname, False)
 
@@ -341,16 +339,16 @@ Module MParams
                 Konkurses(i - 1).RegIds = getRegionIds(i - 1)
             Next
         End If
-        Dim condition As Boolean
+        Dim useDefaultTheme As Boolean
 
         ' If Themes.cfg is absent, themes already in memory are kept. Only a missing or empty
         ' array falls back to the single default theme.
         If IsNothing(Konkurses) Then
             ReDim Konkurses(0)
-            condition = True
+            useDefaultTheme = True
         End If
-        If Konkurses.Length = 0 Then condition = True
-        If condition Then
+        If Konkurses.Length = 0 Then useDefaultTheme = True
+        If useDefaultTheme Then
             ReDim Konkurses(0)
             ReDim Konkurses(0).keys(0)
             ReDim Konkurses(0).regions(1)
