@@ -167,8 +167,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                             End If
 
                             kk.WrapText = True
-                            ' -4108 is xlCenter. -4131, used by callers, is xlLeft.
-                            kk.VerticalAlignment = -4108
+                            kk.VerticalAlignment = xlCenter
                             kk.HorizontalAlignment = Strs(i).HorizontalAlignment
                             kk.Font.Bold = Strs(i).Bold
                             kk.Font.Italic = Strs(i).Italic
@@ -179,32 +178,29 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                             If Not Strs(i).BackColor.IsEmpty Then kk.Interior.Color = ColorTranslator.ToOle(Strs(i).BackColor)
 
                             If Strs(i).BottomBorder Then
-                                ' Border index 9 is the bottom edge, 7 the left and 10 the right.
-                                ' LineStyle 1 is continuous, ColorIndex -4105 automatic and Weight
-                                ' 2 thin.
-                                With kk.Borders(9)
-                                    .LineStyle = 1
-                                    .ColorIndex = -4105
+                                With kk.Borders(xlEdgeBottom)
+                                    .LineStyle = xlContinuous
+                                    .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
-                                    .Weight = 2
+                                    .Weight = xlThin
                                 End With
                             End If
 
                             If Strs(i).LeftBorder Then
-                                With kk.Borders(7)
-                                    .LineStyle = 1
-                                    .ColorIndex = -4105
+                                With kk.Borders(xlEdgeLeft)
+                                    .LineStyle = xlContinuous
+                                    .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
-                                    .Weight = 2
+                                    .Weight = xlThin
                                 End With
                             End If
 
                             If Strs(i).RightBorder Then
-                                With kk.Borders(10)
-                                    .LineStyle = 1
-                                    .ColorIndex = -4105
+                                With kk.Borders(xlEdgeRight)
+                                    .LineStyle = xlContinuous
+                                    .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
-                                    .Weight = 2
+                                    .Weight = xlThin
                                 End With
                             End If
 
@@ -247,7 +243,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
     ''' The second positional argument is the hyperlink address. Defaults are size 12, centred, with
     ''' no colours or borders.
     ''' </summary>
-    Function ConvStrToExcel(text As String, Optional hyper As String = "", Optional caption As String = "", Optional bold_ As Boolean = False, Optional italic_ As Boolean = False, Optional FontSize_ As Integer = 12, Optional FontColor_ As Color = Nothing, Optional BackColor_ As Color = Nothing, Optional HAlignment_ As Integer = -4108, Optional LBorder_ As Boolean = False, Optional RBorder_ As Boolean = False, Optional BBorder_ As Boolean = False) As Str_Out
+    Function ConvStrToExcel(text As String, Optional hyper As String = "", Optional caption As String = "", Optional bold_ As Boolean = False, Optional italic_ As Boolean = False, Optional FontSize_ As Integer = 12, Optional FontColor_ As Color = Nothing, Optional BackColor_ As Color = Nothing, Optional HAlignment_ As Integer = xlCenter, Optional LBorder_ As Boolean = False, Optional RBorder_ As Boolean = False, Optional BBorder_ As Boolean = False) As Str_Out
         Dim Str_Out_ As Str_Out
         Try
 
@@ -332,8 +328,8 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             ' Loops start at 1, so slot 0 of these arrays is never read. UBound is therefore the
             ' item count: an array dimensioned (5) holds items 1..5.
             For ic = 1 To uk
-                estr = ConvStrToExcel(Konkurses(ic).name, bold_:=True, FontSize_:=12, HAlignment_:=-4131, BBorder_:=True)
-                Dim estr2 = ConvStrToExcel(UBound(rez.InThemes(ic).Konkursi), bold_:=True, FontSize_:=12, HAlignment_:=-4108, RBorder_:=True)
+                estr = ConvStrToExcel(Konkurses(ic).name, bold_:=True, FontSize_:=12, HAlignment_:=xlLeft, BBorder_:=True)
+                Dim estr2 = ConvStrToExcel(UBound(rez.InThemes(ic).Konkursi), bold_:=True, FontSize_:=12, HAlignment_:=xlCenter, RBorder_:=True)
                 Add_Line_To_Excel(ws, cc, {Nothing, estr, estr2})
 
                 ' The start row is taken before setHeader, so the header row falls inside the
@@ -361,7 +357,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             Add_Line_To_Excel(ws, cc, {Nothing, estr})
             Dim gst1 As Integer = cc
             For ik = 1 To us
-                estr = ConvStrToExcel(rez.SuppliesCount(ik).Org.ShortName & "( ИНН: " & rez.SuppliesCount(ik).Org.inn & " ) участвовал в " & rez.SuppliesCount(ik).coun_ & " конкурсах заказчика", bold_:=False, FontSize_:=12, HAlignment_:=-4131)
+                estr = ConvStrToExcel(rez.SuppliesCount(ik).Org.ShortName & "( ИНН: " & rez.SuppliesCount(ik).Org.inn & " ) участвовал в " & rez.SuppliesCount(ik).coun_ & " конкурсах заказчика", bold_:=False, FontSize_:=12, HAlignment_:=xlLeft)
                 Dim estr2 = ConvStrToExcel("Подробнее..", "https://zachestnyibiznes.ru/search?query=" & rez.SuppliesCount(ik).Org.inn, "Подробнее об организации..")
                 Add_Line_To_Excel(ws, cc, {Nothing, estr, estr2})
             Next
@@ -374,7 +370,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             ' Math.Min keeps the loop inside the supplier list when the requested number is
             ' larger. For example, a request of 5 with 3 suppliers writes 3.
             For ik = 1 To Math.Min(Szakcik, us)
-                estr = ConvStrToExcel(rez.SuppliesCount(ik).Org.ShortName, bold_:=False, FontSize_:=12, HAlignment_:=-4131)
+                estr = ConvStrToExcel(rez.SuppliesCount(ik).Org.ShortName, bold_:=False, FontSize_:=12, HAlignment_:=xlLeft)
                 Dim estr2 = ConvStrToExcel("Подробнее..", "https://zachestnyibiznes.ru/search?query=" & rez.SuppliesCount(ik).Org.inn, "Подробнее об организации..")
                 Add_Line_To_Excel(ws, cc, {Nothing, estr, estr2})
                 gst1 = cc
@@ -387,13 +383,13 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                 GroupRange(ws, gst1, cc)
                 Add_Line_To_Excel(ws, cc)
 
-                estr = ConvStrToExcel("Всего найдено конкурсов данного подрядчика", bold_:=False, FontSize_:=12, HAlignment_:=-4131)
-                estr2 = ConvStrToExcel(UBound(rez.SuppliesKonk(ik).Konkursi), FontSize_:=12, HAlignment_:=-4108)
+                estr = ConvStrToExcel("Всего найдено конкурсов данного подрядчика", bold_:=False, FontSize_:=12, HAlignment_:=xlLeft)
+                estr2 = ConvStrToExcel(UBound(rez.SuppliesKonk(ik).Konkursi), FontSize_:=12, HAlignment_:=xlCenter)
                 Add_Line_To_Excel(ws, cc, {Nothing, estr, estr2})
-                estr = ConvStrToExcel("Среднее снижение составило", bold_:=False, FontSize_:=12, HAlignment_:=-4131)
+                estr = ConvStrToExcel("Среднее снижение составило", bold_:=False, FontSize_:=12, HAlignment_:=xlLeft)
                 ' The "P" format multiplies by 100, so 0.125 shows as 12.50 %, with the layout
                 ' depending on the current culture.
-                estr2 = ConvStrToExcel(GetMiddleDown(AR_Suplies, rez.SuppliesKonk(ik).Konkursi, rez.SuppliesCount(ik).Org.inn).ToString("P"), FontSize_:=12, HAlignment_:=-4108)
+                estr2 = ConvStrToExcel(GetMiddleDown(AR_Suplies, rez.SuppliesKonk(ik).Konkursi, rez.SuppliesCount(ik).Org.inn).ToString("P"), FontSize_:=12, HAlignment_:=xlCenter)
                 Add_Line_To_Excel(ws, cc, {Nothing, estr, estr2})
 
                 Add_Line_To_Excel(ws, cc)
@@ -449,9 +445,9 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             If InStr(UCase(krec.PlacingWay.Name), "КОТИРОВ") <> 0 Then BackColor = Color.LightCyan
             If InStr(UCase(krec.PlacingWay.Name), "ЕДИНСТВ") <> 0 Then BackColor = Color.LightGray
             If InStr(UCase(krec.PlacingWay.Name), "КОНКУРС") <> 0 Then BackColor = Color.LightYellow
-            estr(1) = ConvStrToExcel("|" & krec.PlacingWay.Name & "| " & krec.purchaseObjectInfo, FontSize_:=10, BackColor_:=BackColor, HAlignment_:=-4131)
-            estr(2) = ConvStrToExcel(krec.maxPrice.ToString("N"), FontSize_:=12, HAlignment_:=-4108)
-            estr(3) = ConvStrToExcel(krec.DatePublication.ToShortDateString, FontSize_:=12, HAlignment_:=-4108)
+            estr(1) = ConvStrToExcel("|" & krec.PlacingWay.Name & "| " & krec.purchaseObjectInfo, FontSize_:=10, BackColor_:=BackColor, HAlignment_:=xlLeft)
+            estr(2) = ConvStrToExcel(krec.maxPrice.ToString("N"), FontSize_:=12, HAlignment_:=xlCenter)
+            estr(3) = ConvStrToExcel(krec.DatePublication.ToShortDateString, FontSize_:=12, HAlignment_:=xlCenter)
             ' calc downing
             Dim ff As Single
             Dim max As Single
@@ -461,15 +457,15 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             ' result of zero, or one above the maximum, shows "-" instead. A zero maximum with a
             ' positive result also lands here, so that case never divides by zero.
             If ff > max Or ff = 0 Then
-                estr(4) = ConvStrToExcel("-", FontSize_:=12, HAlignment_:=-4108)
+                estr(4) = ConvStrToExcel("-", FontSize_:=12, HAlignment_:=xlCenter)
             Else
-                estr(4) = ConvStrToExcel((1 - ff / max).ToString("P"), FontSize_:=12, HAlignment_:=-4108)
+                estr(4) = ConvStrToExcel((1 - ff / max).ToString("P"), FontSize_:=12, HAlignment_:=xlCenter)
             End If
 
             ' calc winner
             Dim forvl As Boolean = False
             Dim w = GetWinnerOrg(krec, rez, forvl)
-            estr(5) = ConvStrToExcel(GetShortORGOPF(w.ShortName), FontSize_:=12, HAlignment_:=-4108)
+            estr(5) = ConvStrToExcel(GetShortORGOPF(w.ShortName), FontSize_:=12, HAlignment_:=xlCenter)
             ' When GetWinnerOrg leaves forvl False, the winner cell gets a "???: " prefix.
             If forvl = False Then estr(5).str = "???: " & estr(5).str
             getkonkStrs = estr
@@ -536,7 +532,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             Call setHeader(ws, 20)
             Dim estr As Str_Out
 
-            estr = ConvStrToExcel("Среднее снижение составило", bold_:=False, italic_:=True, FontSize_:=16, FontColor_:=Drawing.Color.Red, BackColor_:=Drawing.Color.Green, HAlignment_:=-4131)
+            estr = ConvStrToExcel("Среднее снижение составило", bold_:=False, italic_:=True, FontSize_:=16, FontColor_:=Drawing.Color.Red, BackColor_:=Drawing.Color.Green, HAlignment_:=xlLeft)
 
             Add_Line_To_Excel(ws, cc, {Nothing, estr})
         Catch ex As Exception
