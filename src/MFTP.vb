@@ -648,10 +648,9 @@ Module MFTP
         ar.protocolsCounter += 1
 
         If ar.protocolsCounter > UBound(ar.Protocols) Then
-            ' Grows in steps of 10000: when the counter reaches 10001 with UBound 10000, both
-            ' arrays are resized to 20000. RNs_p must stay the same size as Protocols because both
-            ' are indexed by the same counter.
-            ReDim Preserve ar.Protocols(UBound(ar.Protocols) + 10000)
+            ' Grows in steps of C_ArrayIncStep. RNs_p must stay the same size as Protocols because
+            ' both are indexed by the same counter.
+            ReDim Preserve ar.Protocols(UBound(ar.Protocols) + C_ArrayIncStep)
             ReDim Preserve ar.RNs_p(UBound(ar.Protocols))
         End If
         ar.Protocols(ar.protocolsCounter) = rr_
