@@ -58,7 +58,6 @@ Module MFileFunction
         GetNewReestrNum = newstr
     End Function
 
-    ' +
     '==================================================================
     Function Create_zip_(ByVal filenames As String(), ByVal zipPath As String) As Integer
         Create_zip_ = 0
@@ -96,7 +95,6 @@ Module MFileFunction
 
 
 
-    ' +
     Function unzip_(ByVal filename As String, ByVal path As String) As Boolean
         unzip_ = False
         Try
@@ -145,8 +143,6 @@ Module MFileFunction
         End If
     End Function
 
-    ' +
-    ' II300
     Function GetFileVersionsFromFile(ByVal fn As String) As FileVersionRec()
         Dim iniFileNum As Integer = 6
         Dim i As Integer = 0
@@ -183,8 +179,6 @@ Module MFileFunction
     End Function
 
 
-    ' +
-    ' II400
     Function SaveIndexFile(ByVal dir As String, ByRef indexInfo() As IndexInfoRec) As Boolean
         SaveIndexFile = False
         Dim filename As String = dir & "\DirIndex.info"
@@ -213,8 +207,6 @@ Module MFileFunction
         SaveIndexFile = True
     End Function
 
-    ' +
-    ' II430
     Function LoadIndexFile(ByVal dir As String, Optional ByVal CreateIfApsent As Boolean = True, Optional ByVal fullPath As Boolean = False) As IndexInfoRec()
         Dim r(0 To 0) As IndexInfoRec
         Dim iniFileNum As Integer = 6
@@ -277,7 +269,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' + II440
     Function GetFirstDateFromDLDDirectorys() As Date
         Dim first As Object = Nothing
         Try
@@ -304,7 +295,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function getDateFormDirPath(ByVal dd As String) As Date
         Dim retdate As Date = Nothing
         Try
@@ -329,7 +319,6 @@ Module MFileFunction
         Return retdate
     End Function
 
-    ' +
     Function GetRigthPathPart(ByVal dd As String) As String
         GetRigthPathPart = dd
         Try
@@ -349,7 +338,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function getStartYearAndMonthToStr(ByVal filename) As String
         Dim d As Date
         Dim ed As Date
@@ -361,7 +349,6 @@ Module MFileFunction
         getStartYearAndMonthToStr = CStr(d.Year) & "-" & mm
     End Function
 
-    ' +
     Function DirInLoadRange(ByVal dir As String, ByVal f_date As Date) As Boolean
         DirInLoadRange = False
         Try
@@ -388,8 +375,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II641
     Sub LoadNewPictures()
         Dim p As String = WorkDir & "Banners\"
         Dim fls = My.Computer.FileSystem.GetFiles(p, FileIO.SearchOption.SearchTopLevelOnly, "*.*")
@@ -408,8 +393,6 @@ Module MFileFunction
         Next
     End Sub
 
-    ' +
-    'UU100
     Function GetBannerUrl(ByVal fls As String) As String
         GetBannerUrl = "http://banners.example"
         Dim i1 As Integer = InStr(fls, "[")
@@ -420,7 +403,6 @@ Module MFileFunction
         GetBannerUrl = Mid(fls, i1 + 1, i2 - i1 - 1)
     End Function
 
-    ' +
     Function XCopy(ByVal SourceDir As String, ByVal DestDir As String, ByVal RewriteMode As Boolean, ByVal DelAfterCopyMode As Boolean) As Boolean
         XCopy = True
         If Mid(SourceDir, Len(SourceDir), 1) <> "\" Then SourceDir = SourceDir & "\"
@@ -469,7 +451,6 @@ Module MFileFunction
         End With
     End Function
 
-    ' +
     Function copy_files_to_new_directory(ByVal DestDir As String, ByVal CopyAll As Boolean) As Boolean
         copy_files_to_new_directory = False
         If Trim(DestDir) = "" Then
@@ -485,7 +466,6 @@ Module MFileFunction
         copy_files_to_new_directory = True
     End Function
 
-    ' +
     ' CreateSubDir : add dir name
     Function CD(ByVal dd As String, ByVal DestDir As String, ByVal CreateSubDir As Boolean) As Boolean
         CD = False
@@ -507,8 +487,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II220
     Function LoadStringFromFile(ByVal fn As String) As String
         Dim Str As String = ""
         LoadStringFromFile = Str
@@ -525,8 +503,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II230
     Function SaveStringToFile(ByVal Path As String, ByVal FileName As String, ByVal str As String) As Boolean
         SaveStringToFile = False
         Try
@@ -546,7 +522,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function CreateDirectory_My(ByVal dir As String) As Boolean
         CreateDirectory_My = False
         With My.Computer.FileSystem
