@@ -102,7 +102,7 @@ Public Class FDetails
 
         Dim res As Single = 0
         Dim max_ As Single = 0
-        Dim dd As String = "--"
+        Dim downText As String = "--"
         Try
             res = Val(Trim(TBResult.Text))
             max_ = Val(Trim(TBMaxPrice.Text))
@@ -113,9 +113,9 @@ Public Class FDetails
             If res > max_ Or res = 0 Then
                 TBResult.BackColor = Color.LightPink
             Else
-                dd = CInt((max_ - res) / max_ * 100)
+                downText = CInt((max_ - res) / max_ * 100)
             End If
-            TBDown.Text = dd
+            TBDown.Text = downText
         Catch ex As Exception
 
         End Try
@@ -126,8 +126,8 @@ Public Class FDetails
     ''' point inside the work folder.
     ''' </summary>
     Private Sub MOpenFolder_Click(sender As Object, e As EventArgs) Handles MOpenFolder.Click
-        Dim inPath As String = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum + "\"
-        Shell("explorer.exe " & inPath, 1)
+        Dim konkursDir As String = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum + "\"
+        Shell("explorer.exe " & konkursDir, 1)
     End Sub
     Private Sub MCopyFilesTo_Click(sender As Object, e As EventArgs) Handles MCopyFilesTo.Click
         FolderBrowserDialog1.SelectedPath = inPath
@@ -163,7 +163,7 @@ Public Class FDetails
     Private Sub TBOurPrice_TextChanged(sender As Object, e As EventArgs) Handles TBOurPrice.TextChanged
         Dim res As Single = 0
         Dim max_ As Single = 0
-        Dim dd As String = "--"
+        Dim downText As String = "--"
         Try
             res = Val(Trim(TBOurPrice.Text))
             max_ = Val(Trim(TBMaxPrice.Text))
@@ -171,9 +171,9 @@ Public Class FDetails
             If res > max_ Or res = 0 Then
                 TBOurPrice.BackColor = Color.LightPink
             Else
-                dd = CInt((max_ - res) / max_ * 100)
+                downText = CInt((max_ - res) / max_ * 100)
             End If
-            TBOurDown.Text = dd
+            TBOurDown.Text = downText
         Catch ex As Exception
 
         End Try
@@ -407,16 +407,16 @@ Public Class FDetails
         If Trim(tmpKon.Comment) <> "" Then Label13.Text = ("Автор: " & tmpKon.Comment_autor)
         setColorCaptionLeftTime()
         ' The tender folder is created before the save and the copies below, which write into it.
-        Dim inPath As String = WorkDir & tmpKon.ReestrNum + "\"
-        If Not My.Computer.FileSystem.DirectoryExists(inPath) Then
-            My.Computer.FileSystem.CreateDirectory(inPath)
+        Dim konkursDir As String = WorkDir & tmpKon.ReestrNum + "\"
+        If Not My.Computer.FileSystem.DirectoryExists(konkursDir) Then
+            My.Computer.FileSystem.CreateDirectory(konkursDir)
         End If
         SaveKonkursInfo(tmpKon)
         Dim FullFileName As String
         Dim arhivFileName As String
         If curUser.Login = "demo_admin" Then
             FullFileName = tmpKon.TmpNotifyFileFullName
-            arhivFileName = inPath & My.Computer.FileSystem.GetName(FullFileName)
+            arhivFileName = konkursDir & My.Computer.FileSystem.GetName(FullFileName)
             If Not My.Computer.FileSystem.FileExists(arhivFileName) Then
                 Try
                     My.Computer.FileSystem.CopyFile(FullFileName, arhivFileName, True)
@@ -429,7 +429,7 @@ Public Class FDetails
             For i = 0 To UBound(tmpKon.ResultIndexes)
                 If tmpKon.ResultIndexes(i) > 0 Then
                     FullFileName = Analitics_Arrays(LID).Protocols(tmpKon.ResultIndexes(i)).TmpProtFileFullName
-                    arhivFileName = inPath & My.Computer.FileSystem.GetName(FullFileName)
+                    arhivFileName = konkursDir & My.Computer.FileSystem.GetName(FullFileName)
                     If Not My.Computer.FileSystem.FileExists(arhivFileName) Then
                         Try
                             My.Computer.FileSystem.CopyFile(FullFileName, arhivFileName, True)
@@ -478,17 +478,17 @@ Public Class FDetails
             Return
         End If
         Dim fname As String = DataGridView1.Rows(rowindex).Cells(2).Value
-        Dim inPath As String = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum + "\"
-        If Not My.Computer.FileSystem.DirectoryExists(inPath) Then
-            My.Computer.FileSystem.CreateDirectory(inPath)
+        Dim konkursDir As String = WorkDir & Analitics_Arrays(LID).Konkursi(KID).ReestrNum + "\"
+        If Not My.Computer.FileSystem.DirectoryExists(konkursDir) Then
+            My.Computer.FileSystem.CreateDirectory(konkursDir)
         End If
         Dim res As Integer
         Dim url As String = fname
         Try
-            If My.Computer.FileSystem.FileExists(inPath & url) Then
+            If My.Computer.FileSystem.FileExists(konkursDir & url) Then
                 ' The path is quoted so names with spaces reach explorer.exe intact. explorer.exe
                 ' opens the file with its associated program.
-                Shell("explorer.exe """ & inPath & url & """", 1)
+                Shell("explorer.exe """ & konkursDir & url & """", 1)
             Else
                 MsgBox("Файл отсутствует!!", MsgBoxStyle.Exclamation, "TenderManClient")
             End If
@@ -538,15 +538,15 @@ Public Class FDetails
             "*.*")
             Dim fi, fn As String
             For Each fi In strs
-                Dim fl As Boolean = False
+                Dim alreadyInGrid As Boolean = False
                 fn = My.Computer.FileSystem.GetName(fi)
                 For j = 0 To DataGridView1.RowCount - 1
                     If DataGridView1.Rows(j).Cells(2).Value = fn Then
-                        fl = True
+                        alreadyInGrid = True
                         Exit For
                     End If
                 Next
-                If Not fl Then
+                If Not alreadyInGrid Then
                     ' Skips names containing ".info" or ".xml" (case-sensitive), and "~$" lock
                     ' files.
                     If InStr(fi, ".info", CompareMethod.Binary) <= 0 And InStr(fi, ".xml", CompareMethod.Binary) <= 0 And InStr(fi, "~$") <= 0 Then
