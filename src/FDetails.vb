@@ -263,7 +263,7 @@ Public Class FDetails
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles BSendKotirovka.Click
         FSendZapros.TBSubject.Text = "Котировочная заявка к запросу Р/Н " & Analitics_Arrays(LID).Konkursi(KID).ReestrNum
         FSendZapros.LBFiles.Items.Clear()
-        Dim tmpPath, tmpName As String
+        Dim tmpPath As String
         ' Attachment arrays are read from index 1, so index 0 is never listed. Only files whose
         ' upper-cased name contains "КОТИРОВ" are offered as quotation files.
         If Not IsNothing(Analitics_Arrays(LID).Konkursi(KID).attachments) Then
@@ -468,8 +468,6 @@ Public Class FDetails
     Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' A click on the header gives RowIndex -1, which also means no selection.
         sel = e.RowIndex
-        If sel < 0 Then
-        End If
 
     End Sub
     Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
@@ -482,13 +480,11 @@ Public Class FDetails
         If Not My.Computer.FileSystem.DirectoryExists(konkursDir) Then
             My.Computer.FileSystem.CreateDirectory(konkursDir)
         End If
-        Dim res As Integer
-        Dim url As String = fname
         Try
-            If My.Computer.FileSystem.FileExists(konkursDir & url) Then
+            If My.Computer.FileSystem.FileExists(konkursDir & fname) Then
                 ' The path is quoted so names with spaces reach explorer.exe intact. explorer.exe
                 ' opens the file with its associated program.
-                Shell("explorer.exe """ & konkursDir & url & """", 1)
+                Shell("explorer.exe """ & konkursDir & fname & """", 1)
             Else
                 MsgBox("Файл отсутствует!!", MsgBoxStyle.Exclamation, "TenderManClient")
             End If
