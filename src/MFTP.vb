@@ -69,14 +69,14 @@ Module MFTP
             For i = 0 To UBound(Konkurses)
                 Dim RefionList_() As String = getEnabledStringsFromAtom(Konkurses(i).Regions)
                 For c = 1 To UBound(RefionList_)
-                    Dim ch As Boolean = False
+                    Dim alreadyListed As Boolean = False
                     For b = 1 To UBound(RegionList)
                         If RegionList(b) = RefionList_(c) Then
-                            ch = True
+                            alreadyListed = True
                             Exit For
                         End If
                     Next
-                    If ch = False Then
+                    If alreadyListed = False Then
                         j = UBound(RegionList) + 1
                         ReDim Preserve RegionList(j)
                         RegionList(j) = RefionList_(c)
@@ -192,12 +192,12 @@ Module MFTP
             ' Five-second timeout per request, so an unreachable server fails an attempt quickly.
             FTP_.Timeout = 5000
 
-            Dim str As FtpWebResponse = FTP_.GetResponse
-            Dim ResponseStream As Stream = str.GetResponseStream
+            Dim response As FtpWebResponse = FTP_.GetResponse
+            Dim ResponseStream As Stream = response.GetResponseStream
             Dim sr As StreamReader = New StreamReader(ResponseStream)
             Dim row As String = sr.ReadToEnd
             sr.Close()
-            str.Close()
+            response.Close()
 
             ' ListDirectory returns bare names separated by CRLF; "." and ".." are dropped in case
             ' the server includes them.
@@ -249,8 +249,8 @@ Module MFTP
             FTP_.Credentials = New NetworkCredential(getftpPass(), getftpPass())
             FTP_.Method = WebRequestMethods.Ftp.MakeDirectory
             FTP_.Timeout = 5000
-            Dim str As FtpWebResponse = FTP_.GetResponse
-            str.Close()
+            Dim response As FtpWebResponse = FTP_.GetResponse
+            response.Close()
             ' Any error response, including one for a directory that already exists, returns
             ' False.
             FTP_CreateDirectory_ = True
@@ -339,7 +339,7 @@ Module MFTP
 
         Dim FTPHOST As String, ftpLogin As String, ftpPass As String
         Dim WorkDir__ As String = WorkDir
-        Dim d1 As Date, d2 As Date
+        Dim startDate As Date, endDate As Date
         Dim countNewFiles As Integer = 0
         ' Re-entrant calls return False at once while a download pass is running.
         If DownLoadNotificationsFromFTP_ISBUSY = True Then Exit Function
@@ -369,13 +369,13 @@ Module MFTP
                         System.Threading.Thread.Sleep(0)
                         For k = 1 To UBound(FileList)
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
-                                If getappendDateFromFileName(FileList(k), d1, d2) Then
+                                If getappendDateFromFileName(FileList(k), startDate, endDate) Then
                                     ' A file is kept when both its dates are on or after fromDate
                                     ' and it starts on or before the day toDate. For example, with
                                     ' fromDate the 1st and toDate the 10th, a file dated 5th to 6th
                                     ' is kept, and ones dated 28th to 29th of the month before or
                                     ' 11th to 12th are dropped.
-                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
+                                    If fromDate <= startDate And fromDate <= endDate And startDate.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)
@@ -425,8 +425,8 @@ Module MFTP
                         For k = 1 To UBound(FileList)
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
 
-                                If getappendDateFromFileName(FileList(k), d1, d2) Then
-                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
+                                If getappendDateFromFileName(FileList(k), startDate, endDate) Then
+                                    If fromDate <= startDate And fromDate <= endDate And startDate.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)     'FtpPath
@@ -602,11 +602,11 @@ Module MFTP
         Return downloadInfoFromNotification_
     End Function
 
-    Public Function DownloadInfoFromProtocol(ByRef AR As Analitics_Data, ByVal dir As String, ByVal zt As Integer) As Boolean
+    Public Function DownloadInfoFromProtocol(ByRef AR As Analitics_Data, ByVal dir As String, ByVal zakazType As Integer) As Boolean
         Dim DownloadInfoFromProtocol_ As Boolean = False
         Try
             Dim filters_ As String() = New String(1) {}
-            If zt = 1 Then
+            If zakazType = 1 Then
                 ' 44 protocols use one file pattern; 223 also takes PlacementResult files.
                 ReDim filters_(0)
                 filters_(0) = "*Prot*.xml"
@@ -624,7 +624,7 @@ Module MFTP
                 If ChechForNeededEntry(foundFile, False, True) Then
                     Dim resultrec_ As ResultRec = New ResultRec()
                     ' ValLong gives 0 for a non-numeric result, so such protocols are not added.
-                    Dim rn As Long = ValLong(GetProtocolInfo(resultrec_, zt, foundFile, "", False))
+                    Dim rn As Long = ValLong(GetProtocolInfo(resultrec_, zakazType, foundFile, "", False))
 
                     If rn > 0 Then AddNewProtocol(AR, resultrec_, rn)
                     System.Threading.Thread.Sleep(0)
