@@ -338,7 +338,6 @@ Module MFTP
         Dim i As Integer, countNewLines As Integer, j As Integer
 
         Dim FTPHOST As String, ftpLogin As String, ftpPass As String
-        Dim WorkDir__ As String = WorkDir
         Dim startDate As Date, endDate As Date
         Dim countNewFiles As Integer = 0
         ' Re-entrant calls return False at once while a download pass is running.
@@ -454,12 +453,10 @@ Module MFTP
     End Function
 
     Public Function DownloadNewFilesFromFTP(fls() As FileDLDRec, ftpLog As String, ftpPass As String, ForceDownloadAndRewrite As Boolean) As Integer
-        Dim DownloadNewFilesFromFTP_ As Integer
         Dim CounterOfNewFiles As Integer = 0
         Dim localentryPath As String = ""
         Try
             Dim i As Integer
-            DownloadNewFilesFromFTP_ = 0
             For i = 1 To UBound(fls)
                 ' A listed name that resolves outside the DLDZIP folder (for example one
                 ' containing "..\") is skipped and never written.
@@ -497,7 +494,6 @@ Module MFTP
 
                 End If
             Next
-            DownloadNewFilesFromFTP_ = -1
         Catch ex As Exception
         Finally
             ' Set in Finally, so the caller gets the number of files fetched so far even when an
@@ -591,7 +587,7 @@ Module MFTP
                 Konkurs_.ZakazType = zakaztype
                 If GetNotifiCationInfo(Konkurs_, foundFile, "", OnlyTitle) Then
                     Konkurs_.regionID = RegionId_
-                    Dim regId = add_new_konkurs(AR, Konkurs_, True, True, False, False)
+                    add_new_konkurs(AR, Konkurs_, True, True, False, False)
                     System.Threading.Thread.Sleep(0)
                 End If
             Next foundFile
@@ -617,7 +613,6 @@ Module MFTP
             End If
 
             Dim files As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly, filters_)
-            Dim countf As Integer = 0
 
             For Each foundFile As String In files
 
