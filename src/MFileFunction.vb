@@ -41,10 +41,10 @@ Module MFileFunction
 
     Public Function GetNewReestrNum(ByVal themeid As Integer) As String
         Dim newnum As Integer = 1
-        Dim NewNomNotFind As Boolean = False
+        Dim newNumFound As Boolean = False
         Dim newstr As String = ""
         Dim lns As Integer
-        Do While NewNomNotFind = False
+        Do While newNumFound = False
             newstr = Trim(CStr(newnum))
             lns = Len(newstr)
             ' Pads to six digits: one digit gets five zeros, so 7 becomes "000007". Six or more
@@ -52,7 +52,7 @@ Module MFileFunction
             For i = lns To 5
                 newstr = "0" & newstr
             Next
-            NewNomNotFind = isNewKonkurs(newstr)
+            newNumFound = isNewKonkurs(newstr)
             newnum = newnum + 1
         Loop
         GetNewReestrNum = newstr
@@ -221,9 +221,9 @@ Module MFileFunction
                 End If
             End If
             If My.Computer.FileSystem.FileExists(filename) = False Then Exit Function
-            Dim Str As New StreamReader(filename)
-            Dim sst As String = Str.ReadToEnd
-            Str.Close()
+            Dim reader As New StreamReader(filename)
+            Dim sst As String = reader.ReadToEnd
+            reader.Close()
             sst = Trim(sst)
             ' Blank lines are dropped before grouping, so they do not shift the triplets. CRLF or
             ' LF (what SaveIndexFile's WriteLine gives off Windows) separates lines.
