@@ -7,33 +7,25 @@ Module MFileFunction
     '==================================================================
 
     Public Function ExtractDirectory(ByVal path As String) As String
-        Dim tmp As String = ""
-        Dim l As Integer
         Dim i As Integer
-        l = Len(path)
-        For i = l To 1 Step -1
+        For i = Len(path) To 1 Step -1
             ' With no backslash i ends at 0 and the result is empty. Otherwise the trailing
             ' backslash is kept: "C:\a\b.txt" gives "C:\a\".
             If Mid(path, i, 1) = "\" Then Exit For
         Next
-        tmp = Mid(path, 1, i)
-        ExtractDirectory = tmp
+        ExtractDirectory = Mid(path, 1, i)
     End Function
 
     '==================================================================
     '==================================================================
 
     Public Function ExtractFileName(ByVal path As String) As String
-        Dim tmp As String = ""
-        Dim l As Integer
         Dim i As Integer
-        l = Len(path)
-        For i = l To 1 Step -1
+        For i = Len(path) To 1 Step -1
             If Mid(path, i, 1) = "\" Then Exit For
         Next
         ' With no backslash i is 0 and the whole path is returned.
-        tmp = Mid(path, i + 1, Len(path) - i + 1)
-        ExtractFileName = tmp
+        ExtractFileName = Mid(path, i + 1, Len(path) - i + 1)
     End Function
 
     '==================================================================
@@ -45,7 +37,7 @@ Module MFileFunction
         Dim newstr As String = ""
         Dim lns As Integer
         Do While newNumFound = False
-            newstr = Trim(CStr(newnum))
+            newstr = CStr(newnum)
             lns = Len(newstr)
             ' Pads to six digits: one digit gets five zeros, so 7 becomes "000007". Six or more
             ' digits get none.
@@ -488,8 +480,7 @@ Module MFileFunction
     End Function
 
     Function LoadStringFromFile(ByVal fn As String) As String
-        Dim Str As String = ""
-        LoadStringFromFile = Str
+        LoadStringFromFile = ""
         Try
             If My.Computer.FileSystem.FileExists(fn) = False Then
                 Exit Function
