@@ -127,22 +127,15 @@ Module MFileFunction
                 ChechForNeededEntry = True
             ElseIf InStr(en, "PlacementResult") <> 0 Then
                 ChechForNeededEntry = True
-            Else
-
             End If
-        Else
-
         End If
     End Function
 
     Function GetFileVersionsFromFile(ByVal fn As String) As FileVersionRec()
         Dim iniFileNum As Integer = 6
         Dim i As Integer = 0
-        Dim tmpCntr As Integer = 0
         Dim Ss() As String
         Dim cst As String = ""
-        Dim ver As String = ""
-        Dim mstr As String = ""
         Dim vr(0) As FileVersionRec
 
         Try
@@ -224,10 +217,6 @@ Module MFileFunction
             ' SaveIndexFile writes them. Six lines give UBound 5 and Int(5/3) = 1, so r gets slots
             ' 0..2, the two records land in r(1) and r(2), and r(0) stays empty.
             Dim cnt As Integer = Int(UBound(eSST) / 3)
-            Dim sValue As String = ""
-            Dim lem As String = ""
-            Dim rnum As String = ""
-            Dim inn As String = ""
             ReDim r(cnt + 1)
             Dim i As Double = 0
             ' A trailing partial record indexes past eSST. The exception ends the loop, and
