@@ -12,7 +12,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
         Dim CurDoc As Microsoft.Office.Interop.Excel.Workbook
         Dim CurSheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim CurStr As String
-        Dim cconc As Integer
+        Dim rowCount As Integer
         Dim fl As Boolean
 
         Dim kr As MPublicVars.KonkursRec
@@ -27,8 +27,8 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             CurSheet = CType(CurDoc.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
 
             ' check all lines
-            cconc = CurSheet.UsedRange.Rows.Count
-            For CurIndex = 2 To cconc
+            rowCount = CurSheet.UsedRange.Rows.Count
+            For CurIndex = 2 To rowCount
                 CurStr = CurSheet.Cells(CurIndex, 1).value
                 If Trim(CurStr) <> "" Then
 
@@ -154,7 +154,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                 For i = 0 To UBound(Strs)
                     If Not IsNothing(Strs(i)) Then
                         If Strs(i).str <> "" Then
-                            Dim kk = ws.Cells(row, i + 1)
+                            Dim cell = ws.Cells(row, i + 1)
                             If Strs(i).hyper <> "" Then
                                 ' The hyperlink supplies the displayed text, so the cell value is
                                 ' not set separately in this branch.
@@ -163,22 +163,22 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                                                   ScreenTip:=Strs(i).caption,
                                                   TextToDisplay:=Strs(i).str)
                             Else
-                                kk.value = Strs(i).str
+                                cell.value = Strs(i).str
                             End If
 
-                            kk.WrapText = True
-                            kk.VerticalAlignment = xlCenter
-                            kk.HorizontalAlignment = Strs(i).HorizontalAlignment
-                            kk.Font.Bold = Strs(i).Bold
-                            kk.Font.Italic = Strs(i).Italic
-                            kk.Font.Size = Strs(i).FontSize
+                            cell.WrapText = True
+                            cell.VerticalAlignment = xlCenter
+                            cell.HorizontalAlignment = Strs(i).HorizontalAlignment
+                            cell.Font.Bold = Strs(i).Bold
+                            cell.Font.Italic = Strs(i).Italic
+                            cell.Font.Size = Strs(i).FontSize
                             ' A default Color is empty, so an omitted colour leaves the cell's
                             ' existing Excel colour in place.
-                            If Not Strs(i).FontColor.IsEmpty Then kk.Font.Color = ColorTranslator.ToOle(Strs(i).FontColor)
-                            If Not Strs(i).BackColor.IsEmpty Then kk.Interior.Color = ColorTranslator.ToOle(Strs(i).BackColor)
+                            If Not Strs(i).FontColor.IsEmpty Then cell.Font.Color = ColorTranslator.ToOle(Strs(i).FontColor)
+                            If Not Strs(i).BackColor.IsEmpty Then cell.Interior.Color = ColorTranslator.ToOle(Strs(i).BackColor)
 
                             If Strs(i).BottomBorder Then
-                                With kk.Borders(xlEdgeBottom)
+                                With cell.Borders(xlEdgeBottom)
                                     .LineStyle = xlContinuous
                                     .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
@@ -187,7 +187,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                             End If
 
                             If Strs(i).LeftBorder Then
-                                With kk.Borders(xlEdgeLeft)
+                                With cell.Borders(xlEdgeLeft)
                                     .LineStyle = xlContinuous
                                     .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
@@ -196,7 +196,7 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
                             End If
 
                             If Strs(i).RightBorder Then
-                                With kk.Borders(xlEdgeRight)
+                                With cell.Borders(xlEdgeRight)
                                     .LineStyle = xlContinuous
                                     .ColorIndex = xlAutomatic
                                     .TintAndShade = 0
@@ -449,25 +449,25 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             estr(2) = ConvStrToExcel(krec.maxPrice.ToString("N"), FontSize_:=12, HAlignment_:=xlCenter)
             estr(3) = ConvStrToExcel(krec.DatePublication.ToShortDateString, FontSize_:=12, HAlignment_:=xlCenter)
             ' calc downing
-            Dim ff As Single
-            Dim max As Single
-            ff = Val(krec.Result)
-            max = Val(krec.maxPrice)
+            Dim resultPrice As Single
+            Dim maxPrice As Single
+            resultPrice = Val(krec.Result)
+            maxPrice = Val(krec.maxPrice)
             ' The reduction is 1 - result / max; for example, max 1000 and result 850 give 15 %. A
             ' result of zero, or one above the maximum, shows "-" instead. A zero maximum with a
             ' positive result also lands here, so that case never divides by zero.
-            If ff > max Or ff = 0 Then
+            If resultPrice > maxPrice Or resultPrice = 0 Then
                 estr(4) = ConvStrToExcel("-", FontSize_:=12, HAlignment_:=xlCenter)
             Else
-                estr(4) = ConvStrToExcel((1 - ff / max).ToString("P"), FontSize_:=12, HAlignment_:=xlCenter)
+                estr(4) = ConvStrToExcel((1 - resultPrice / maxPrice).ToString("P"), FontSize_:=12, HAlignment_:=xlCenter)
             End If
 
             ' calc winner
-            Dim forvl As Boolean = False
-            Dim w = GetWinnerOrg(krec, rez, forvl)
+            Dim winnerIsReal As Boolean = False
+            Dim w = GetWinnerOrg(krec, rez, winnerIsReal)
             estr(5) = ConvStrToExcel(GetShortORGOPF(w.ShortName), FontSize_:=12, HAlignment_:=xlCenter)
-            ' When GetWinnerOrg leaves forvl False, the winner cell gets a "???: " prefix.
-            If forvl = False Then estr(5).str = "???: " & estr(5).str
+            ' When GetWinnerOrg leaves winnerIsReal False, the winner cell gets a "???: " prefix.
+            If winnerIsReal = False Then estr(5).str = "???: " & estr(5).str
             getkonkStrs = estr
         Catch ex As Exception
 
