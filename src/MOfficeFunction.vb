@@ -13,9 +13,6 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
         Dim CurSheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim CurStr As String
         Dim rowCount As Integer
-        Dim fl As Boolean
-
-        Dim kr As MPublicVars.KonkursRec
 
         Try
 
@@ -30,9 +27,6 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
             rowCount = CurSheet.UsedRange.Rows.Count
             For CurIndex = 2 To rowCount
                 CurStr = CurSheet.Cells(CurIndex, 1).value
-                If Trim(CurStr) <> "" Then
-
-                End If
                 ' Sleep(0) gives up the rest of the time slice on each row.
                 Threading.Thread.Sleep(0)
             Next
@@ -139,12 +133,6 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
     ''' a blank line. Entries that are Nothing or have empty text leave their cell untouched.
     ''' </summary>
     Function Add_Line_To_Excel(ws As Microsoft.Office.Interop.Excel.Worksheet, ByRef row As Integer, Optional Strs() As Str_Out = Nothing)
-
-        Dim Caption, hyper As String
-        Dim kc As Integer
-
-        Caption = ""
-        hyper = ""
 
         Try
             ws.Rows(row).select()
@@ -425,7 +413,6 @@ Function getDataFromExcel(fileName As String, KID_F As Integer) As Boolean
     End Function
 
     Sub setHeader(ws As Microsoft.Office.Interop.Excel.Worksheet, ByRef c_Row As Integer)
-        Dim estr As Str_Out
         Add_Line_To_Excel(ws, c_Row, {ConvStrToExcel("Р/Н", bold_:=True), ConvStrToExcel("Наименование заказа", bold_:=True), ConvStrToExcel("Макс. цена", bold_:=True), ConvStrToExcel("Дата", bold_:=True), ConvStrToExcel("Снижение", bold_:=True), ConvStrToExcel("Победитель", bold_:=True)})
     End Sub
     ''' <summary>
