@@ -239,9 +239,9 @@ Module MDrawInGrid
 
                 Else
 
-                    Dim Comment_0 As String = ""
-                    Dim Comment_1 As String = ""
-                    Dim Comment_2 As String = ""
+                    Dim oldComment As String = ""
+                    Dim konkursDir As String = ""
+                    Dim newComment As String = ""
 
                     For i = 0 To DGV.Rows.Count - 1
                         k_ = DGV.Rows(i).Cells(0).Value
@@ -251,16 +251,16 @@ Module MDrawInGrid
                         Dim result As ResultRec = GetResult(ar, ar.Konkursi(k_))
 
 
-                        Comment_0 = ar.Konkursi(k_).Comment
-                        Comment_1 = WorkDir & ar.Konkursi(k_).ReestrNum & "\"
+                        oldComment = ar.Konkursi(k_).Comment
+                        konkursDir = WorkDir & ar.Konkursi(k_).ReestrNum & "\"
 
-                        LoadKonkursInfo(ar.Konkursi(k_), Comment_1, False, True)
+                        LoadKonkursInfo(ar.Konkursi(k_), konkursDir, False, True)
 
-                        Comment_2 = ar.Konkursi(k_).Comment
-                        If Comment_0 <> Comment_2 Then
+                        newComment = ar.Konkursi(k_).Comment
+                        If oldComment <> newComment Then
                             ' Only the first new non-empty comment is recorded, until NewCommentID
                             ' is reset to -1.
-                            If NewCommentID = -1 And Trim(Comment_2) <> "" Then
+                            If NewCommentID = -1 And Trim(newComment) <> "" Then
 
                                 NewCommentID = k_
                                 NewCommentTheme = CurrenThemeID
