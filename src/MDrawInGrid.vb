@@ -144,7 +144,6 @@ Module MDrawInGrid
             Threading.Thread.Sleep(0)
             Dim Frgrd = row.DefaultCellStyle.ForeColor
             Dim Bckgrd = row.DefaultCellStyle.BackColor
-            Dim Fnt = row.DefaultCellStyle.Font
             getColorsByStatus(KRec, Bckgrd, Frgrd, result)
 
             Dim LST As Integer
@@ -200,9 +199,6 @@ Module MDrawInGrid
 
             Dim k_ As Integer
             Dim BK As Color, FR As Color
-
-
-            Dim DrawMode As Integer = FMain.DrawMode
 
 
             Dim Index_ As Integer = -1
