@@ -69,14 +69,14 @@ Module MFTP
             For i = 0 To UBound(Konkurses)
                 Dim RefionList_() As String = getEnabledStringsFromAtom(Konkurses(i).Regions)
                 For c = 1 To UBound(RefionList_)
-                    Dim ch As Boolean = False
+                    Dim alreadyListed As Boolean = False
                     For b = 1 To UBound(RegionList)
                         If RegionList(b) = RefionList_(c) Then
-                            ch = True
+                            alreadyListed = True
                             Exit For
                         End If
                     Next
-                    If ch = False Then
+                    If alreadyListed = False Then
                         j = UBound(RegionList) + 1
                         ReDim Preserve RegionList(j)
                         RegionList(j) = RefionList_(c)
@@ -192,12 +192,12 @@ Module MFTP
             ' Five-second timeout per request, so an unreachable server fails an attempt quickly.
             FTP_.Timeout = 5000
 
-            Dim str As FtpWebResponse = FTP_.GetResponse
-            Dim ResponseStream As Stream = str.GetResponseStream
+            Dim response As FtpWebResponse = FTP_.GetResponse
+            Dim ResponseStream As Stream = response.GetResponseStream
             Dim sr As StreamReader = New StreamReader(ResponseStream)
             Dim row As String = sr.ReadToEnd
             sr.Close()
-            str.Close()
+            response.Close()
 
             ' ListDirectory returns bare names separated by CRLF; "." and ".." are dropped in case
             ' the server includes them.
@@ -249,8 +249,8 @@ Module MFTP
             FTP_.Credentials = New NetworkCredential(getftpPass(), getftpPass())
             FTP_.Method = WebRequestMethods.Ftp.MakeDirectory
             FTP_.Timeout = 5000
-            Dim str As FtpWebResponse = FTP_.GetResponse
-            str.Close()
+            Dim response As FtpWebResponse = FTP_.GetResponse
+            response.Close()
             ' Any error response, including one for a directory that already exists, returns
             ' False.
             FTP_CreateDirectory_ = True
@@ -338,8 +338,7 @@ Module MFTP
         Dim i As Integer, countNewLines As Integer, j As Integer
 
         Dim FTPHOST As String, ftpLogin As String, ftpPass As String
-        Dim WorkDir__ As String = WorkDir
-        Dim d1 As Date, d2 As Date
+        Dim startDate As Date, endDate As Date
         Dim countNewFiles As Integer = 0
         ' Re-entrant calls return False at once while a download pass is running.
         If DownLoadNotificationsFromFTP_ISBUSY = True Then Exit Function
@@ -369,13 +368,13 @@ Module MFTP
                         System.Threading.Thread.Sleep(0)
                         For k = 1 To UBound(FileList)
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
-                                If getappendDateFromFileName(FileList(k), d1, d2) Then
+                                If getappendDateFromFileName(FileList(k), startDate, endDate) Then
                                     ' A file is kept when both its dates are on or after fromDate
                                     ' and it starts on or before the day toDate. For example, with
                                     ' fromDate the 1st and toDate the 10th, a file dated 5th to 6th
                                     ' is kept, and ones dated 28th to 29th of the month before or
                                     ' 11th to 12th are dropped.
-                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
+                                    If fromDate <= startDate And fromDate <= endDate And startDate.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)
@@ -425,8 +424,8 @@ Module MFTP
                         For k = 1 To UBound(FileList)
                             If InStr(UCase(FileList(k)), ".ZIP") > 0 Then
 
-                                If getappendDateFromFileName(FileList(k), d1, d2) Then
-                                    If fromDate <= d1 And fromDate <= d2 And d1.Date <= toDate Then
+                                If getappendDateFromFileName(FileList(k), startDate, endDate) Then
+                                    If fromDate <= startDate And fromDate <= endDate And startDate.Date <= toDate Then
                                         countNewLines = UBound(FileDLDList) + 1
                                         ReDim Preserve FileDLDList(countNewLines)
                                         FileDLDList(countNewLines).FtpPath = FilterList(i)     'FtpPath
@@ -454,12 +453,10 @@ Module MFTP
     End Function
 
     Public Function DownloadNewFilesFromFTP(fls() As FileDLDRec, ftpLog As String, ftpPass As String, ForceDownloadAndRewrite As Boolean) As Integer
-        Dim DownloadNewFilesFromFTP_ As Integer
         Dim CounterOfNewFiles As Integer = 0
         Dim localentryPath As String = ""
         Try
             Dim i As Integer
-            DownloadNewFilesFromFTP_ = 0
             For i = 1 To UBound(fls)
                 ' A listed name that resolves outside the DLDZIP folder (for example one
                 ' containing "..\") is skipped and never written.
@@ -497,7 +494,6 @@ Module MFTP
 
                 End If
             Next
-            DownloadNewFilesFromFTP_ = -1
         Catch ex As Exception
         Finally
             ' Set in Finally, so the caller gets the number of files fetched so far even when an
@@ -591,7 +587,7 @@ Module MFTP
                 Konkurs_.ZakazType = zakaztype
                 If GetNotifiCationInfo(Konkurs_, foundFile, "", OnlyTitle) Then
                     Konkurs_.regionID = RegionId_
-                    Dim regId = add_new_konkurs(AR, Konkurs_, True, True, False, False)
+                    add_new_konkurs(AR, Konkurs_, True, True, False, False)
                     System.Threading.Thread.Sleep(0)
                 End If
             Next foundFile
@@ -602,11 +598,11 @@ Module MFTP
         Return downloadInfoFromNotification_
     End Function
 
-    Public Function DownloadInfoFromProtocol(ByRef AR As Analitics_Data, ByVal dir As String, ByVal zt As Integer) As Boolean
+    Public Function DownloadInfoFromProtocol(ByRef AR As Analitics_Data, ByVal dir As String, ByVal zakazType As Integer) As Boolean
         Dim DownloadInfoFromProtocol_ As Boolean = False
         Try
             Dim filters_ As String() = New String(1) {}
-            If zt = 1 Then
+            If zakazType = 1 Then
                 ' 44 protocols use one file pattern; 223 also takes PlacementResult files.
                 ReDim filters_(0)
                 filters_(0) = "*Prot*.xml"
@@ -617,14 +613,13 @@ Module MFTP
             End If
 
             Dim files As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly, filters_)
-            Dim countf As Integer = 0
 
             For Each foundFile As String In files
 
                 If ChechForNeededEntry(foundFile, False, True) Then
                     Dim resultrec_ As ResultRec = New ResultRec()
                     ' ValLong gives 0 for a non-numeric result, so such protocols are not added.
-                    Dim rn As Long = ValLong(GetProtocolInfo(resultrec_, zt, foundFile, "", False))
+                    Dim rn As Long = ValLong(GetProtocolInfo(resultrec_, zakazType, foundFile, "", False))
 
                     If rn > 0 Then AddNewProtocol(AR, resultrec_, rn)
                     System.Threading.Thread.Sleep(0)
@@ -648,10 +643,9 @@ Module MFTP
         ar.protocolsCounter += 1
 
         If ar.protocolsCounter > UBound(ar.Protocols) Then
-            ' Grows in steps of 10000: when the counter reaches 10001 with UBound 10000, both
-            ' arrays are resized to 20000. RNs_p must stay the same size as Protocols because both
-            ' are indexed by the same counter.
-            ReDim Preserve ar.Protocols(UBound(ar.Protocols) + 10000)
+            ' Grows in steps of C_ArrayIncStep. RNs_p must stay the same size as Protocols because
+            ' both are indexed by the same counter.
+            ReDim Preserve ar.Protocols(UBound(ar.Protocols) + C_ArrayIncStep)
             ReDim Preserve ar.RNs_p(UBound(ar.Protocols))
         End If
         ar.Protocols(ar.protocolsCounter) = rr_

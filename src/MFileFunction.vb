@@ -7,33 +7,25 @@ Module MFileFunction
     '==================================================================
 
     Public Function ExtractDirectory(ByVal path As String) As String
-        Dim tmp As String = ""
-        Dim l As Integer
         Dim i As Integer
-        l = Len(path)
-        For i = l To 1 Step -1
+        For i = Len(path) To 1 Step -1
             ' With no backslash i ends at 0 and the result is empty. Otherwise the trailing
             ' backslash is kept: "C:\a\b.txt" gives "C:\a\".
             If Mid(path, i, 1) = "\" Then Exit For
         Next
-        tmp = Mid(path, 1, i)
-        ExtractDirectory = tmp
+        ExtractDirectory = Mid(path, 1, i)
     End Function
 
     '==================================================================
     '==================================================================
 
     Public Function ExtractFileName(ByVal path As String) As String
-        Dim tmp As String = ""
-        Dim l As Integer
         Dim i As Integer
-        l = Len(path)
-        For i = l To 1 Step -1
+        For i = Len(path) To 1 Step -1
             If Mid(path, i, 1) = "\" Then Exit For
         Next
         ' With no backslash i is 0 and the whole path is returned.
-        tmp = Mid(path, i + 1, Len(path) - i + 1)
-        ExtractFileName = tmp
+        ExtractFileName = Mid(path, i + 1, Len(path) - i + 1)
     End Function
 
     '==================================================================
@@ -41,24 +33,23 @@ Module MFileFunction
 
     Public Function GetNewReestrNum(ByVal themeid As Integer) As String
         Dim newnum As Integer = 1
-        Dim NewNomNotFind As Boolean = False
+        Dim newNumFound As Boolean = False
         Dim newstr As String = ""
         Dim lns As Integer
-        Do While NewNomNotFind = False
-            newstr = Trim(CStr(newnum))
+        Do While newNumFound = False
+            newstr = CStr(newnum)
             lns = Len(newstr)
             ' Pads to six digits: one digit gets five zeros, so 7 becomes "000007". Six or more
             ' digits get none.
             For i = lns To 5
                 newstr = "0" & newstr
             Next
-            NewNomNotFind = isNewKonkurs(newstr)
+            newNumFound = isNewKonkurs(newstr)
             newnum = newnum + 1
         Loop
         GetNewReestrNum = newstr
     End Function
 
-    ' +
     '==================================================================
     Function Create_zip_(ByVal filenames As String(), ByVal zipPath As String) As Integer
         Create_zip_ = 0
@@ -96,7 +87,6 @@ Module MFileFunction
 
 
 
-    ' +
     Function unzip_(ByVal filename As String, ByVal path As String) As Boolean
         unzip_ = False
         Try
@@ -137,24 +127,15 @@ Module MFileFunction
                 ChechForNeededEntry = True
             ElseIf InStr(en, "PlacementResult") <> 0 Then
                 ChechForNeededEntry = True
-            Else
-
             End If
-        Else
-
         End If
     End Function
 
-    ' +
-    ' II300
     Function GetFileVersionsFromFile(ByVal fn As String) As FileVersionRec()
         Dim iniFileNum As Integer = 6
         Dim i As Integer = 0
-        Dim tmpCntr As Integer = 0
         Dim Ss() As String
         Dim cst As String = ""
-        Dim ver As String = ""
-        Dim mstr As String = ""
         Dim vr(0) As FileVersionRec
 
         Try
@@ -183,8 +164,6 @@ Module MFileFunction
     End Function
 
 
-    ' +
-    ' II400
     Function SaveIndexFile(ByVal dir As String, ByRef indexInfo() As IndexInfoRec) As Boolean
         SaveIndexFile = False
         Dim filename As String = dir & "\DirIndex.info"
@@ -213,8 +192,6 @@ Module MFileFunction
         SaveIndexFile = True
     End Function
 
-    ' +
-    ' II430
     Function LoadIndexFile(ByVal dir As String, Optional ByVal CreateIfApsent As Boolean = True, Optional ByVal fullPath As Boolean = False) As IndexInfoRec()
         Dim r(0 To 0) As IndexInfoRec
         Dim iniFileNum As Integer = 6
@@ -229,9 +206,9 @@ Module MFileFunction
                 End If
             End If
             If My.Computer.FileSystem.FileExists(filename) = False Then Exit Function
-            Dim Str As New StreamReader(filename)
-            Dim sst As String = Str.ReadToEnd
-            Str.Close()
+            Dim reader As New StreamReader(filename)
+            Dim sst As String = reader.ReadToEnd
+            reader.Close()
             sst = Trim(sst)
             ' Blank lines are dropped before grouping, so they do not shift the triplets. CRLF or
             ' LF (what SaveIndexFile's WriteLine gives off Windows) separates lines.
@@ -240,10 +217,6 @@ Module MFileFunction
             ' SaveIndexFile writes them. Six lines give UBound 5 and Int(5/3) = 1, so r gets slots
             ' 0..2, the two records land in r(1) and r(2), and r(0) stays empty.
             Dim cnt As Integer = Int(UBound(eSST) / 3)
-            Dim sValue As String = ""
-            Dim lem As String = ""
-            Dim rnum As String = ""
-            Dim inn As String = ""
             ReDim r(cnt + 1)
             Dim i As Double = 0
             ' A trailing partial record indexes past eSST. The exception ends the loop, and
@@ -277,7 +250,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' + II440
     Function GetFirstDateFromDLDDirectorys() As Date
         Dim first As Object = Nothing
         Try
@@ -304,7 +276,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function getDateFormDirPath(ByVal dd As String) As Date
         Dim retdate As Date = Nothing
         Try
@@ -329,7 +300,6 @@ Module MFileFunction
         Return retdate
     End Function
 
-    ' +
     Function GetRigthPathPart(ByVal dd As String) As String
         GetRigthPathPart = dd
         Try
@@ -349,7 +319,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function getStartYearAndMonthToStr(ByVal filename) As String
         Dim d As Date
         Dim ed As Date
@@ -361,7 +330,6 @@ Module MFileFunction
         getStartYearAndMonthToStr = CStr(d.Year) & "-" & mm
     End Function
 
-    ' +
     Function DirInLoadRange(ByVal dir As String, ByVal f_date As Date) As Boolean
         DirInLoadRange = False
         Try
@@ -388,8 +356,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II641
     Sub LoadNewPictures()
         Dim p As String = WorkDir & "Banners\"
         Dim fls = My.Computer.FileSystem.GetFiles(p, FileIO.SearchOption.SearchTopLevelOnly, "*.*")
@@ -408,8 +374,6 @@ Module MFileFunction
         Next
     End Sub
 
-    ' +
-    'UU100
     Function GetBannerUrl(ByVal fls As String) As String
         GetBannerUrl = "http://banners.example"
         Dim i1 As Integer = InStr(fls, "[")
@@ -420,7 +384,6 @@ Module MFileFunction
         GetBannerUrl = Mid(fls, i1 + 1, i2 - i1 - 1)
     End Function
 
-    ' +
     Function XCopy(ByVal SourceDir As String, ByVal DestDir As String, ByVal RewriteMode As Boolean, ByVal DelAfterCopyMode As Boolean) As Boolean
         XCopy = True
         If Mid(SourceDir, Len(SourceDir), 1) <> "\" Then SourceDir = SourceDir & "\"
@@ -469,7 +432,6 @@ Module MFileFunction
         End With
     End Function
 
-    ' +
     Function copy_files_to_new_directory(ByVal DestDir As String, ByVal CopyAll As Boolean) As Boolean
         copy_files_to_new_directory = False
         If Trim(DestDir) = "" Then
@@ -485,7 +447,6 @@ Module MFileFunction
         copy_files_to_new_directory = True
     End Function
 
-    ' +
     ' CreateSubDir : add dir name
     Function CD(ByVal dd As String, ByVal DestDir As String, ByVal CreateSubDir As Boolean) As Boolean
         CD = False
@@ -507,11 +468,8 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II220
     Function LoadStringFromFile(ByVal fn As String) As String
-        Dim Str As String = ""
-        LoadStringFromFile = Str
+        LoadStringFromFile = ""
         Try
             If My.Computer.FileSystem.FileExists(fn) = False Then
                 Exit Function
@@ -525,8 +483,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
-    ' II230
     Function SaveStringToFile(ByVal Path As String, ByVal FileName As String, ByVal str As String) As Boolean
         SaveStringToFile = False
         Try
@@ -546,7 +502,6 @@ Module MFileFunction
         End Try
     End Function
 
-    ' +
     Function CreateDirectory_My(ByVal dir As String) As Boolean
         CreateDirectory_My = False
         With My.Computer.FileSystem
