@@ -954,6 +954,8 @@ Module MGetInfoFromFile
                     End If
 
                     If krec.ManualStatus <> 0 Or FParams.CBShowNotInterest.Checked Then
+                        Dim f As Boolean = False
+                        f = krec.NID = ""
 
                     End If
                 End If
