@@ -71,8 +71,6 @@ Module MInifunction
     Public Function SaveIniFile(ByVal index As Integer, ByVal filename As String, ByVal needCode As Boolean) As Boolean
         Dim secIndex As Integer
         Dim recIndex As Integer
-        Dim secname As String
-        Dim i As Integer, k As Integer
 
         Dim key As String = "http://inikey.example"
         Dim res As Boolean = False

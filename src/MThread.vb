@@ -229,7 +229,7 @@ LABSTART:
                     cr_info.ZakazType = 2
                     If getKonkursInfoByNotificationID(cr_info) Then 'получаем информацию о конкурсе по NID
 
-                        Dim konkursIndex As Integer = add_new_konkurs(Analitics_Arrays(0), cr_info, True, True, True, False)
+                        add_new_konkurs(Analitics_Arrays(0), cr_info, True, True, True, False)
                         res = isNewKonkurs(cr_info.ReestrNum)
                     End If
                     Thread.Sleep(0)
